@@ -1,0 +1,4 @@
+Partial Class frmMDI
+    Inherits quaneRex.frmCommon
+
+End Class

@@ -1,0 +1,4 @@
+Partial Class noP_MaintProductsNew
+    Inherits quaneRex.frmCommon
+
+End Class

@@ -1,0 +1,55 @@
+/*
+ * Adds two extension methods on nopEntities that try to drop the context's cached or tracked
+ * state. Both swallow every exception, so a failure leaves the context as it was and the caller is
+ * never told.
+ */
+using System.Reflection;
+using System.Data.Entity;
+using System.Data.Entity.Infrastructure;
+using System.Data.Entity.Core.Objects;
+
+
+namespace QuaneRex.DAL
+{
+    internal static class mybutt
+    {
+        public static void ClearCache( this nopEntities context)
+        {
+            // Looks up a method named ClearCache on the context's runtime type, public or not; if
+            // there is none, GetMethod returns null and the Invoke below throws, which the catch
+            // hides.
+            MethodInfo method = context.GetType().GetMethod(
+                                  "ClearCache", BindingFlags.Instance |
+                                  BindingFlags.NonPublic |
+                                  BindingFlags.Public);
+            try
+            {
+                method.Invoke(context, null);
+
+            }
+            catch
+            {
+            }
+        }
+
+
+
+        public static void ClearCacheEF6(this nopEntities context)
+        {
+            try
+            {
+                ObjectContext objectContext = ((IObjectContextAdapter)context).ObjectContext;
+                // StoreWins tells the object context to overwrite its in-memory values with the
+                // values from the database.
+                objectContext.Refresh(RefreshMode.StoreWins, context);
+            }
+            catch
+            {
+            }
+        }
+
+
+    }
+
+
+}

@@ -1,0 +1,197 @@
+/*
+ * Looks up products through en, always filtering on the Deleted flag, then either on a SKU
+ * substring or on an exact price. Two of the searches are limited to the 100 lowest product ids.
+ * When blnGetComplete is true, each search returns the queried entities as they are. Otherwise it
+ * fetches only Name, Id, Sku and Price and copies them into new Product objects. A separate method
+ * keeps products that have no picture mapping by joining products and mappings in memory.
+ */
+using System;
+using System.Collections.Generic;
+using System.Linq;
+
+namespace QuaneRex.DAL
+{
+    public partial class svcProduct
+    {
+        /// <summary>
+        /// Returns data filtered by Sku among the first 100 products, ordered by Name
+        /// </summary>
+        /// <param name="tmpCriteria">String to look for</param>
+        /// <returns>List<Product></returns>
+        public List<Product> GetDataOrderBySkuNL(bool chkDeleted, string tmpCriteria, bool blnGetComplete)
+        {
+
+            var results = new List<Product>();
+
+            // The 100 lowest ids are taken before the Deleted filter is applied. If 40 of those
+            // products are deleted and chkDeleted is false, at most 60 rows can come back. The id
+            // list then becomes a Contains filter in the next query.
+            var prev100 = (from o in en.Products
+                          orderby o.Id
+                          select o.Id).Take(100).ToList();
+
+            if (!blnGetComplete)
+            {
+                // Distinct compares all four projected fields. Because Id is one of them, only
+                // exact duplicate rows are merged.
+                var temporal =
+                 (from z in en.Products
+                  where prev100.Contains(z.Id) && z.Deleted == chkDeleted && z.Sku.Contains(tmpCriteria)
+                  orderby z.Name
+                  let c = new { Name = z.Name, Id = z.Id, Sku = z.Sku, Price = z.Price }
+                  select c).Distinct().ToList();
+
+                foreach (var p in temporal)
+                {
+                    // Only these four properties are set. Every other Product property keeps its
+                    // default value.
+                    Product objProduct = new Product { Name = p.Name, Id = p.Id, Sku = p.Sku, Price = p.Price };
+                    results.Add(objProduct);
+                }
+            }
+            else
+            {
+                // Same filters as the projected branch, but the full entities are returned.
+                results =
+                 (from z in en.Products
+                  where prev100.Contains(z.Id) && z.Deleted == chkDeleted && z.Sku.Contains(tmpCriteria)
+                  orderby z.Name
+                  select z).Distinct().ToList();
+
+            }
+            return results;
+        }
+
+        /// <summary>
+        /// Returns data filtered by Price, ordered by Name
+        /// </summary>
+        /// <param name="tmpCriteria">Price to look for</param>
+        /// <returns>List<Product></returns>
+        public List<Product> GetDataOrderByPrice(bool chkDeleted, string tmpCriteria, bool blnGetComplete)
+        {
+            
+            var results = new List<Product>();
+
+            decimal number;
+            // Convert.ToDecimal parses with the current culture and throws FormatException on
+            // non-numeric text. This method therefore fails on bad input, unlike
+            // GetDataOrderBypriceNL.
+            number = Convert.ToDecimal(tmpCriteria);
+
+            if (!blnGetComplete)
+            {
+                // The price must match exactly: a search for 9.99 will not return a product priced
+                // 9.995.
+                var temporal = (from r in en.Products
+                             where r.Deleted == chkDeleted && r.Price == number
+                             orderby r.Name
+                             select new { Name = r.Name, Id = r.Id, Sku = r.Sku, Price = r.Price }).Distinct().ToList();
+
+                foreach (var p in temporal)
+                {
+                    // These objects hold only the four projected fields.
+                    Product objProduct = new Product { Name = p.Name, Id = p.Id, Sku = p.Sku, Price = p.Price };
+                    results.Add(objProduct);
+                }
+            }
+            else
+            {
+                results = (from r in en.Products
+                           where r.Deleted == chkDeleted && r.Price == number
+                           orderby r.Name
+                           select r).Distinct().ToList();
+            }
+
+            return results;
+        }
+
+        /// <summary>
+        /// Returns data filtered by Price among the first 100 products, ordered by Name
+        /// </summary>
+        /// <param name="tmpCriteria">Price to look for</param>
+        /// <returns>List<Product></returns>
+        public List<Product> GetDataOrderBypriceNL(bool chkDeleted, string tmpCriteria, bool blnGetComplete)
+        {
+
+            var results = new List<Product>();
+            decimal number;
+
+            // If parsing fails, number stays 0, so bad text searches for products priced 0 instead
+            // of throwing.
+            decimal.TryParse(tmpCriteria, out number);
+
+            // Same pre-selection as in GetDataOrderBySkuNL: the ids are chosen regardless of
+            // Deleted, then filtered.
+            var prev100 = (from o in en.Products
+                           orderby o.Id
+                           select o.Id).Take(100).ToList();
+
+            if (!blnGetComplete)
+            {
+                var temporal = (from r in en.Products
+                             where prev100.Contains(r.Id) && r.Deleted == chkDeleted && r.Price == number
+                             orderby r.Name
+                                select new { Name = r.Name, Id = r.Id, Sku = r.Sku, Price = r.Price }).Distinct().ToList();
+
+                foreach (var p in temporal)
+                {
+                    Product objProduct = new Product { Name = p.Name, Id = p.Id, Sku = p.Sku, Price = p.Price };
+                    results.Add(objProduct);
+                }
+            }
+            else
+            {
+                // Full-entity branch with the same id, Deleted and price filters.
+                results = (from r in en.Products
+                           where prev100.Contains(r.Id) && r.Deleted == chkDeleted && r.Price == number
+                           orderby r.Name
+                            select r).Distinct().ToList();
+            }
+
+            return results;
+        }
+
+        /// <summary>
+        /// Returns products that have no picture mapping
+        /// </summary>
+        /// <param name="chkDeleted">Deleted flag to look for</param>
+        /// <returns>List<Product></returns>
+        public List<Product> GetDataWithMissingImages(bool chkDeleted)
+        {
+            
+            var results = new List<Product>();
+
+            // Both tables are loaded in full with ToList, so the join and filter below run in
+            // memory rather than in the database.
+            var tmpProduct = ((from z in en.Products
+                         where z.Deleted == chkDeleted
+                         select z).ToList());
+
+            var tmpMapping = ((from z in en.Product_Picture_Mapping
+                         select z).ToList());
+
+            // The group join followed by DefaultIfEmpty makes a left outer join. A product with no
+            // mapping gets a null subPid, and its PMapId becomes 0. A product with three mappings
+            // yields three rows, each holding a mapping's Id.
+            var resultado = (from Pid in tmpProduct
+                            join pmap in tmpMapping on Pid.Id equals pmap.ProductId into gj
+                            from subPid in gj.DefaultIfEmpty()
+                            select new { Id = Pid.Id, Sku = Pid.Sku, Price = Pid.Price, Name = Pid.Name, PMapId = (subPid == null ? Convert.ToInt32("0") : subPid.Id) }).ToList();
+
+            // Keeping PMapId 0 leaves only products with no mapping row, each listed once.
+            var temporal = (from z in resultado
+                            where z.PMapId == 0
+                            select z).ToList();
+
+            foreach (var p in temporal)
+            {
+                // The result carries only Name, Id, Sku and Price, just like the projected search
+                // results.
+                Product objProduct = new Product { Name = p.Name, Id = p.Id, Sku = p.Sku, Price = p.Price };
+                results.Add(objProduct);
+            }
+
+            return results;
+        }
+    }
+}
