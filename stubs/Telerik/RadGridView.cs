@@ -1,0 +1,617 @@
+// Stand-in for Telerik.WinControls.UI.RadGridView: shows its templates' rows (child rows indented under their parent) in a DataGridView and raises the grid events.
+using System;
+using System.Collections.Generic;
+using System.ComponentModel;
+using System.Drawing;
+using System.Windows.Forms;
+
+namespace Telerik.WinControls.UI
+{
+    public class RadGridView : Control, ISupportInitialize
+    {
+        private enum Kind { Data, Header, NewRow }
+
+        private class DisplayRow
+        {
+            public Kind Kind;
+            public GridViewRowInfo Row;            // Data: the row; NewRow: the pending row
+            public GridViewTemplate Template;
+            public GridViewRowInfo ParentRow;      // for NewRow and Header of child levels
+            public GridViewDataColumn[] Map;       // view column index -> template column
+        }
+
+        private readonly DataGridView view;
+        private readonly MasterGridViewTemplate master;
+        private readonly List<DisplayRow> display = new List<DisplayRow>();
+        private readonly Dictionary<GridViewTemplate, GridViewRowInfo> pending = new Dictionary<GridViewTemplate, GridViewRowInfo>();
+        private GridViewRowInfo currentRow;
+        private bool suppress;
+        private bool rebuildPosted;
+        private bool dirty = true;
+        private int initCount;
+        private bool readOnly;
+        private RadTextBoxEditor activeEditor;
+        private const int ExpanderColumn = 0;
+
+        public RadGridView()
+        {
+            master = new MasterGridViewTemplate();
+            master.grid = this;
+            view = new DataGridView
+            {
+                Dock = DockStyle.Fill,
+                AllowUserToAddRows = false,
+                AllowUserToDeleteRows = false,
+                AllowUserToResizeRows = false,
+                SelectionMode = DataGridViewSelectionMode.FullRowSelect,
+                RowHeadersWidth = 24,
+                BackgroundColor = SystemColors.Window,
+                EditMode = DataGridViewEditMode.EditOnKeystrokeOrF2,
+            };
+            Controls.Add(view);
+            GridBehavior = new BaseGridBehavior();
+            RootElement = new RootRadElement(this);
+            GridViewElement = new RadGridViewElement(this);
+            EditManager = new GridViewEditManager(this);
+
+            view.CurrentCellChanged += ViewCurrentCellChanged;
+            view.SelectionChanged += ViewSelectionChanged;
+            view.CellValueChanged += ViewCellValueChanged;
+            view.CellValidating += ViewCellValidating;
+            view.CellBeginEdit += ViewCellBeginEdit;
+            view.CellEndEdit += ViewCellEndEdit;
+            view.CellClick += ViewCellClick;
+            view.EditingControlShowing += ViewEditingControlShowing;
+            view.CurrentCellDirtyStateChanged += ViewDirtyStateChanged;
+            view.RowValidated += ViewRowValidated;
+            view.DataError += (s, e) => { e.ThrowException = false; };
+            view.CellFormatting += ViewCellFormatting;
+            view.KeyDown += ViewKeyDown;
+            view.MouseDown += ViewMouseDown;
+            view.MouseUp += ViewMouseUp;
+            view.DragEnter += (s, e) => OnDragEnter(e);
+            view.DragOver += (s, e) => OnDragOver(e);
+            view.DragDrop += (s, e) => OnDragDrop(e);
+            view.DragLeave += (s, e) => OnDragLeave(e);
+        }
+
+        // ------------------------------------------------ public surface
+
+        public MasterGridViewTemplate MasterTemplate { get { return master; } }
+        public GridViewInfo MasterView { get { return master.View; } }
+        public GridViewColumnCollection Columns { get { return master.Columns; } }
+        public GridViewRowCollection Rows { get { return master.Rows; } }
+        public GridViewTemplateCollection Templates { get { return master.Templates; } }
+        public BaseGridBehavior GridBehavior { get; private set; }
+        public RootRadElement RootElement { get; private set; }
+        public string ThemeName { get; set; }
+
+        public object DataSource
+        {
+            get { return master.DataSource; }
+            set { master.DataSource = value; }
+        }
+
+        public bool AutoGenerateColumns
+        {
+            get { return master.AutoGenerateColumns; }
+            set { master.AutoGenerateColumns = value; }
+        }
+
+        public GridViewAutoSizeColumnsMode AutoSizeColumnsMode
+        {
+            get { return master.AutoSizeColumnsMode; }
+            set { master.AutoSizeColumnsMode = value; }
+        }
+
+        public bool ReadOnly
+        {
+            get { return readOnly; }
+            set { readOnly = value; InvalidateView(); }
+        }
+
+        // Options of the vendor's grid that change nothing in this stand-in.
+        public bool ShowGroupPanel { get; set; }
+        public bool ShowNoDataText { get; set; }
+        public bool EnableFastScrolling { get; set; }
+        public bool AutoSizeRows { get; set; }
+        public bool AutoScroll { get; set; }
+        public GridExpandAnimationType GroupExpandAnimationType { get; set; }
+
+        public GridViewRowInfo CurrentRow
+        {
+            get { return currentRow; }
+            set { SetCurrentRow(value); InvalidateView(); }
+        }
+
+        // Selected rows of every level, in the order they are shown.
+        public IList<GridViewRowInfo> SelectedRows
+        {
+            get
+            {
+                var list = new List<GridViewRowInfo>();
+                Collect(master.Rows, list);
+                return list.AsReadOnly();
+            }
+        }
+
+        public event CurrentRowChangedEventHandler CurrentRowChanged;
+        public event EventHandler SelectionChanged;
+        public event GridViewCellEventHandler CellClick;
+        public event GridViewCellEventHandler CellEndEdit;
+        public event GridViewCellEventHandler CellValueChanged;
+        public event GridViewCellEventHandler CellEditorInitialized;
+        public event CellValidatingEventHandler CellValidating;
+        public event EventHandler ValueChanged;
+        public event GridViewRowCancelEventHandler UserAddingRow;
+        public event GridViewRowEventHandler UserAddedRow;
+        public event GridViewRowCancelEventHandler UserDeletingRow;
+        public event GridViewRowSourceNeededEventHandler RowSourceNeeded;
+
+        void ISupportInitialize.BeginInit() { initCount++; }
+        void ISupportInitialize.EndInit() { if (initCount > 0) initCount--; InvalidateView(); }
+
+        internal GridViewEditManager EditManager { get; private set; }
+        internal RadGridViewElement GridViewElement { get; private set; }
+        internal GridViewDataColumn CurrentColumn
+        {
+            get
+            {
+                var c = view.CurrentCell;
+                if (c == null || c.RowIndex < 0 || c.RowIndex >= display.Count) return null;
+                return ColumnAt(display[c.RowIndex], c.ColumnIndex);
+            }
+        }
+        internal RadTextBoxEditor ActiveEditor { get { return activeEditor; } }
+
+        // ------------------------------------------------ model callbacks
+
+        internal void RaiseRowSourceNeeded(GridViewRowSourceNeededEventArgs e)
+        {
+            if (RowSourceNeeded != null) RowSourceNeeded(this, e);
+        }
+
+        internal void OnRowsReset(GridViewTemplate template)
+        {
+            if (template == master)
+            {
+                var first = master.Rows.Count > 0 ? master.Rows[0] : null;
+                var keep = currentRow != null && currentRow.owner != null ? currentRow : null;
+                SetCurrentRow(keep ?? first);
+            }
+            InvalidateView();
+        }
+
+        internal void OnRowRemoved(GridViewRowInfo row)
+        {
+            if (IsInside(currentRow, row)) SetCurrentRow(null);
+        }
+
+        private static bool IsInside(GridViewRowInfo candidate, GridViewRowInfo row)
+        {
+            for (var r = candidate; r != null; r = r.parentRow) if (r == row) return true;
+            return false;
+        }
+
+        internal void InvalidateView()
+        {
+            dirty = true;
+            if (suppress || initCount > 0 || rebuildPosted || !IsHandleCreated) return;
+            rebuildPosted = true;
+            BeginInvoke((MethodInvoker)delegate
+            {
+                rebuildPosted = false;
+                if (view.IsCurrentCellInEditMode) return;   // rebuilt when the edit ends
+                Rebuild();
+            });
+        }
+
+        protected override void OnHandleCreated(EventArgs e)
+        {
+            base.OnHandleCreated(e);
+            if (dirty) Rebuild();
+        }
+
+        protected override void OnEnabledChanged(EventArgs e)
+        {
+            base.OnEnabledChanged(e);
+            view.Enabled = Enabled;
+        }
+
+        public override bool AllowDrop
+        {
+            get { return base.AllowDrop; }
+            set { base.AllowDrop = value; view.AllowDrop = value; }
+        }
+
+        private void SetCurrentRow(GridViewRowInfo row)
+        {
+            if (row == currentRow) return;
+            var old = currentRow;
+            currentRow = row;
+            if (CurrentRowChanged != null) CurrentRowChanged(this, new CurrentRowChangedEventArgs(old, row));
+        }
+
+        private static void Collect(GridViewRowCollection rows, List<GridViewRowInfo> list)
+        {
+            foreach (var r in rows)
+            {
+                if (r.IsSelected) list.Add(r);
+                if (r.IsExpanded) Collect(r.ChildRows, list);
+            }
+        }
+
+        // ------------------------------------------------ building the view
+
+        private void Rebuild()
+        {
+            if (initCount > 0) return;
+            dirty = false;
+            suppress = true;
+            try
+            {
+                int firstShown = view.FirstDisplayedScrollingRowIndex;
+                int curCol = view.CurrentCell == null ? -1 : view.CurrentCell.ColumnIndex;
+
+                view.Rows.Clear();
+                view.Columns.Clear();
+                display.Clear();
+
+                bool readOnlyAll = readOnly || !master.AllowEditRow;
+                view.MultiSelect = master.MultiSelect;
+                view.AutoSizeColumnsMode = master.AutoSizeColumnsMode == GridViewAutoSizeColumnsMode.Fill
+                    ? DataGridViewAutoSizeColumnsMode.Fill : DataGridViewAutoSizeColumnsMode.None;
+
+                var expander = new DataGridViewTextBoxColumn { HeaderText = "", ReadOnly = true, Width = 22, MinimumWidth = 22,
+                    AutoSizeMode = DataGridViewAutoSizeColumnMode.None, SortMode = DataGridViewColumnSortMode.NotSortable };
+                expander.Visible = HasHierarchy(master);
+                view.Columns.Add(expander);
+
+                foreach (var c in master.Columns)
+                {
+                    var vc = c.CreateViewColumn();
+                    vc.Name = c.Name;
+                    vc.HeaderText = c.HeaderText;
+                    vc.Width = Math.Max(c.Width, 20);
+                    vc.Visible = c.IsVisible;
+                    vc.ReadOnly = c.ReadOnly || readOnlyAll;
+                    vc.SortMode = DataGridViewColumnSortMode.NotSortable;
+                    view.Columns.Add(vc);
+                }
+
+                AddLevel(master.Rows, master, null, 0);
+
+                int target = -1;
+                for (int i = 0; i < display.Count; i++)
+                {
+                    var d = display[i];
+                    var vr = view.Rows[i];
+                    if (d.Kind == Kind.Data)
+                    {
+                        vr.Selected = d.Row.IsSelected;
+                        if (d.Row == currentRow) target = i;
+                    }
+                }
+                if (target >= 0)
+                {
+                    int col = curCol > 0 && curCol < view.Columns.Count && view.Columns[curCol].Visible ? curCol : FirstVisibleColumn();
+                    if (col >= 0) view.CurrentCell = view.Rows[target].Cells[col];
+                    if (display[target].Row.IsSelected || !view.MultiSelect) view.Rows[target].Selected = true;
+                }
+                else
+                {
+                    view.CurrentCell = null;
+                    view.ClearSelection();
+                    foreach (var d in display) if (d.Kind == Kind.Data && d.Row.IsSelected) view.Rows[display.IndexOf(d)].Selected = true;
+                }
+                if (firstShown >= 0 && firstShown < view.Rows.Count) view.FirstDisplayedScrollingRowIndex = firstShown;
+            }
+            finally { suppress = false; }
+        }
+
+        private int FirstVisibleColumn()
+        {
+            for (int i = 1; i < view.Columns.Count; i++) if (view.Columns[i].Visible) return i;
+            return -1;
+        }
+
+        private static bool HasHierarchy(GridViewTemplate t) { return t.Templates.Count > 0; }
+
+        // Maps the visible columns of a child template onto the visible view columns, in order.
+        private GridViewDataColumn[] MapFor(GridViewTemplate t)
+        {
+            var map = new GridViewDataColumn[view.Columns.Count];
+            if (t == master)
+            {
+                for (int i = 0; i < master.Columns.Count; i++) map[i + 1] = master.Columns[i];
+                return map;
+            }
+            var visible = new List<GridViewDataColumn>();
+            foreach (var c in t.Columns) if (c.IsVisible) visible.Add(c);
+            int k = 0;
+            for (int i = 1; i < view.Columns.Count && k < visible.Count; i++)
+                if (view.Columns[i].Visible) map[i] = visible[k++];
+            return map;
+        }
+
+        private void AddLevel(GridViewRowCollection rows, GridViewTemplate template, GridViewRowInfo parent, int depth)
+        {
+            var map = MapFor(template);
+            if (depth > 0)
+            {
+                var header = new DisplayRow { Kind = Kind.Header, Template = template, ParentRow = parent, Map = map };
+                int hi = AddViewRow(header, depth);
+                var hr = view.Rows[hi];
+                hr.ReadOnly = true;
+                hr.DefaultCellStyle.BackColor = SystemColors.Control;
+                hr.DefaultCellStyle.Font = new Font(view.Font, FontStyle.Bold);
+                for (int i = 0; i < map.Length; i++) if (map[i] != null) hr.Cells[i].Value = map[i].HeaderText;
+            }
+            bool levelReadOnly = readOnly || !template.AllowEditRow;
+            foreach (var row in rows)
+            {
+                if (!row.IsVisible) continue;
+                var d = new DisplayRow { Kind = Kind.Data, Row = row, Template = row.template ?? template, ParentRow = parent, Map = row.template == template || row.template == null ? map : MapFor(row.template) };
+                int idx = AddViewRow(d, depth);
+                var vr = view.Rows[idx];
+                for (int i = 1; i < d.Map.Length; i++)
+                {
+                    var c = d.Map[i];
+                    if (c == null) continue;
+                    try { vr.Cells[i].Value = row.GetValue(c) ?? (object)DBNull.Value; }
+                    catch (Exception) { vr.Cells[i].Value = DBNull.Value; }
+                    if (c.ReadOnly || levelReadOnly) vr.Cells[i].ReadOnly = true;
+                }
+                if (row.CanHaveChildren)
+                    vr.Cells[ExpanderColumn].Value = new string(' ', depth * 2) + (row.IsExpanded ? "-" : "+");
+                if (row.IsExpanded && row.CanHaveChildren)
+                    AddLevel(row.ChildRows, row.template.Templates[0], row, depth + 1);
+            }
+            if (template.AllowAddNewRow && !levelReadOnly)
+            {
+                GridViewRowInfo p;
+                if (!pending.TryGetValue(template, out p) || p.parentRow != parent)
+                {
+                    p = template.Rows.NewRow();
+                    p.parentRow = parent;
+                    pending[template] = p;
+                }
+                var nr = new DisplayRow { Kind = Kind.NewRow, Row = p, Template = template, ParentRow = parent, Map = map };
+                int ni = AddViewRow(nr, depth);
+                var vr = view.Rows[ni];
+                vr.Cells[ExpanderColumn].Value = new string(' ', depth * 2) + "*";
+                vr.DefaultCellStyle.ForeColor = SystemColors.GrayText;
+                for (int i = 1; i < map.Length; i++) if (map[i] != null) vr.Cells[i].Value = p.GetValue(map[i]) ?? (object)DBNull.Value;
+            }
+        }
+
+        private int AddViewRow(DisplayRow d, int depth)
+        {
+            var vr = new DataGridViewRow();
+            vr.CreateCells(view);
+            if (d.Template != master)
+            {
+                // child levels use plain text cells whatever the master column's kind
+                for (int i = 1; i < vr.Cells.Count; i++)
+                    if (!(vr.Cells[i] is DataGridViewTextBoxCell)) vr.Cells[i] = new DataGridViewTextBoxCell();
+                vr.DefaultCellStyle.BackColor = depth % 2 == 1 ? Color.FromArgb(238, 243, 250) : Color.FromArgb(245, 245, 235);
+            }
+            if (d.Kind == Kind.Header)
+                for (int i = 1; i < vr.Cells.Count; i++)
+                    if (!(vr.Cells[i] is DataGridViewTextBoxCell)) vr.Cells[i] = new DataGridViewTextBoxCell();
+            display.Add(d);
+            return view.Rows.Add(vr);
+        }
+
+        private static GridViewDataColumn ColumnAt(DisplayRow d, int viewColumn)
+        {
+            return viewColumn > 0 && viewColumn < d.Map.Length ? d.Map[viewColumn] : null;
+        }
+
+        private DisplayRow DisplayAt(int viewRow)
+        {
+            return viewRow >= 0 && viewRow < display.Count ? display[viewRow] : null;
+        }
+
+        // ------------------------------------------------ view events
+
+        private void ViewCurrentCellChanged(object sender, EventArgs e)
+        {
+            if (suppress || view.CurrentCell == null) return;
+            var d = DisplayAt(view.CurrentCell.RowIndex);
+            if (d != null && d.Kind == Kind.Data) SetCurrentRow(d.Row);
+        }
+
+        private void ViewSelectionChanged(object sender, EventArgs e)
+        {
+            if (suppress) return;
+            for (int i = 0; i < display.Count; i++)
+            {
+                var d = display[i];
+                if (d.Kind == Kind.Data) d.Row.SetSelectedSilently(view.Rows[i].Selected);
+            }
+            if (SelectionChanged != null) SelectionChanged(this, EventArgs.Empty);
+        }
+
+        private void ViewCellFormatting(object sender, DataGridViewCellFormattingEventArgs e)
+        {
+            var d = DisplayAt(e.RowIndex);
+            var c = d == null || d.Kind == Kind.Header ? null : ColumnAt(d, e.ColumnIndex);
+            if (c == null || string.IsNullOrEmpty(c.FormatString) || e.Value == null || e.Value is DBNull) return;
+            try
+            {
+                e.Value = string.Format(System.Globalization.CultureInfo.CurrentCulture, c.FormatString, e.Value);
+                e.FormattingApplied = true;
+            }
+            catch (FormatException) { }
+        }
+
+        private void ViewCellClick(object sender, DataGridViewCellEventArgs e)
+        {
+            if (suppress) return;
+            var d = DisplayAt(e.RowIndex);
+            if (d == null || d.Kind != Kind.Data) return;
+            if (e.ColumnIndex == ExpanderColumn && d.Row.CanHaveChildren)
+            {
+                d.Row.IsExpanded = !d.Row.IsExpanded;
+                return;
+            }
+            if (CellClick != null) CellClick(this, new GridViewCellEventArgs(d.Row, ColumnAt(d, e.ColumnIndex), null));
+        }
+
+        private void ViewCellBeginEdit(object sender, DataGridViewCellCancelEventArgs e)
+        {
+            if (suppress) return;
+            var d = DisplayAt(e.RowIndex);
+            var c = d == null ? null : ColumnAt(d, e.ColumnIndex);
+            if (d == null || c == null || d.Kind == Kind.Header) { e.Cancel = true; return; }
+        }
+
+        private void ViewEditingControlShowing(object sender, DataGridViewEditingControlShowingEventArgs e)
+        {
+            var d = DisplayAt(view.CurrentCell.RowIndex);
+            var c = d == null ? null : ColumnAt(d, view.CurrentCell.ColumnIndex);
+            if (c == null) return;
+            var tb = e.Control as TextBox;
+            if (activeEditor != null) activeEditor.Detach();
+            activeEditor = tb == null ? null : new RadTextBoxEditor(tb, new GridDataCellElement(c), this);
+            if (CellEditorInitialized != null) CellEditorInitialized(EditManager, new GridViewCellEventArgs(d.Row, c, activeEditor));
+        }
+
+        internal void RaiseValueChanged(RadTextBoxEditor editor)
+        {
+            if (ValueChanged != null) ValueChanged(editor, EventArgs.Empty);
+        }
+
+        private void ViewDirtyStateChanged(object sender, EventArgs e)
+        {
+            // check boxes and lists take their value at once, as a click on them means
+            if (view.IsCurrentCellDirty && !(view.CurrentCell is DataGridViewTextBoxCell))
+                view.CommitEdit(DataGridViewDataErrorContexts.Commit);
+        }
+
+        private void ViewCellValidating(object sender, DataGridViewCellValidatingEventArgs e)
+        {
+            if (suppress || !view.IsCurrentCellInEditMode) return;
+            var d = DisplayAt(e.RowIndex);
+            var c = d == null ? null : ColumnAt(d, e.ColumnIndex);
+            if (d == null || c == null || CellValidating == null) return;
+            var args = new CellValidatingEventArgs(d.Row, c, e.FormattedValue);
+            CellValidating(this, args);
+            e.Cancel = args.Cancel;
+        }
+
+        private void ViewCellValueChanged(object sender, DataGridViewCellEventArgs e)
+        {
+            if (suppress) return;
+            var d = DisplayAt(e.RowIndex);
+            var c = d == null ? null : ColumnAt(d, e.ColumnIndex);
+            if (c == null || d.Kind == Kind.Header) return;
+            object v = view.Rows[e.RowIndex].Cells[e.ColumnIndex].Value;
+            if (v is DBNull) v = null;
+            suppress = true;
+            try { d.Row.SetValue(c, v); }
+            catch (Exception ex) { MessageBox.Show(this, ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error); }
+            finally { suppress = false; }
+            if (d.Kind == Kind.Data && CellValueChanged != null)
+                CellValueChanged(this, new GridViewCellEventArgs(d.Row, c, activeEditor));
+        }
+
+        private void ViewCellEndEdit(object sender, DataGridViewCellEventArgs e)
+        {
+            if (activeEditor != null) { activeEditor.Detach(); activeEditor = null; }
+            if (suppress) return;
+            var d = DisplayAt(e.RowIndex);
+            var c = d == null ? null : ColumnAt(d, e.ColumnIndex);
+            if (d != null && c != null && d.Kind == Kind.Data && CellEndEdit != null)
+                CellEndEdit(this, new GridViewCellEventArgs(d.Row, c, null));
+            if (dirty) InvalidateViewAfterEdit();
+        }
+
+        private void InvalidateViewAfterEdit()
+        {
+            if (!IsHandleCreated) return;
+            BeginInvoke((MethodInvoker)delegate { if (!view.IsCurrentCellInEditMode) Rebuild(); });
+        }
+
+        // Leaving the new-row line with values typed in adds the row, unless UserAddingRow cancels it.
+        private void ViewRowValidated(object sender, DataGridViewCellEventArgs e)
+        {
+            if (suppress) return;
+            var d = DisplayAt(e.RowIndex);
+            if (d == null || d.Kind != Kind.NewRow || !d.Row.HasValues) return;
+            var row = d.Row;
+            pending.Remove(d.Template);
+            var args = new GridViewRowCancelEventArgs(row);
+            if (UserAddingRow != null) UserAddingRow(this, args);
+            if (args.Cancel) { InvalidateView(); return; }
+            try
+            {
+                if (d.ParentRow != null)
+                    d.ParentRow.ChildRows.Add(row);
+                else if (d.Template.IsBound)
+                    d.Template.AddBoundItem(row);
+                else
+                    d.Template.Rows.Add(row);
+            }
+            catch (Exception ex)
+            {
+                MessageBox.Show(this, ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error);
+                InvalidateView();
+                return;
+            }
+            if (UserAddedRow != null) UserAddedRow(this, new GridViewRowEventArgs(row));
+            InvalidateView();
+        }
+
+        // The Delete key removes the selected rows, unless UserDeletingRow cancels it.
+        private void ViewKeyDown(object sender, KeyEventArgs e)
+        {
+            if (e.KeyCode != Keys.Delete || view.IsCurrentCellInEditMode || readOnly) return;
+            var rows = new List<GridViewRowInfo>();
+            foreach (var r in SelectedRows)
+                if ((r.template ?? master).AllowDeleteRow) rows.Add(r);
+            if (rows.Count == 0 && currentRow != null && (currentRow.template ?? master).AllowDeleteRow) rows.Add(currentRow);
+            if (rows.Count == 0) return;
+            e.Handled = true;
+            var args = new GridViewRowCancelEventArgs(rows.ToArray());
+            if (UserDeletingRow != null) UserDeletingRow(this, args);
+            if (args.Cancel) return;
+            foreach (var r in rows)
+            {
+                if (r.DataBoundItem != null && r.parentRow == null && r.template.IsBound) r.template.RemoveBoundItem(r);
+                else if (r.owner != null) r.owner.Remove(r);
+            }
+            InvalidateView();
+        }
+
+        private void ViewMouseDown(object sender, MouseEventArgs e)
+        {
+            if (e.Button == MouseButtons.Left)
+            {
+                var hit = view.HitTest(e.X, e.Y);
+                var d = DisplayAt(hit.RowIndex);
+                if (d != null && d.Kind == Kind.Data)
+                {
+                    var behavior = GridBehavior.BehaviorFor(d.Row.GetType());
+                    if (behavior != null) behavior.MouseDownLeft(this, e);
+                }
+            }
+            OnMouseDown(e);
+        }
+
+        private void ViewMouseUp(object sender, MouseEventArgs e)
+        {
+            GridViewElement.DragDropService.Drop(RowAtPoint(e.Location));
+            OnMouseUp(e);
+        }
+
+        internal GridViewRowInfo RowAtPoint(Point p)
+        {
+            var hit = view.HitTest(p.X, p.Y);
+            var d = DisplayAt(hit.RowIndex);
+            return d != null && d.Kind == Kind.Data ? d.Row : null;
+        }
+    }
+
+}
