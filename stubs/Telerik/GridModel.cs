@@ -855,11 +855,10 @@ namespace Telerik.WinControls.UI
 
     public class CurrentRowChangedEventArgs : EventArgs
     {
-        internal CurrentRowChangedEventArgs(GridViewRowInfo oldRow, GridViewRowInfo currentRow)
+        internal CurrentRowChangedEventArgs(GridViewRowInfo currentRow)
         {
-            OldRow = oldRow; CurrentRow = currentRow;
+            CurrentRow = currentRow;
         }
-        internal GridViewRowInfo OldRow { get; private set; }
         public GridViewRowInfo CurrentRow { get; private set; }
     }
 

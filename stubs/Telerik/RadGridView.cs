@@ -63,7 +63,6 @@ namespace Telerik.WinControls.UI
             view.CellClick += ViewCellClick;
             view.EditingControlShowing += ViewEditingControlShowing;
             view.CurrentCellDirtyStateChanged += ViewDirtyStateChanged;
-            view.RowValidated += ViewRowValidated;
             view.DataError += (s, e) => { e.ThrowException = false; };
             view.CellFormatting += ViewCellFormatting;
             view.KeyDown += ViewKeyDown;
@@ -227,9 +226,9 @@ namespace Telerik.WinControls.UI
         private void SetCurrentRow(GridViewRowInfo row)
         {
             if (row == currentRow) return;
-            var old = currentRow;
             currentRow = row;
-            if (CurrentRowChanged != null) CurrentRowChanged(this, new CurrentRowChangedEventArgs(old, row));
+            // the program's handlers read the new row's cells, so an emptied grid raises nothing
+            if (row != null && CurrentRowChanged != null) CurrentRowChanged(this, new CurrentRowChangedEventArgs(row));
         }
 
         private static void Collect(GridViewRowCollection rows, List<GridViewRowInfo> list)
@@ -253,9 +252,11 @@ namespace Telerik.WinControls.UI
                 int firstShown = view.FirstDisplayedScrollingRowIndex;
                 int curCol = view.CurrentCell == null ? -1 : view.CurrentCell.ColumnIndex;
 
+                var keepNew = lastShown != null && lastShown.Kind == Kind.NewRow ? lastShown.Row : null;
                 view.Rows.Clear();
                 view.Columns.Clear();
                 display.Clear();
+                lastShown = null;
 
                 bool readOnlyAll = readOnly || !master.AllowEditRow;
                 view.MultiSelect = master.MultiSelect;
@@ -304,7 +305,14 @@ namespace Telerik.WinControls.UI
                     view.ClearSelection();
                     foreach (var d in display) if (d.Kind == Kind.Data && d.Row.IsSelected) view.Rows[display.IndexOf(d)].Selected = true;
                 }
+                for (int i = 0; i < display.Count && keepNew != null; i++)
+                    if (display[i].Kind == Kind.NewRow && display[i].Row == keepNew)
+                    {
+                        int col = FirstVisibleColumn();
+                        if (col >= 0) view.CurrentCell = view.Rows[i].Cells[col];
+                    }
                 if (firstShown >= 0 && firstShown < view.Rows.Count) view.FirstDisplayedScrollingRowIndex = firstShown;
+                lastShown = view.CurrentCell == null ? null : DisplayAt(view.CurrentCell.RowIndex);
             }
             finally { suppress = false; }
         }
@@ -357,7 +365,7 @@ namespace Telerik.WinControls.UI
                 for (int i = 1; i < d.Map.Length; i++)
                 {
                     var c = d.Map[i];
-                    if (c == null) continue;
+                    if (c == null || !view.Columns[i].Visible) continue;   // hidden columns are not read
                     try { vr.Cells[i].Value = row.GetValue(c) ?? (object)DBNull.Value; }
                     catch (Exception) { vr.Cells[i].Value = DBNull.Value; }
                     if (c.ReadOnly || levelReadOnly) vr.Cells[i].ReadOnly = true;
@@ -381,7 +389,7 @@ namespace Telerik.WinControls.UI
                 var vr = view.Rows[ni];
                 vr.Cells[ExpanderColumn].Value = new string(' ', depth * 2) + "*";
                 vr.DefaultCellStyle.ForeColor = SystemColors.GrayText;
-                for (int i = 1; i < map.Length; i++) if (map[i] != null) vr.Cells[i].Value = p.GetValue(map[i]) ?? (object)DBNull.Value;
+                for (int i = 1; i < map.Length; i++) if (map[i] != null && view.Columns[i].Visible) vr.Cells[i].Value = p.GetValue(map[i]) ?? (object)DBNull.Value;
             }
         }
 
@@ -417,10 +425,14 @@ namespace Telerik.WinControls.UI
 
         private void ViewCurrentCellChanged(object sender, EventArgs e)
         {
-            if (suppress || view.CurrentCell == null) return;
-            var d = DisplayAt(view.CurrentCell.RowIndex);
+            if (suppress) return;
+            var d = view.CurrentCell == null ? null : DisplayAt(view.CurrentCell.RowIndex);
+            if (lastShown != null && lastShown != d && lastShown.Kind == Kind.NewRow) CommitNewRow(lastShown);
+            lastShown = d;
             if (d != null && d.Kind == Kind.Data) SetCurrentRow(d.Row);
         }
+
+        private DisplayRow lastShown;
 
         private void ViewSelectionChanged(object sender, EventArgs e)
         {
@@ -534,12 +546,10 @@ namespace Telerik.WinControls.UI
             BeginInvoke((MethodInvoker)delegate { if (!view.IsCurrentCellInEditMode) Rebuild(); });
         }
 
-        // Leaving the new-row line with values typed in adds the row, unless UserAddingRow cancels it.
-        private void ViewRowValidated(object sender, DataGridViewCellEventArgs e)
+        // Leaving the new-row line (or Enter on it) with values typed in adds the row, unless UserAddingRow cancels it.
+        private void CommitNewRow(DisplayRow d)
         {
-            if (suppress) return;
-            var d = DisplayAt(e.RowIndex);
-            if (d == null || d.Kind != Kind.NewRow || !d.Row.HasValues) return;
+            if (!d.Row.HasValues || !pending.ContainsValue(d.Row)) return;
             var row = d.Row;
             pending.Remove(d.Template);
             var args = new GridViewRowCancelEventArgs(row);
@@ -567,6 +577,12 @@ namespace Telerik.WinControls.UI
         // The Delete key removes the selected rows, unless UserDeletingRow cancels it.
         private void ViewKeyDown(object sender, KeyEventArgs e)
         {
+            if (e.KeyCode == Keys.Enter && !view.IsCurrentCellInEditMode && lastShown != null && lastShown.Kind == Kind.NewRow)
+            {
+                e.Handled = true;
+                CommitNewRow(lastShown);
+                return;
+            }
             if (e.KeyCode != Keys.Delete || view.IsCurrentCellInEditMode || readOnly) return;
             var rows = new List<GridViewRowInfo>();
             foreach (var r in SelectedRows)
