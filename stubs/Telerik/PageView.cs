@@ -32,14 +32,20 @@ namespace Telerik.WinControls.UI
             set
             {
                 if (value == selectedPage || (value != null && value.Parent != this)) return;
-                selectedPage = value;
-                foreach (var p in Pages)
-                {
-                    p.Visible = p == value;
-                    p.Item.Button.Font = new Font(Font, p == value ? FontStyle.Bold : FontStyle.Regular);
-                }
-                if (SelectedPageChanged != null) SelectedPageChanged(this, EventArgs.Empty);
+                Show(value, true);
             }
+        }
+
+        // The first page added is shown without SelectedPageChanged, as no page was chosen.
+        private void Show(RadPageViewPage page, bool raise)
+        {
+            selectedPage = page;
+            foreach (var p in Pages)
+            {
+                p.Visible = p == page;
+                p.Item.Button.Font = new Font(Font, p == page ? FontStyle.Bold : FontStyle.Regular);
+            }
+            if (raise && SelectedPageChanged != null) SelectedPageChanged(this, EventArgs.Empty);
         }
 
         public event EventHandler SelectedPageChanged;
@@ -52,8 +58,9 @@ namespace Telerik.WinControls.UI
             page.Dock = DockStyle.Fill;
             page.BringToFront();
             strip.Controls.Add(page.Item.Button);
-            page.Item.Button.Click += (s, a) => SelectedPage = page;
-            if (selectedPage == null) SelectedPage = page; else page.Visible = false;
+            // a click on a page's button selects the page and is a click on the page view
+            page.Item.Button.Click += (s, a) => { SelectedPage = page; OnClick(a); };
+            if (selectedPage == null) Show(page, false); else page.Visible = false;
         }
 
         protected override void OnControlRemoved(ControlEventArgs e)
@@ -65,7 +72,7 @@ namespace Telerik.WinControls.UI
             if (page == selectedPage)
             {
                 selectedPage = null;
-                foreach (var p in Pages) { SelectedPage = p; break; }
+                foreach (var p in Pages) { Show(p, true); break; }
             }
         }
 

@@ -174,11 +174,37 @@ namespace Telerik.WinControls.UI
         {
             if (template == master)
             {
-                var first = master.Rows.Count > 0 ? master.Rows[0] : null;
-                var keep = currentRow != null && currentRow.owner != null ? currentRow : null;
-                SetCurrentRow(keep ?? first);
+                GridViewRowInfo same = null;
+                if (currentRow != null && currentRow.owner == null && currentRow.DataBoundItem != null)
+                    foreach (var r in master.Rows)
+                        if (SameItem(r.DataBoundItem, currentRow.DataBoundItem)) { same = r; break; }
+                if (same != null)
+                {
+                    // the same item is still there: it stays current and selected
+                    currentRow = same;
+                    same.SetSelectedSilently(true);
+                }
+                else if (currentRow == null || currentRow.owner == null)
+                {
+                    // a newly bound grid starts with its first row current and selected
+                    var first = master.Rows.Count > 0 ? master.Rows[0] : null;
+                    SetCurrentRow(first);
+                    if (first != null)
+                    {
+                        first.SetSelectedSilently(true);
+                        if (SelectionChanged != null) SelectionChanged(this, EventArgs.Empty);
+                    }
+                }
             }
             InvalidateView();
+        }
+
+        private static bool SameItem(object a, object b)
+        {
+            var ra = a as System.Data.DataRowView;
+            var rb = b as System.Data.DataRowView;
+            if (ra != null && rb != null) return ra.Row == rb.Row;
+            return ReferenceEquals(a, b);
         }
 
         internal void OnRowRemoved(GridViewRowInfo row)
