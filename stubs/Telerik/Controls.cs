@@ -8,6 +8,8 @@ namespace Telerik.WinControls.UI
 {
     public class RadForm : Form, ISupportInitialize
     {
+        public RadForm() { RootElement = new RootRadElement(this); }
+        public RootRadElement RootElement { get; private set; }
         public string ThemeName { get; set; }
         void ISupportInitialize.BeginInit() { }
         void ISupportInitialize.EndInit() { }

@@ -42,6 +42,7 @@ namespace Telerik.WinControls
             set { owner.ForeColor = value; }
         }
         public RadAutoSizeMode AutoSizeMode { get; set; }
+        public bool ApplyShapeToControl { get; set; }
         public bool StretchVertically { get; set; }
     }
 
