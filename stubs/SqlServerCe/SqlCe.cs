@@ -76,9 +76,9 @@ namespace System.Data.SqlServerCe
         {
             if (State == ConnectionState.Open) return;
             string file = DataSource;
+            bool create = false;
             try
             {
-                bool create = false;
                 string script = file + ".sql";
                 if (!File.Exists(file))
                 {
@@ -98,6 +98,8 @@ namespace System.Data.SqlServerCe
             catch (Exception ex)
             {
                 Close();
+                // A script that fails leaves no half-made database, so the next Open runs it again.
+                if (create && File.Exists(file)) File.Delete(file);
                 throw new SqlCeException(ex.Message, ex);
             }
         }
