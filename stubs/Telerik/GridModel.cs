@@ -366,6 +366,13 @@ namespace Telerik.WinControls.UI
             if (g != null) g.InvalidateView();
         }
 
+        // Only cell values changed: the view redraws without laying out its rows again.
+        internal void OnValuesChanged()
+        {
+            var g = Grid;
+            if (g != null) g.RefreshValues();
+        }
+
         // ------------------------------------------------ binding
 
         internal bool IsBound { get { return boundList != null; } }
@@ -453,7 +460,7 @@ namespace Telerik.WinControls.UI
         {
             if (e.ListChangedType == ListChangedType.ItemChanged)
             {
-                OnChanged();
+                OnValuesChanged();
                 return;
             }
             if (e.ListChangedType == ListChangedType.PropertyDescriptorAdded ||
@@ -764,12 +771,12 @@ namespace Telerik.WinControls.UI
                     pd.SetValue(DataBoundItem, GridViewTemplate.ToPropertyValue(value, pd, DataBoundItem));
                     var drv = DataBoundItem as DataRowView;
                     if (drv != null && drv.IsEdit) drv.EndEdit();
-                    if (template != null) template.OnChanged();
+                    if (template != null) template.OnValuesChanged();
                     return;
                 }
             }
             values[column] = value;
-            if (template != null && owner != null) template.OnChanged();
+            if (template != null && owner != null) template.OnValuesChanged();
         }
 
         internal IEnumerable<KeyValuePair<GridViewDataColumn, object>> TakeValues()

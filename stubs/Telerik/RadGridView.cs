@@ -18,6 +18,8 @@ namespace Telerik.WinControls.UI
             public GridViewTemplate Template;
             public GridViewRowInfo ParentRow;      // for NewRow and Header of child levels
             public GridViewDataColumn[] Map;       // view column index -> template column
+            public int Depth;                      // 0 for the master level
+            public bool ReadOnly;
         }
 
         private readonly DataGridView view;
@@ -47,6 +49,7 @@ namespace Telerik.WinControls.UI
                 RowHeadersWidth = 24,
                 BackgroundColor = SystemColors.Window,
                 EditMode = DataGridViewEditMode.EditOnKeystrokeOrF2,
+                VirtualMode = true,
             };
             Controls.Add(view);
             GridBehavior = new BaseGridBehavior();
@@ -56,7 +59,8 @@ namespace Telerik.WinControls.UI
 
             view.CurrentCellChanged += ViewCurrentCellChanged;
             view.SelectionChanged += ViewSelectionChanged;
-            view.CellValueChanged += ViewCellValueChanged;
+            view.CellValueNeeded += ViewCellValueNeeded;
+            view.CellValuePushed += ViewCellValuePushed;
             view.CellValidating += ViewCellValidating;
             view.CellBeginEdit += ViewCellBeginEdit;
             view.CellEndEdit += ViewCellEndEdit;
@@ -231,6 +235,12 @@ namespace Telerik.WinControls.UI
             });
         }
 
+        internal void RefreshValues()
+        {
+            if (dirty || !IsHandleCreated) InvalidateView();
+            else view.Invalidate();
+        }
+
         protected override void OnHandleCreated(EventArgs e)
         {
             base.OnHandleCreated(e);
@@ -279,6 +289,7 @@ namespace Telerik.WinControls.UI
                 int curCol = view.CurrentCell == null ? -1 : view.CurrentCell.ColumnIndex;
 
                 var keepNew = lastShown != null && lastShown.Kind == Kind.NewRow ? lastShown.Row : null;
+                view.RowCount = 0;
                 view.Rows.Clear();
                 view.Columns.Clear();
                 display.Clear();
@@ -307,37 +318,42 @@ namespace Telerik.WinControls.UI
                 }
 
                 AddLevel(master.Rows, master, null, 0);
+                view.RowCount = display.Count;
+
+                // rows of child levels and their header lines show text in every column
+                var nonText = new List<int>();
+                for (int c = 1; c < view.Columns.Count; c++)
+                    if (!(view.Columns[c] is DataGridViewTextBoxColumn)) nonText.Add(c);
+                if (nonText.Count > 0)
+                    for (int i = 0; i < display.Count; i++)
+                        if (display[i].Depth > 0 || display[i].Kind == Kind.Header)
+                            foreach (int c in nonText) view.Rows[i].Cells[c] = new DataGridViewTextBoxCell();
 
                 int target = -1;
                 for (int i = 0; i < display.Count; i++)
                 {
                     var d = display[i];
-                    var vr = view.Rows[i];
-                    if (d.Kind == Kind.Data)
-                    {
-                        vr.Selected = d.Row.IsSelected;
-                        if (d.Row == currentRow) target = i;
-                    }
+                    if (d.Kind != Kind.Data) continue;
+                    if (d.Row == currentRow) target = i;
                 }
+                view.CurrentCell = null;
+                view.ClearSelection();
                 if (target >= 0)
                 {
                     int col = curCol > 0 && curCol < view.Columns.Count && view.Columns[curCol].Visible ? curCol : FirstVisibleColumn();
-                    if (col >= 0) view.CurrentCell = view.Rows[target].Cells[col];
-                    if (display[target].Row.IsSelected || !view.MultiSelect) view.Rows[target].Selected = true;
-                }
-                else
-                {
-                    view.CurrentCell = null;
+                    if (col >= 0) view.CurrentCell = view[col, target];
                     view.ClearSelection();
-                    foreach (var d in display) if (d.Kind == Kind.Data && d.Row.IsSelected) view.Rows[display.IndexOf(d)].Selected = true;
                 }
+                for (int i = 0; i < display.Count; i++)
+                    if (display[i].Kind == Kind.Data && (display[i].Row.IsSelected || (i == target && !view.MultiSelect)))
+                        view.Rows[i].Selected = true;
                 for (int i = 0; i < display.Count && keepNew != null; i++)
                     if (display[i].Kind == Kind.NewRow && display[i].Row == keepNew)
                     {
                         int col = FirstVisibleColumn();
-                        if (col >= 0) view.CurrentCell = view.Rows[i].Cells[col];
+                        if (col >= 0) view.CurrentCell = view[col, i];
                     }
-                if (firstShown >= 0 && firstShown < view.Rows.Count) view.FirstDisplayedScrollingRowIndex = firstShown;
+                if (firstShown >= 0 && firstShown < view.RowCount) view.FirstDisplayedScrollingRowIndex = firstShown;
                 lastShown = view.CurrentCell == null ? null : DisplayAt(view.CurrentCell.RowIndex);
             }
             finally { suppress = false; }
@@ -368,36 +384,19 @@ namespace Telerik.WinControls.UI
             return map;
         }
 
+        // Lists the rows of one level (and of expanded child levels) in the order they are shown.
         private void AddLevel(GridViewRowCollection rows, GridViewTemplate template, GridViewRowInfo parent, int depth)
         {
             var map = MapFor(template);
-            if (depth > 0)
-            {
-                var header = new DisplayRow { Kind = Kind.Header, Template = template, ParentRow = parent, Map = map };
-                int hi = AddViewRow(header, depth);
-                var hr = view.Rows[hi];
-                hr.ReadOnly = true;
-                hr.DefaultCellStyle.BackColor = SystemColors.Control;
-                hr.DefaultCellStyle.Font = new Font(view.Font, FontStyle.Bold);
-                for (int i = 0; i < map.Length; i++) if (map[i] != null) hr.Cells[i].Value = map[i].HeaderText;
-            }
             bool levelReadOnly = readOnly || !template.AllowEditRow;
+            if (depth > 0)
+                display.Add(new DisplayRow { Kind = Kind.Header, Template = template, ParentRow = parent, Map = map, Depth = depth, ReadOnly = true });
             foreach (var row in rows)
             {
                 if (!row.IsVisible) continue;
-                var d = new DisplayRow { Kind = Kind.Data, Row = row, Template = row.template ?? template, ParentRow = parent, Map = row.template == template || row.template == null ? map : MapFor(row.template) };
-                int idx = AddViewRow(d, depth);
-                var vr = view.Rows[idx];
-                for (int i = 1; i < d.Map.Length; i++)
-                {
-                    var c = d.Map[i];
-                    if (c == null || !view.Columns[i].Visible) continue;   // hidden columns are not read
-                    try { vr.Cells[i].Value = row.GetValue(c) ?? (object)DBNull.Value; }
-                    catch (Exception) { vr.Cells[i].Value = DBNull.Value; }
-                    if (c.ReadOnly || levelReadOnly) vr.Cells[i].ReadOnly = true;
-                }
-                if (row.CanHaveChildren)
-                    vr.Cells[ExpanderColumn].Value = new string(' ', depth * 2) + (row.IsExpanded ? "-" : "+");
+                var t = row.template ?? template;
+                display.Add(new DisplayRow { Kind = Kind.Data, Row = row, Template = t, ParentRow = parent,
+                    Map = t == template ? map : MapFor(t), Depth = depth, ReadOnly = levelReadOnly });
                 if (row.IsExpanded && row.CanHaveChildren)
                     AddLevel(row.ChildRows, row.template.Templates[0], row, depth + 1);
             }
@@ -410,31 +409,41 @@ namespace Telerik.WinControls.UI
                     p.parentRow = parent;
                     pending[template] = p;
                 }
-                var nr = new DisplayRow { Kind = Kind.NewRow, Row = p, Template = template, ParentRow = parent, Map = map };
-                int ni = AddViewRow(nr, depth);
-                var vr = view.Rows[ni];
-                vr.Cells[ExpanderColumn].Value = new string(' ', depth * 2) + "*";
-                vr.DefaultCellStyle.ForeColor = SystemColors.GrayText;
-                for (int i = 1; i < map.Length; i++) if (map[i] != null && view.Columns[i].Visible) vr.Cells[i].Value = p.GetValue(map[i]) ?? (object)DBNull.Value;
+                display.Add(new DisplayRow { Kind = Kind.NewRow, Row = p, Template = template, ParentRow = parent, Map = map, Depth = depth });
             }
         }
 
-        private int AddViewRow(DisplayRow d, int depth)
+        // The view asks for each shown cell's value.
+        private void ViewCellValueNeeded(object sender, DataGridViewCellValueEventArgs e)
         {
-            var vr = new DataGridViewRow();
-            vr.CreateCells(view);
-            if (d.Template != master)
+            var d = DisplayAt(e.RowIndex);
+            if (d == null) return;
+            if (e.ColumnIndex == ExpanderColumn)
             {
-                // child levels use plain text cells whatever the master column's kind
-                for (int i = 1; i < vr.Cells.Count; i++)
-                    if (!(vr.Cells[i] is DataGridViewTextBoxCell)) vr.Cells[i] = new DataGridViewTextBoxCell();
-                vr.DefaultCellStyle.BackColor = depth % 2 == 1 ? Color.FromArgb(238, 243, 250) : Color.FromArgb(245, 245, 235);
+                if (d.Kind == Kind.NewRow) e.Value = new string(' ', d.Depth * 2) + "*";
+                else if (d.Kind == Kind.Data && d.Row.CanHaveChildren) e.Value = new string(' ', d.Depth * 2) + (d.Row.IsExpanded ? "-" : "+");
+                return;
             }
+            var c = ColumnAt(d, e.ColumnIndex);
+            if (c == null) return;
+            if (d.Kind == Kind.Header) { e.Value = c.HeaderText; return; }
+            try { e.Value = d.Row.GetValue(c); }
+            catch (Exception) { e.Value = null; }
+        }
+
+        private Font boldFont;
+
+        private void ViewCellStyle(DataGridViewCellFormattingEventArgs e, DisplayRow d)
+        {
             if (d.Kind == Kind.Header)
-                for (int i = 1; i < vr.Cells.Count; i++)
-                    if (!(vr.Cells[i] is DataGridViewTextBoxCell)) vr.Cells[i] = new DataGridViewTextBoxCell();
-            display.Add(d);
-            return view.Rows.Add(vr);
+            {
+                if (boldFont == null) boldFont = new Font(view.Font, FontStyle.Bold);
+                e.CellStyle.Font = boldFont;
+                e.CellStyle.BackColor = SystemColors.Control;
+            }
+            else if (d.Depth > 0)
+                e.CellStyle.BackColor = d.Depth % 2 == 1 ? Color.FromArgb(238, 243, 250) : Color.FromArgb(245, 245, 235);
+            if (d.Kind == Kind.NewRow) e.CellStyle.ForeColor = SystemColors.GrayText;
         }
 
         private static GridViewDataColumn ColumnAt(DisplayRow d, int viewColumn)
@@ -474,6 +483,7 @@ namespace Telerik.WinControls.UI
         private void ViewCellFormatting(object sender, DataGridViewCellFormattingEventArgs e)
         {
             var d = DisplayAt(e.RowIndex);
+            if (d != null) ViewCellStyle(e, d);
             var c = d == null || d.Kind == Kind.Header ? null : ColumnAt(d, e.ColumnIndex);
             if (c == null || string.IsNullOrEmpty(c.FormatString) || e.Value == null || e.Value is DBNull) return;
             try
@@ -502,7 +512,7 @@ namespace Telerik.WinControls.UI
             if (suppress) return;
             var d = DisplayAt(e.RowIndex);
             var c = d == null ? null : ColumnAt(d, e.ColumnIndex);
-            if (d == null || c == null || d.Kind == Kind.Header) { e.Cancel = true; return; }
+            if (d == null || c == null || d.Kind == Kind.Header || d.ReadOnly || c.ReadOnly) { e.Cancel = true; return; }
         }
 
         private void ViewEditingControlShowing(object sender, DataGridViewEditingControlShowingEventArgs e)
@@ -539,13 +549,14 @@ namespace Telerik.WinControls.UI
             e.Cancel = args.Cancel;
         }
 
-        private void ViewCellValueChanged(object sender, DataGridViewCellEventArgs e)
+        // A value the user entered goes to the row (and its data item), then CellValueChanged is raised.
+        private void ViewCellValuePushed(object sender, DataGridViewCellValueEventArgs e)
         {
             if (suppress) return;
             var d = DisplayAt(e.RowIndex);
             var c = d == null ? null : ColumnAt(d, e.ColumnIndex);
             if (c == null || d.Kind == Kind.Header) return;
-            object v = view.Rows[e.RowIndex].Cells[e.ColumnIndex].Value;
+            object v = e.Value;
             if (v is DBNull) v = null;
             suppress = true;
             try { d.Row.SetValue(c, v); }
