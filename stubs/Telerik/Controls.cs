@@ -66,9 +66,9 @@ namespace Telerik.WinControls.UI
         public string ThemeName { get; set; }
         public bool TextWrap { get; set; }
         public event StateChangedEventHandler ToggleStateChanged;
-        protected override void OnCheckStateChanged(EventArgs e)
+        protected override void OnCheckedChanged(EventArgs e)
         {
-            base.OnCheckStateChanged(e);
+            base.OnCheckedChanged(e);
             if (ToggleStateChanged != null) ToggleStateChanged(this, new StateChangedEventArgs());
         }
         void ISupportInitialize.BeginInit() { }
