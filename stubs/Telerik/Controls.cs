@@ -15,12 +15,43 @@ namespace Telerik.WinControls.UI
         void ISupportInitialize.EndInit() { }
     }
 
+    // Text that starts with <html> is shown with its tags taken out and <br> as a line break.
+    internal static class HtmlLikeText
+    {
+        internal static bool IsHtml(string text)
+        {
+            return text != null && text.TrimStart().StartsWith("<html>", StringComparison.OrdinalIgnoreCase);
+        }
+
+        internal static string ToPlain(string text)
+        {
+            if (!IsHtml(text)) return text;
+            var t = System.Text.RegularExpressions.Regex.Replace(text, @"<br\s*/?>", "\n", System.Text.RegularExpressions.RegexOptions.IgnoreCase);
+            t = System.Text.RegularExpressions.Regex.Replace(t, "<[^>]*>", "");
+            return System.Net.WebUtility.HtmlDecode(t);
+        }
+    }
+
     public class RadLabel : Label, ISupportInitialize
     {
         public RadLabel()
         {
             AutoSize = true;
             RootElement = new RootRadElement(this);
+        }
+
+        public override Size GetPreferredSize(Size proposedSize)
+        {
+            if (!HtmlLikeText.IsHtml(Text)) return base.GetPreferredSize(proposedSize);
+            var size = TextRenderer.MeasureText(HtmlLikeText.ToPlain(Text), Font);
+            return new Size(size.Width + Padding.Horizontal, size.Height + Padding.Vertical);
+        }
+
+        protected override void OnPaint(PaintEventArgs e)
+        {
+            if (!HtmlLikeText.IsHtml(Text)) { base.OnPaint(e); return; }
+            TextRenderer.DrawText(e.Graphics, HtmlLikeText.ToPlain(Text), Font, ClientRectangle, Enabled ? ForeColor : SystemColors.GrayText,
+                TextFormatFlags.Left | TextFormatFlags.Top | TextFormatFlags.WordBreak);
         }
         public RootRadElement RootElement { get; private set; }
         public string ThemeName { get; set; }
@@ -123,7 +154,7 @@ namespace Telerik.WinControls.UI
                 case ContentAlignment.MiddleLeft: case ContentAlignment.MiddleCenter: case ContentAlignment.MiddleRight: flags |= TextFormatFlags.VerticalCenter; break;
                 case ContentAlignment.BottomLeft: case ContentAlignment.BottomCenter: case ContentAlignment.BottomRight: flags |= TextFormatFlags.Bottom; break;
             }
-            TextRenderer.DrawText(e.Graphics, Text, Font, ClientRectangle, ForeColor, flags);
+            TextRenderer.DrawText(e.Graphics, HtmlLikeText.ToPlain(Text), Font, ClientRectangle, ForeColor, flags);
         }
 
         void ISupportInitialize.BeginInit() { }
