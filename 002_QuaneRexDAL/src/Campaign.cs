@@ -1,9 +1,9 @@
 namespace QuaneRex.DAL
 {
     using System;
-    using System.Data.EntityClient;
-    using System.Data.Objects;
-    using System.Data.Objects.DataClasses;
+    using System.Data.Entity.Core.EntityClient;
+    using System.Data.Entity.Core.Objects;
+    using System.Data.Entity.Core.Objects.DataClasses;
 
     /// <summary>
     /// Plain e-mail campaign record with no navigation properties; members are virtual so Entity

@@ -36,6 +36,7 @@ namespace QuaneRex.DAL
         public virtual bool SubjectToAcl { get; set; }
         public virtual bool Published { get; set; }
         public virtual bool Deleted { get; set; }
+        public virtual bool LimitedToStores { get; set; }
         public virtual int DisplayOrder { get; set; }
         public virtual System.DateTime CreatedOnUtc { get; set; }
         public virtual System.DateTime UpdatedOnUtc { get; set; }

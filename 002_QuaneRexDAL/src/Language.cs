@@ -2,9 +2,9 @@ using System.Collections.Generic;
 using System.Collections.Specialized;
 using System.Runtime.Serialization.Json;
 using System.Xml.Serialization;
-using System.Data.EntityClient;
-using System.Data.Objects;
-using System.Data.Objects.DataClasses;
+using System.Data.Entity.Core.EntityClient;
+using System.Data.Entity.Core.Objects;
+using System.Data.Entity.Core.Objects.DataClasses;
 
 namespace QuaneRex.DAL
 {

@@ -69,6 +69,9 @@ namespace QuaneRex.DAL
             }
         }
 
+        public virtual int ProductId { get; set; }
+        public virtual int StoreId { get; set; }
+        public virtual Product Product { get; set; }
         public virtual int Quantity { get; set; }
         public virtual decimal Price { get; set; }
 

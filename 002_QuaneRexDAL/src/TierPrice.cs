@@ -9,12 +9,9 @@ namespace QuaneRex.DAL
 public class TierPrice
 {
     public int Id { get; set; }
-    public int ProductId { get; set; }
-    public int StoreId { get; set; }
     public Nullable<int> CustomerRoleId { get; set; }
     public int Quantity { get; set; }
     public decimal Price { get; set; }
     public virtual CustomerRole CustomerRole { get; set; }
-    public virtual Product Product { get; set; }
 }
 }

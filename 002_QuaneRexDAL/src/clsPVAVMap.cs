@@ -14,6 +14,8 @@ namespace QuaneRex.DAL
         public virtual int ProductVariantId { get; set; }
         public virtual int ProductAttributeId { get; set; }
         public virtual string AttributeName { get; set; }
+        public virtual int ProductAttributeMappingId { get; set; }
+        public virtual int ProductId { get; set; }
 
     }
 }

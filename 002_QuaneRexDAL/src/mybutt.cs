@@ -1,7 +1,7 @@
 /*
  * Adds two extension methods on nopEntities that try to drop the context's cached or tracked
  * state. Both swallow every exception, so a failure leaves the context as it was and the caller is
- * never told.
+ * never told. The others join the DbSet-style calls of the services to the context's ObjectSets.
  */
 using System.Reflection;
 using System.Data.Entity;
@@ -46,6 +46,30 @@ namespace QuaneRex.DAL
             catch
             {
             }
+        }
+
+        // The services call the entity sets in DbSet form (Add, Remove, AsNoTracking); these hand
+        // each call on to the ObjectSet that nopEntities holds.
+
+        public static TEntity Add<TEntity>(this ObjectSet<TEntity> set, TEntity entity) where TEntity : class
+        {
+            set.AddObject(entity);
+            return entity;
+        }
+
+        public static TEntity Remove<TEntity>(this ObjectSet<TEntity> set, TEntity entity) where TEntity : class
+        {
+            set.DeleteObject(entity);
+            return entity;
+        }
+
+        /// <summary>
+        /// A query over the set whose results the context does not track (MergeOption.NoTracking);
+        /// the set itself keeps its own merge option.
+        /// </summary>
+        public static System.Linq.IQueryable<TEntity> AsNoTracking<TEntity>(this ObjectSet<TEntity> set) where TEntity : class
+        {
+            return System.Data.Entity.QueryableExtensions.AsNoTracking(set);
         }
 
 

@@ -315,7 +315,7 @@ namespace QuaneRex.DAL
         {
             // With ClientWins, the stored values are reloaded while the pending changes made in
             // this context are kept.
-            en.Refresh(System.Data.Objects.RefreshMode.ClientWins, en.ProductAttributes);
+            en.Refresh(System.Data.Entity.Core.Objects.RefreshMode.ClientWins, en.ProductAttributes);
 
             var query = (from z in en.ProductAttributes
                          join pvavmap in en.ProductVariant_ProductAttribute_Mapping on z.Id equals pvavmap.ProductAttributeId
@@ -346,7 +346,7 @@ namespace QuaneRex.DAL
                             select z.Id).SingleOrDefault();
            // Values are refreshed so that rows changed outside this shared context show current
            // data.
-           en.Refresh(System.Data.Objects.RefreshMode.ClientWins, en.ProductVariantAttributeValues);
+           en.Refresh(System.Data.Entity.Core.Objects.RefreshMode.ClientWins, en.ProductVariantAttributeValues);
 
             var query = (from z in en.ProductVariantAttributeValues
                          where z.ProductVariantAttributeId == PVAVMapId

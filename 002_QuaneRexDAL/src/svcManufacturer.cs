@@ -1,8 +1,6 @@
 using System;
 using System.Linq;
-using System.Linq.Dynamic;
 using System.Collections.Generic;
-using System.Data.Objects.SqlClient;
 using QuaneRex.DAL.Models;
 using System.Xml.Serialization;
 

@@ -62,6 +62,7 @@ namespace QuaneRex.DAL {
             foreach(SpecificationAttribute sa in q)
                 {
                     clsProdSpec spec = new clsProdSpec();
+                    spec.Id = "0";
                     spec.SpecificationAttributeId = sa.Id.ToString();
                     spec.SpecificationAttributeName = sa.Name;
                     spec.SpecificationAttributeOptionId = "0";
@@ -71,6 +72,38 @@ namespace QuaneRex.DAL {
        return prodSpecList;
     
    }
+
+        /// <summary>
+        /// The product's specifications as grid rows, sorted by attribute name: for each mapped
+        /// option its attribute and option. With includeUnmapped the attributes the product has no
+        /// option of follow as rows like those of GetSpecificationAttributesForGrid, so every
+        /// attribute can be given a value.
+        /// </summary>
+        public List<clsProdSpec> GetProductSpecsByProductId(int pid, bool includeUnmapped)
+        {
+            var mapped = (from m in en.Product_SpecificationAttribute_Mapping
+                          join o in en.SpecificationAttributeOptions on m.SpecificationAttributeOptionId equals o.Id
+                          join a in en.SpecificationAttributes on o.SpecificationAttributeId equals a.Id
+                          where m.ProductId == pid
+                          orderby a.Name
+                          select new { m.Id, AttrId = a.Id, AttrName = a.Name, OptionId = o.Id, OptionName = o.Name }).ToList();
+            List<clsProdSpec> prodSpecList = new List<clsProdSpec>();
+            foreach (var i in mapped)
+            {
+                prodSpecList.Add(new clsProdSpec { Id = i.Id.ToString(), SpecificationAttributeId = i.AttrId.ToString(), SpecificationAttributeName = i.AttrName,
+                                                   SpecificationAttributeOptionId = i.OptionId.ToString(), SpecificationAttributeOptionName = i.OptionName });
+            }
+            if (includeUnmapped)
+            {
+                List<int> mappedAttrIds = mapped.Select(i => i.AttrId).ToList();
+                foreach (clsProdSpec spec in GetSpecificationAttributesForGrid())
+                {
+                    if (!mappedAttrIds.Contains(Convert.ToInt32(spec.SpecificationAttributeId)))
+                        prodSpecList.Add(spec);
+                }
+            }
+            return prodSpecList;
+        }
         
         public int LoadSpecifications(string name,int Displayorder) {
             SpecificationAttribute spec = new SpecificationAttribute();

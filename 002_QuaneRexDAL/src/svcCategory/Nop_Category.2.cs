@@ -3,7 +3,7 @@ namespace QuaneRex.DAL.svcCategory
 	using System;
 	using System.Collections.Generic;
 	using System.Linq;
-	using System.Data.Objects;
+	using System.Data.Entity.Core.Objects;
 
 	/// <summary>
 	/// One context per instance, so entities returned here stay tracked by it and later SaveChanges

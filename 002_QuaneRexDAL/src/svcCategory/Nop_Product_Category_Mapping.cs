@@ -2,9 +2,9 @@ namespace QuaneRex.DAL.svcCategory
 {
     using System.Collections.Generic;
     using System.Linq;
-    using System.Data.Objects;
-    using System.Data.Objects.DataClasses;
-    using System.Data.EntityClient;
+    using System.Data.Entity.Core.Objects;
+    using System.Data.Entity.Core.Objects.DataClasses;
+    using System.Data.Entity.Core.EntityClient;
 
     public class Nop_Product_Category_Mapping
     {

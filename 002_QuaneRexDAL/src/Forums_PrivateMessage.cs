@@ -1,0 +1,11 @@
+/*
+ * Store forum private message row. Only its entity set in nopEntities names it; no code reads a member, so it
+ * carries just the key.
+ */
+namespace QuaneRex.DAL
+{
+    public partial class Forums_PrivateMessage
+    {
+        public virtual int Id { get; set; }
+    }
+}

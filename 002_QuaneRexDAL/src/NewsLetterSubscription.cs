@@ -1,0 +1,11 @@
+/*
+ * Store newsletter subscription row. Only its entity set in nopEntities names it; no code reads a member, so it
+ * carries just the key.
+ */
+namespace QuaneRex.DAL
+{
+    public partial class NewsLetterSubscription
+    {
+        public virtual int Id { get; set; }
+    }
+}

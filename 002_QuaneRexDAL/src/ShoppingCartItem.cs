@@ -1,0 +1,11 @@
+/*
+ * Store shopping cart item row. Only its entity set in nopEntities names it; no code reads a member, so it
+ * carries just the key.
+ */
+namespace QuaneRex.DAL
+{
+    public partial class ShoppingCartItem
+    {
+        public virtual int Id { get; set; }
+    }
+}
