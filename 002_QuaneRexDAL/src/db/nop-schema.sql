@@ -105,7 +105,6 @@ CREATE TABLE IF NOT EXISTS `Manufacturer` (
   `AllowCustomersToSelectPageSize` tinyint(1) NOT NULL DEFAULT 0,
   `PageSizeOptions` longtext NULL,
   `PriceRanges` longtext NULL,
-  `SubjectToAcl` tinyint(1) NOT NULL DEFAULT 0,
   `LimitedToStores` tinyint(1) NOT NULL DEFAULT 0,
   `Published` tinyint(1) NOT NULL DEFAULT 0,
   `Deleted` tinyint(1) NOT NULL DEFAULT 0,
@@ -393,6 +392,7 @@ CREATE TABLE IF NOT EXISTS `TierPrice` (
   `CustomerRoleId` int NULL,
   `Quantity` int NOT NULL DEFAULT 0,
   `Price` decimal(18,4) NOT NULL DEFAULT 0,
+  `ProductVariantId` int NOT NULL DEFAULT 0,
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB;
 CREATE TABLE IF NOT EXISTS `UrlRecord` (
@@ -412,6 +412,7 @@ CREATE TABLE IF NOT EXISTS `Vendor` (
 CREATE TABLE IF NOT EXISTS `Warehouse` (
   `Id` int NOT NULL AUTO_INCREMENT,
   `Name` varchar(400) NULL,
+  `AddressId` int NOT NULL DEFAULT 0,
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB;
 CREATE TABLE IF NOT EXISTS `Discount_AppliedToProducts` (
