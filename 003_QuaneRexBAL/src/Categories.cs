@@ -122,6 +122,7 @@ namespace QuaneRex.BAL
             category.MetaKeywords = MetaKeywords;
             category.MetaTitle = MetaTitle;
             category.Name = Name;
+            category.CategoryTemplateId = TemplateID;
             category.PageSize = PageSize;
             category.ParentCategoryId = ParentCategoryID;
             category.PictureId = PictureID;
