@@ -203,7 +203,7 @@ namespace QuaneRex.DAL
             {
                 if (DateTime.Compare(model.CreatedOnUtc, DateTime.Now.AddYears(-10)) > 0)
                 {
-                    p.CreatedOnUtc = p.CreatedOnUtc;
+                    p.CreatedOnUtc = model.CreatedOnUtc;
                 }
                 else
                 {

@@ -72,13 +72,14 @@ namespace QuaneRex.DAL
 
         public void DeleteAllProductPictures()
         {
-            // Loads every Picture row, whatever product it belongs to.
-            var query = (from o in en.Pictures
+            // Loads every product-picture mapping, whatever product it belongs to; the pictures
+            // themselves stay.
+            var query = (from o in en.Product_Picture_Mapping
                          select o).ToList();
 
             foreach (var item in query)
             {
-                en.Pictures.Remove(item);
+                en.Product_Picture_Mapping.Remove(item);
                 // Saving inside the loop commits each removal separately, so if a later save
                 // fails, the earlier deletions are already stored.
                 en.SaveChanges();

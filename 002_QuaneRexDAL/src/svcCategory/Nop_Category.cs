@@ -238,17 +238,17 @@ namespace QuaneRex.DAL.svcCategory
             }
         }
         /// <summary>
-        /// Removes the one category found under this parent, or nothing when none is found.
+        /// Removes every category found under this parent, or nothing when none is found.
         /// </summary>
         public void DeleteByParentCategoryID(int catid)
         {
-            var cat = en.Categories.Where(o => o.ParentCategoryId == catid).SingleOrDefault();
+            var cats = en.Categories.Where(o => o.ParentCategoryId == catid).ToList();
 
-            if (cat != null)
+            foreach (var cat in cats)
             {
                 en.Categories.Remove(cat);
-                en.SaveChanges();
             }
+            en.SaveChanges();
         }
         /// <summary>
         /// Saves whatever the shared context already tracks, such as an entity fetched by

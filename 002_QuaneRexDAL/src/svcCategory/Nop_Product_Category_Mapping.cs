@@ -69,15 +69,12 @@ namespace QuaneRex.DAL.svcCategory
                      where o.CategoryId == catid
                      select o);
 
-            // Throws unless at most one mapping has this category id. When none exists the method
-            // does nothing.
-            var det = li.SingleOrDefault();
-
-            if (det != null)
+            // Every mapping with this category id goes. When none exists the method does nothing.
+            foreach (var det in li.ToList())
             {
                 en.DeleteObject(det);
-                en.SaveChanges();
             }
+            en.SaveChanges();
         }
 
         /// <summary>
@@ -89,15 +86,12 @@ namespace QuaneRex.DAL.svcCategory
                       where o.ProductId == productid
                       select o);
 
-            // Throws unless at most one mapping has this product id. When none exists the method
-            // does nothing.
-            var det = li.SingleOrDefault();
-
-            if (det != null)
+            // Every mapping with this product id goes. When none exists the method does nothing.
+            foreach (var det in li.ToList())
             {
                 en.DeleteObject(det);
-                en.SaveChanges();
             }
+            en.SaveChanges();
         }
 
         /// <summary>
