@@ -20,13 +20,13 @@ Namespace register.quanerex.com
         ''' operation element exactly, or the request will not be bound to InsertURLs.
         ''' </summary>
         <System.ServiceModel.MessageBodyMemberAttribute([Namespace]:="http://tempuri.org/", Order:=0, Name:="InsertURLs")>  _
-        Public Body As quaneRex.register.quanerex.com.InsertURLsRequestBody
+        Public Body As Global.quaneRex.register.quanerex.com.InsertURLsRequestBody
         
         Public Sub New()
             MyBase.New
         End Sub
         
-        Public Sub New(ByVal Body As quaneRex.register.quanerex.com.InsertURLsRequestBody)
+        Public Sub New(ByVal Body As Global.quaneRex.register.quanerex.com.InsertURLsRequestBody)
             MyBase.New
             Me.Body = Body
         End Sub
@@ -84,13 +84,13 @@ Namespace register.quanerex.com
         ''' Nothing instead of raising an error.
         ''' </summary>
         <System.ServiceModel.MessageBodyMemberAttribute([Namespace]:="http://tempuri.org/", Order:=0, Name:="InsertURLsResponse")>  _
-        Public Body As quaneRex.register.quanerex.com.InsertURLsResponseBody
+        Public Body As Global.quaneRex.register.quanerex.com.InsertURLsResponseBody
         
         Public Sub New()
             MyBase.New
         End Sub
         
-        Public Sub New(ByVal Body As quaneRex.register.quanerex.com.InsertURLsResponseBody)
+        Public Sub New(ByVal Body As Global.quaneRex.register.quanerex.com.InsertURLsResponseBody)
             MyBase.New
             Me.Body = Body
         End Sub
@@ -103,13 +103,13 @@ Namespace register.quanerex.com
     Public Class VerifyURLandOrderRequest
         
         <System.ServiceModel.MessageBodyMemberAttribute([Namespace]:="http://tempuri.org/", Order:=0, Name:="VerifyURLandOrder")>  _
-        Public Body As quaneRex.register.quanerex.com.VerifyURLandOrderRequestBody
+        Public Body As Global.quaneRex.register.quanerex.com.VerifyURLandOrderRequestBody
         
         Public Sub New()
             MyBase.New
         End Sub
         
-        Public Sub New(ByVal Body As quaneRex.register.quanerex.com.VerifyURLandOrderRequestBody)
+        Public Sub New(ByVal Body As Global.quaneRex.register.quanerex.com.VerifyURLandOrderRequestBody)
             MyBase.New
             Me.Body = Body
         End Sub
@@ -149,13 +149,13 @@ Namespace register.quanerex.com
     Public Class VerifyURLandOrderResponse
         
         <System.ServiceModel.MessageBodyMemberAttribute([Namespace]:="http://tempuri.org/", Order:=0, Name:="VerifyURLandOrderResponse")>  _
-        Public Body As quaneRex.register.quanerex.com.VerifyURLandOrderResponseBody
+        Public Body As Global.quaneRex.register.quanerex.com.VerifyURLandOrderResponseBody
         
         Public Sub New()
             MyBase.New
         End Sub
         
-        Public Sub New(ByVal Body As quaneRex.register.quanerex.com.VerifyURLandOrderResponseBody)
+        Public Sub New(ByVal Body As Global.quaneRex.register.quanerex.com.VerifyURLandOrderResponseBody)
             MyBase.New
             Me.Body = Body
         End Sub
@@ -194,13 +194,13 @@ Namespace register.quanerex.com
     Public Class GetProductionURLsByOrderRequest
         
         <System.ServiceModel.MessageBodyMemberAttribute([Namespace]:="http://tempuri.org/", Order:=0, Name:="GetProductionURLsByOrder")>  _
-        Public Body As quaneRex.register.quanerex.com.GetProductionURLsByOrderRequestBody
+        Public Body As Global.quaneRex.register.quanerex.com.GetProductionURLsByOrderRequestBody
         
         Public Sub New()
             MyBase.New
         End Sub
         
-        Public Sub New(ByVal Body As quaneRex.register.quanerex.com.GetProductionURLsByOrderRequestBody)
+        Public Sub New(ByVal Body As Global.quaneRex.register.quanerex.com.GetProductionURLsByOrderRequestBody)
             MyBase.New
             Me.Body = Body
         End Sub
@@ -236,13 +236,13 @@ Namespace register.quanerex.com
     Public Class GetProductionURLsByOrderResponse
         
         <System.ServiceModel.MessageBodyMemberAttribute([Namespace]:="http://tempuri.org/", Order:=0, Name:="GetProductionURLsByOrderResponse")>  _
-        Public Body As quaneRex.register.quanerex.com.GetProductionURLsByOrderResponseBody
+        Public Body As Global.quaneRex.register.quanerex.com.GetProductionURLsByOrderResponseBody
         
         Public Sub New()
             MyBase.New
         End Sub
         
-        Public Sub New(ByVal Body As quaneRex.register.quanerex.com.GetProductionURLsByOrderResponseBody)
+        Public Sub New(ByVal Body As Global.quaneRex.register.quanerex.com.GetProductionURLsByOrderResponseBody)
             MyBase.New
             Me.Body = Body
         End Sub
@@ -255,13 +255,13 @@ Namespace register.quanerex.com
     Public Class GetTestURLsByOrderRequest
         
         <System.ServiceModel.MessageBodyMemberAttribute([Namespace]:="http://tempuri.org/", Order:=0, Name:="GetTestURLsByOrder")>  _
-        Public Body As quaneRex.register.quanerex.com.GetTestURLsByOrderRequestBody
+        Public Body As Global.quaneRex.register.quanerex.com.GetTestURLsByOrderRequestBody
         
         Public Sub New()
             MyBase.New
         End Sub
         
-        Public Sub New(ByVal Body As quaneRex.register.quanerex.com.GetTestURLsByOrderRequestBody)
+        Public Sub New(ByVal Body As Global.quaneRex.register.quanerex.com.GetTestURLsByOrderRequestBody)
             MyBase.New
             Me.Body = Body
         End Sub
@@ -274,13 +274,13 @@ Namespace register.quanerex.com
     Public Class GetTestURLsByOrderResponse
         
         <System.ServiceModel.MessageBodyMemberAttribute([Namespace]:="http://tempuri.org/", Order:=0, Name:="GetTestURLsByOrderResponse")>  _
-        Public Body As quaneRex.register.quanerex.com.GetTestURLsByOrderResponseBody
+        Public Body As Global.quaneRex.register.quanerex.com.GetTestURLsByOrderResponseBody
         
         Public Sub New()
             MyBase.New
         End Sub
         
-        Public Sub New(ByVal Body As quaneRex.register.quanerex.com.GetTestURLsByOrderResponseBody)
+        Public Sub New(ByVal Body As Global.quaneRex.register.quanerex.com.GetTestURLsByOrderResponseBody)
             MyBase.New
             Me.Body = Body
         End Sub
@@ -348,13 +348,13 @@ Namespace register.quanerex.com
         ''' not bound to Body.
         ''' </summary>
         <System.ServiceModel.MessageBodyMemberAttribute([Namespace]:="http://tempuri.org/", Order:=0, Name:="GetNotificationsResponse")>  _
-        Public Body As quaneRex.register.quanerex.com.GetNotificationsResponseBody
+        Public Body As Global.quaneRex.register.quanerex.com.GetNotificationsResponseBody
         
         Public Sub New()
             MyBase.New
         End Sub
         
-        Public Sub New(ByVal Body As quaneRex.register.quanerex.com.GetNotificationsResponseBody)
+        Public Sub New(ByVal Body As Global.quaneRex.register.quanerex.com.GetNotificationsResponseBody)
             MyBase.New
             Me.Body = Body
         End Sub

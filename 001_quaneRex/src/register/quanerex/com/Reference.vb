@@ -16,7 +16,7 @@ Namespace register.quanerex.com
         ''' .NET class name. Renaming either one breaks the call while the code still compiles.
         ''' </summary>
         <System.ServiceModel.MessageBodyMemberAttribute(Name:="HelloWorld", [Namespace]:="http://tempuri.org/", Order:=0)>  _
-        Public Body As quaneRex.register.quanerex.com.HelloWorldRequestBody
+        Public Body As Global.quaneRex.register.quanerex.com.HelloWorldRequestBody
         
         ''' <summary>
         ''' Leaves Body as Nothing, so Body must be assigned before the message is used.
@@ -25,7 +25,7 @@ Namespace register.quanerex.com
             MyBase.New
         End Sub
         
-        Public Sub New(ByVal Body As quaneRex.register.quanerex.com.HelloWorldRequestBody)
+        Public Sub New(ByVal Body As Global.quaneRex.register.quanerex.com.HelloWorldRequestBody)
             MyBase.New
             Me.Body = Body
         End Sub
@@ -56,13 +56,13 @@ Namespace register.quanerex.com
         ''' namespace.
         ''' </summary>
         <System.ServiceModel.MessageBodyMemberAttribute(Name:="VerifyOrderNumber", [Namespace]:="http://tempuri.org/", Order:=0)>  _
-        Public Body As quaneRex.register.quanerex.com.VerifyOrderNumberRequestBody
+        Public Body As Global.quaneRex.register.quanerex.com.VerifyOrderNumberRequestBody
         
         Public Sub New()
             MyBase.New
         End Sub
         
-        Public Sub New(ByVal Body As quaneRex.register.quanerex.com.VerifyOrderNumberRequestBody)
+        Public Sub New(ByVal Body As Global.quaneRex.register.quanerex.com.VerifyOrderNumberRequestBody)
             MyBase.New
             Me.Body = Body
         End Sub
@@ -79,13 +79,13 @@ Namespace register.quanerex.com
         ''' tempuri.org. Any other name or namespace is not matched to this member.
         ''' </summary>
         <System.ServiceModel.MessageBodyMemberAttribute(Name:="VerifyOrderNumberResponse", [Namespace]:="http://tempuri.org/", Order:=0)>  _
-        Public Body As quaneRex.register.quanerex.com.VerifyOrderNumberResponseBody
+        Public Body As Global.quaneRex.register.quanerex.com.VerifyOrderNumberResponseBody
         
         Public Sub New()
             MyBase.New
         End Sub
         
-        Public Sub New(ByVal Body As quaneRex.register.quanerex.com.VerifyOrderNumberResponseBody)
+        Public Sub New(ByVal Body As Global.quaneRex.register.quanerex.com.VerifyOrderNumberResponseBody)
             MyBase.New
             Me.Body = Body
         End Sub
@@ -126,13 +126,13 @@ Namespace register.quanerex.com
     Public Class GetNumberOfLicensesUsingOrderNoandEmailRequest
         
         <System.ServiceModel.MessageBodyMemberAttribute(Name:="GetNumberOfLicensesUsingOrderNoandEmail", [Namespace]:="http://tempuri.org/", Order:=0)>  _
-        Public Body As quaneRex.register.quanerex.com.GetNumberOfLicensesUsingOrderNoandEmailRequestBody
+        Public Body As Global.quaneRex.register.quanerex.com.GetNumberOfLicensesUsingOrderNoandEmailRequestBody
         
         Public Sub New()
             MyBase.New
         End Sub
         
-        Public Sub New(ByVal Body As quaneRex.register.quanerex.com.GetNumberOfLicensesUsingOrderNoandEmailRequestBody)
+        Public Sub New(ByVal Body As Global.quaneRex.register.quanerex.com.GetNumberOfLicensesUsingOrderNoandEmailRequestBody)
             MyBase.New
             Me.Body = Body
         End Sub
@@ -145,13 +145,13 @@ Namespace register.quanerex.com
     Public Class GetNumberOfLicensesUsingOrderNoandEmailResponse
         
         <System.ServiceModel.MessageBodyMemberAttribute(Name:="GetNumberOfLicensesUsingOrderNoandEmailResponse", [Namespace]:="http://tempuri.org/", Order:=0)>  _
-        Public Body As quaneRex.register.quanerex.com.GetNumberOfLicensesUsingOrderNoandEmailResponseBody
+        Public Body As Global.quaneRex.register.quanerex.com.GetNumberOfLicensesUsingOrderNoandEmailResponseBody
         
         Public Sub New()
             MyBase.New
         End Sub
         
-        Public Sub New(ByVal Body As quaneRex.register.quanerex.com.GetNumberOfLicensesUsingOrderNoandEmailResponseBody)
+        Public Sub New(ByVal Body As Global.quaneRex.register.quanerex.com.GetNumberOfLicensesUsingOrderNoandEmailResponseBody)
             MyBase.New
             Me.Body = Body
         End Sub
@@ -188,13 +188,13 @@ Namespace register.quanerex.com
     Public Class GetRegCodeUsingOrderNoandEmailRequest
         
         <System.ServiceModel.MessageBodyMemberAttribute(Name:="GetRegCodeUsingOrderNoandEmail", [Namespace]:="http://tempuri.org/", Order:=0)>  _
-        Public Body As quaneRex.register.quanerex.com.GetRegCodeUsingOrderNoandEmailRequestBody
+        Public Body As Global.quaneRex.register.quanerex.com.GetRegCodeUsingOrderNoandEmailRequestBody
         
         Public Sub New()
             MyBase.New
         End Sub
         
-        Public Sub New(ByVal Body As quaneRex.register.quanerex.com.GetRegCodeUsingOrderNoandEmailRequestBody)
+        Public Sub New(ByVal Body As Global.quaneRex.register.quanerex.com.GetRegCodeUsingOrderNoandEmailRequestBody)
             MyBase.New
             Me.Body = Body
         End Sub
@@ -246,13 +246,13 @@ Namespace register.quanerex.com
         ''' here.
         ''' </summary>
         <System.ServiceModel.MessageBodyMemberAttribute(Name:="GetRegCodeUsingOrderNoandEmailResponse", [Namespace]:="http://tempuri.org/", Order:=0)>  _
-        Public Body As quaneRex.register.quanerex.com.GetRegCodeUsingOrderNoandEmailResponseBody
+        Public Body As Global.quaneRex.register.quanerex.com.GetRegCodeUsingOrderNoandEmailResponseBody
         
         Public Sub New()
             MyBase.New
         End Sub
         
-        Public Sub New(ByVal Body As quaneRex.register.quanerex.com.GetRegCodeUsingOrderNoandEmailResponseBody)
+        Public Sub New(ByVal Body As Global.quaneRex.register.quanerex.com.GetRegCodeUsingOrderNoandEmailResponseBody)
             MyBase.New
             Me.Body = Body
         End Sub
@@ -265,13 +265,13 @@ Namespace register.quanerex.com
     Public Class GetVersionNumberUsingOrderNoandEmailRequest
         
         <System.ServiceModel.MessageBodyMemberAttribute(Name:="GetVersionNumberUsingOrderNoandEmail", [Namespace]:="http://tempuri.org/", Order:=0)>  _
-        Public Body As quaneRex.register.quanerex.com.GetVersionNumberUsingOrderNoandEmailRequestBody
+        Public Body As Global.quaneRex.register.quanerex.com.GetVersionNumberUsingOrderNoandEmailRequestBody
         
         Public Sub New()
             MyBase.New
         End Sub
         
-        Public Sub New(ByVal Body As quaneRex.register.quanerex.com.GetVersionNumberUsingOrderNoandEmailRequestBody)
+        Public Sub New(ByVal Body As Global.quaneRex.register.quanerex.com.GetVersionNumberUsingOrderNoandEmailRequestBody)
             MyBase.New
             Me.Body = Body
         End Sub
@@ -284,13 +284,13 @@ Namespace register.quanerex.com
     Public Class GetVersionNumberUsingOrderNoandEmailResponse
         
         <System.ServiceModel.MessageBodyMemberAttribute(Name:="GetVersionNumberUsingOrderNoandEmailResponse", [Namespace]:="http://tempuri.org/", Order:=0)>  _
-        Public Body As quaneRex.register.quanerex.com.GetVersionNumberUsingOrderNoandEmailResponseBody
+        Public Body As Global.quaneRex.register.quanerex.com.GetVersionNumberUsingOrderNoandEmailResponseBody
         
         Public Sub New()
             MyBase.New
         End Sub
         
-        Public Sub New(ByVal Body As quaneRex.register.quanerex.com.GetVersionNumberUsingOrderNoandEmailResponseBody)
+        Public Sub New(ByVal Body As Global.quaneRex.register.quanerex.com.GetVersionNumberUsingOrderNoandEmailResponseBody)
             MyBase.New
             Me.Body = Body
         End Sub
@@ -326,13 +326,13 @@ Namespace register.quanerex.com
     Public Class GetProductRegNumberRequest
         
         <System.ServiceModel.MessageBodyMemberAttribute(Name:="GetProductRegNumber", [Namespace]:="http://tempuri.org/", Order:=0)>  _
-        Public Body As quaneRex.register.quanerex.com.GetProductRegNumberRequestBody
+        Public Body As Global.quaneRex.register.quanerex.com.GetProductRegNumberRequestBody
         
         Public Sub New()
             MyBase.New
         End Sub
         
-        Public Sub New(ByVal Body As quaneRex.register.quanerex.com.GetProductRegNumberRequestBody)
+        Public Sub New(ByVal Body As Global.quaneRex.register.quanerex.com.GetProductRegNumberRequestBody)
             MyBase.New
             Me.Body = Body
         End Sub
@@ -367,13 +367,13 @@ Namespace register.quanerex.com
     Public Class GetNoOfLicensesRequest
         
         <System.ServiceModel.MessageBodyMemberAttribute(Name:="GetNoOfLicenses", [Namespace]:="http://tempuri.org/", Order:=0)>  _
-        Public Body As quaneRex.register.quanerex.com.GetNoOfLicensesRequestBody
+        Public Body As Global.quaneRex.register.quanerex.com.GetNoOfLicensesRequestBody
         
         Public Sub New()
             MyBase.New
         End Sub
         
-        Public Sub New(ByVal Body As quaneRex.register.quanerex.com.GetNoOfLicensesRequestBody)
+        Public Sub New(ByVal Body As Global.quaneRex.register.quanerex.com.GetNoOfLicensesRequestBody)
             MyBase.New
             Me.Body = Body
         End Sub
@@ -386,13 +386,13 @@ Namespace register.quanerex.com
     Public Class GetNoOfLicensesResponse
         
         <System.ServiceModel.MessageBodyMemberAttribute(Name:="GetNoOfLicensesResponse", [Namespace]:="http://tempuri.org/", Order:=0)>  _
-        Public Body As quaneRex.register.quanerex.com.GetNoOfLicensesResponseBody
+        Public Body As Global.quaneRex.register.quanerex.com.GetNoOfLicensesResponseBody
         
         Public Sub New()
             MyBase.New
         End Sub
         
-        Public Sub New(ByVal Body As quaneRex.register.quanerex.com.GetNoOfLicensesResponseBody)
+        Public Sub New(ByVal Body As Global.quaneRex.register.quanerex.com.GetNoOfLicensesResponseBody)
             MyBase.New
             Me.Body = Body
         End Sub

@@ -1,0 +1,25 @@
+#!/usr/bin/env bash
+# Builds every project and runs all tests under Mono (screens headless under Xvfb) against the local MariaDB store.
+set -euo pipefail
+cd "$(dirname "$0")"
+export MONO_IOMAP=all
+[ -f stubs/database/start-db.sh ] && bash stubs/database/start-db.sh
+dotnet build QuaneRex.slnx -c Release -nologo -v q
+pkill -f LicenceServer.exe || true
+(mono stubs/LicenceServer/bin/Release/net48/LicenceServer.exe 8731 >/dev/null 2>&1 &)
+runner=$(ls "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
+mkdir -p TestResults
+status=0
+for dll in tests/*/bin/Release/net48/*.Tests.dll; do
+  name=$(basename "$dll" .dll)
+  (cd "$(dirname "$dll")" && xvfb-run -a mono "$runner" "$(basename "$dll")" -noshadow -parallel none -xml "$OLDPWD/TestResults/$name.xml") || status=1
+done
+python3 - TestResults/*.xml <<'PY'
+import sys, xml.etree.ElementTree as ET
+p = f = s = 0
+for x in sys.argv[1:]:
+    for a in ET.parse(x).getroot().iter("assembly"):
+        p += int(a.get("passed", 0)); f += int(a.get("failed", 0)) + int(a.get("errors", 0)); s += int(a.get("skipped", 0))
+print(f"{p} passed, {f} failed, {s} skipped")
+PY
+exit $status
