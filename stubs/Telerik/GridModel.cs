@@ -582,7 +582,7 @@ namespace Telerik.WinControls.UI
             return row;
         }
 
-        public void Remove(GridViewRowInfo row)
+        internal void Remove(GridViewRowInfo row)
         {
             if (items.Remove(row)) { Detach(row); Changed(); }
         }
@@ -650,9 +650,6 @@ namespace Telerik.WinControls.UI
         public GridViewCellInfoCollection Cells { get; private set; }
 
         public object DataBoundItem { get; internal set; }
-
-        public object Tag { get; set; }
-
 
         public int Index { get { return owner == null ? -1 : owner.IndexOf(this); } }
 
@@ -811,8 +808,6 @@ namespace Telerik.WinControls.UI
     {
         private readonly GridViewRowInfo row;
         internal GridViewCellInfoCollection(GridViewRowInfo row) { this.row = row; }
-
-        public int Count { get { return row.template == null ? 0 : row.template.Columns.Count; } }
 
         public GridViewCellInfo this[int index]
         {

@@ -104,10 +104,6 @@ namespace Telerik.WinControls.UI
             return list;
         }
 
-        public int Count { get { return List().Count; } }
-
-        public RadPageViewPage this[int index] { get { return List()[index]; } }
-
         // The page with that name; Nothing when there is none.
         public RadPageViewPage this[string name]
         {
