@@ -22,11 +22,11 @@ Public Class frmExportToExcel
     End Sub
 
     Private Sub btnLoad_Click(sender As Object, e As System.EventArgs) Handles btnLoad.Click
-        dg.DataSource = svcExp.GetProductsForExport(True, Convert.ToInt32(txtFrom.Value), Convert.ToInt32(txtTo.Value))
+        dg.DataSource = svcExp.GetProductsForExport(False, Convert.ToInt32(txtFrom.Value), Convert.ToInt32(txtTo.Value))
     End Sub
 
     Private Sub chk_ToggleStateChanged(ByVal sender As System.Object, ByVal args As Telerik.WinControls.UI.StateChangedEventArgs) Handles chk.ToggleStateChanged
-        Dim theCnt As Integer = svcExp.GetTotalRecs(chk.Checked)
+        Dim theCnt As Integer = svcExp.GetTotalRecs(Not chk.Checked)
         Dim tlic As New clsLicMgr
 
         lblTotal.Text = "You have " & theCnt & " product records in the database"
@@ -264,7 +264,7 @@ Public Class frmExportToExcel
             ' The rows are read again from the database using the current spin values, not taken
             ' from dg, so changing the range after Load exports a different set than the grid
             ' shows.
-            Dim tmpList As List(Of DAL.vwExcelExport) = svcExp.GetProductsForExport(True, Convert.ToInt32(txtFrom.Value), Convert.ToInt32(txtTo.Value))
+            Dim tmpList As List(Of DAL.vwExcelExport) = svcExp.GetProductsForExport(False, Convert.ToInt32(txtFrom.Value), Convert.ToInt32(txtTo.Value))
 
             xPort.Export(conv.vwExcelExportToDataTable(tmpList), filename, format, True, True)
 

@@ -365,6 +365,7 @@ Partial Public Class frmImportXLSNew
                         'Insert Product
                         ProductMainLogic(newItemID)
 
+                        newID = ""
                         InsertProductVariant(newItemID, newID)
                     Else
                         'Update Product

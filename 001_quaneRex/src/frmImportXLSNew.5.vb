@@ -266,6 +266,8 @@ Partial Public Class frmImportXLSNew
 
         End If
 
+        ' First remove all existing manufacturer mapping for this product
+        svcProduct.DeleteAllProductManufacturerByProductID(ProductID)
         Do While RowCntr <= tmpmanufacturerArray.Length - 1
             objtvar = tmpmanufacturerArray(RowCntr).trim
             If (objtvar <> "") Then
@@ -274,8 +276,6 @@ Partial Public Class frmImportXLSNew
                     If fndMan.Count > 0 Then
                         Try
 
-                            ' First remove all existing manufacturer mapping for this product
-                            svcProduct.DeleteAllProductManufacturerByProductID(ProductID)
                             Try
                                 Dim productMap As New Product_Manufacturer_Mapping
                                 productMap.ProductId = ProductID

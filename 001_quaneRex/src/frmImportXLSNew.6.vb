@@ -173,16 +173,12 @@ Partial Public Class frmImportXLSNew
     End Sub
 
     ''' <summary>
-    ''' In test mode only the URL record step runs. No product is built or inserted, and
-    ''' retProductID is left untouched.
+    ''' In test mode no product is built or inserted, and retProductID is left untouched.
     ''' </summary>
     Sub InsertProduct(ByRef retProductID As Object)
         Dim reader As QuaneRex.DAL.svcProduct = New QuaneRex.DAL.svcProduct
         Dim myUrlRecord As QuaneRex.BAL.UrlRecord = New QuaneRex.BAL.UrlRecord
         Dim url As String
-        ' The URL record is written before the test-mode check, so it also runs in test mode. It
-        ' uses tmpProductID as it stands before the product insert below.
-        url = myUrlRecord.InsertOrUpdateUrlRecord(tmpProductID, 0, "Product", tmpName)
         If Not chkRunTest.Checked Then
             Dim newProduct As New QuaneRex.DAL.Product
             newProduct.Name = tmpName
@@ -208,6 +204,7 @@ Partial Public Class frmImportXLSNew
                 ' InsertProductVariant then receives that value.
                 tmpProductID = reader.InsertProductQuery(newProduct)
                 retProductID = tmpProductID
+                url = myUrlRecord.InsertOrUpdateUrlRecord(tmpProductID, 0, "Product", tmpName)
             Catch ex As Exception
                 objStreamWriter.WriteLine(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv29", "") & tmpSKU & ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv35", "") & tmpName & ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv21", "") & ex.Message)
                 AddToListview(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv29", "") & tmpSKU & ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv35", "") & tmpName & ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv21", "") & ex.Message)

@@ -20,10 +20,10 @@ Partial Public Class frmImportXLSNew
 
         Dim objProduct1 As New DAL.svcProduct
         Dim svcProduct1 As New DAL.svcProduct
-        'seName
-        Dim SeName As String = svcUrlRec.InsertOrUpdateUrlRecord(tmpProductID, Nothing, "Product", tmpName)
 
         If chkRunTest.Checked = False Then
+            'seName
+            Dim SeName As String = svcUrlRec.InsertOrUpdateUrlRecord(retProductID, Nothing, "Product", tmpName)
 
             Dim arrProducts As New DAL.Product
             arrProducts.Name = tmpName

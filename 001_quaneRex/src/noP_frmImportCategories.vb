@@ -276,11 +276,11 @@ Public Class noP_frmImportCategories
                             Catch ex As Exception
                             End Try
 
-                            ' Walks the earlier level cells, each looked up by its trimmed cell
-                            ' text under the id found for the level before. A level not found
+                            ' Walks the earlier level cells, each looked up by the trimmed name
+                            ' part of its cell under the id found for the level before. A level not found
                             ' leaves the parent id unchanged.
                             For y As Integer = 1 To i - 1
-                                Dim tsql As List(Of QuaneRex.DAL.Category) = svcCat.GetDataByCatNameParentId(Trim(dr.Item(y)), Parentcatid)
+                                Dim tsql As List(Of QuaneRex.DAL.Category) = svcCat.GetDataByCatNameParentId(Trim(Split(dr.Item(y), ";")(0)), Parentcatid)
                                 If tsql.Count > 0 Then
 
                                     ' When several categories match, the last one returned wins.
@@ -294,7 +294,7 @@ Public Class noP_frmImportCategories
                             Next
                             ' A category with this name under the resolved parent is reused and
                             ' never duplicated.
-                            Dim sql As List(Of QuaneRex.DAL.Category) = svcCat.GetDataByCatNameParentId(Trim(dr.Item(i)), Parentcatid)
+                            Dim sql As List(Of QuaneRex.DAL.Category) = svcCat.GetDataByCatNameParentId(Trim(cat), Parentcatid)
 
                             If sql.Count > 0 Then
                                 For Each c As QuaneRex.DAL.Category In sql

@@ -217,7 +217,7 @@ Partial Public Class noP_frmImportLanguages
         End If
     End Sub
 
-    Sub ProcessLang(ByVal dt As Data.DataTable)
+    Sub ProcessLang(ByVal dt As System.Data.DataTable)
         Dim i, errct As Integer
         i = 0
         errct = 0

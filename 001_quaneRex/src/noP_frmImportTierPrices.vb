@@ -319,6 +319,8 @@ Public Class noP_frmImportTierPrices
                             'add tier price
                             Try
                                 svcProduct.AddTierPrice(t)
+                                'update the Has tier prices flag in product variant
+                                svcProduct.UpdateHasTierPrices(True, tbProductVariantId)
                                 AddToListview(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv68", "") & tbProductVariantId & ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv74", "") & tbPrice & ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv70", "") & tbQty)
                             Catch ex As Exception
                                 AddToListview(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv75", "") & tbProductVariantId & ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv76", "") & tbPrice & ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv70", "") & tbQty & ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv72", "") & ex.Message)
@@ -327,8 +329,6 @@ Public Class noP_frmImportTierPrices
                             'simulate import
                             AddToListview(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv68", "") & tbProductVariantId & ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv73", "") & tbPrice & ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv70", "") & tbQty)
                         End If
-                        'update the Has tier prices flag in product variant
-                        svcProduct.UpdateHasTierPrices(True, tbProductVariantId)
                     End If
                 End If
             End If
