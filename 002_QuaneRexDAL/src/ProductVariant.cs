@@ -59,6 +59,8 @@ namespace QuaneRex.DAL
         public virtual decimal MinimumCustomerEnteredPrice { get; set; }
         public virtual decimal MaximumCustomerEnteredPrice { get; set; }
         public virtual bool HasTierPrices { get; set; }
+        public virtual bool HasDiscountsApplied { get; set; }
+        public virtual bool DisableWishlistButton { get; set; }
         public virtual decimal Weight { get; set; }
         public virtual decimal Length { get; set; }
         public virtual decimal Width { get; set; }

@@ -45,14 +45,6 @@ namespace QuaneRex.DAL
             return query.ToList();
         }
 
-        public List<Setting> GetSettingsByName(string n)
-        {
-            // Exact match on Name; the list can hold several settings with the same name.
-            var query = from o in en.Settings
-                        where o.Name == n
-                        select o;
-            return query.ToList();
-        }
 
         public void UpdateSettings(Setting model, int value)
         {

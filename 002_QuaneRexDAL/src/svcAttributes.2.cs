@@ -27,66 +27,6 @@ namespace QuaneRex.DAL
             // The ID is filled in by SaveChanges.
             return pa.Id;
         }
-        public int LoadAttributesToProducts(int displayorder, bool IsRequired, string hdnsku, string hdnattr, string textprompt, int controlType)
-        {
-            // FirstOrDefault gives 0 when the SKU is not found. The mapping is then saved with
-            // variant ID 0 rather than failing here.
-            var tmpSKUId = (from z in en.ProductVariants
-                            where z.Sku == hdnsku
-                            select z.Id).FirstOrDefault();
-
-            // The attribute is found by name. If no attribute has that name, its ID is 0. If
-            // several do, the first one is used.
-            var tmpAttrID = (from z in en.ProductAttributes
-                             where z.Name == hdnattr
-                             select z.Id).FirstOrDefault();
-
-            ProductVariant_ProductAttribute_Mapping tmpModel = new ProductVariant_ProductAttribute_Mapping()
-             {
-                 DisplayOrder = displayorder,
-                 IsRequired = IsRequired,
-                 ProductAttributeId = tmpAttrID,
-                 ProductVariantId = tmpSKUId,
-                 TextPrompt = textprompt,
-                 AttributeControlTypeId = controlType
-             };
-
-            en.ProductVariant_ProductAttribute_Mapping.AddObject(tmpModel);
-            en.SaveChanges();
-
-            return tmpModel.Id;
-        }
-        public int LoadAttributesDetailsToProducts(int displayorder, bool IsPreSelected, string AttrName, string hdnsku, string hdnattr, decimal priceadj, decimal weightadj)
-        {
-            var tmpAttrID = (from z in en.ProductAttributes
-                             where z.Name == hdnattr
-                             select z.Id).FirstOrDefault();
-
-            var tmpSKUId = (from z in en.ProductVariants
-                            where z.Sku == hdnsku
-                            select z.Id).FirstOrDefault();
-
-            ProductVariantAttributeValue tmpModel = new ProductVariantAttributeValue()
-            {
-                DisplayOrder = displayorder,
-                IsPreSelected = IsPreSelected,
-                Name = AttrName,
-                PriceAdjustment = priceadj,
-                WeightAdjustment = weightadj,
-            };
-            // The value's owning mapping is found through the SKU and attribute name. If no
-            // mapping exists, the ID is 0.
-            tmpModel.ProductVariantAttributeId = (from z in en.ProductVariant_ProductAttribute_Mapping
-                                                  where z.ProductVariantId == tmpSKUId
-                                                  && z.ProductAttributeId == tmpAttrID
-                                                  select z.Id).FirstOrDefault();
-
-            en.ProductVariantAttributeValues.AddObject(tmpModel);
-            en.SaveChanges();
-
-            // This returns the mapping's ID, not the ID of the new value row.
-            return tmpModel.ProductVariantAttributeId;
-        }
 
         public void DeleteAllProductAttributes()
         {
@@ -384,52 +324,11 @@ namespace QuaneRex.DAL
             }
         }
 
-        public void UpdateProductVariantAttributeCombinationById(int Id, string attrXML, bool OUtofStockOrders, int StockQty, string ERPItem)
-        {
 
-            // An unknown ID is ignored without an error.
-            var model = (from z in en.ProductVariantAttributeCombinations
-                         where z.Id == Id
-                         select z).SingleOrDefault();
-
-            if (model != null)
-            {
-                model.AttributesXml = attrXML;
-                model.AllowOutOfStockOrders = OUtofStockOrders;
-                model.StockQuantity = StockQty;
-                model.ERPItem = ERPItem;
-
-                en.SaveChanges();
-            }
-        }
-
-        public void InsertToProductVariantAttributeCombination(ProductVariantAttributeCombination p)
-        {
-            en.ProductVariantAttributeCombinations.AddObject(p);
-            en.SaveChanges();
-        }
         
   
 
 
-        /// <summary>
-        /// Finds a product variant attribute combination by attributes stored in XML 
-        /// </summary>
-        /// <param name="productVariant">Product variant</param>
-        /// <param name="attributesXml">Attributes in XML format</param>
-        /// <returns>Found product variant attribute combination</returns>
-        public virtual List<ProductVariantAttributeCombination> FindProductVariantAttributeCombinationExact(ProductVariant productVariant, string attributesXml)
-        {
-            // The match is on the raw XML text after trimming its ends. Element order, inner
-            // whitespace and case must all be identical. For a comparison by content, use
-            // FindProductVariantAttributeCombination.
-            var query = (from z in en.ProductVariantAttributeCombinations
-                         where z.ProductVariantId == productVariant.Id
-                             && z.AttributesXml.Trim() == attributesXml.Trim()
-                         select z).ToList();
-
-            return query;
-        }
 
         /// <summary>
         /// Finds a product variant attribute combination by attributes stored in XML 
@@ -701,83 +600,5 @@ namespace QuaneRex.DAL
             return selectedProductVariantAttributeValues;
         }
 
-        /// <summary>
-        /// Adds an attribute
-        /// </summary>
-        /// <param name="attributes">Attributes</param>
-        /// <param name="pva">Product variant attribute</param>
-        /// <param name="value">Value</param>
-        /// <returns>Attributes</returns>
-        public virtual string AddProductAttribute(string attributes, ProductVariantAttribute pva, string value)
-        {
-            string result = string.Empty;
-            try
-            {
-                var xmlDoc = new XmlDocument();
-                xmlDoc.XmlResolver = null;
-
-                // When the input is empty, a new document is started with an Attributes root.
-                if (string.IsNullOrEmpty(attributes))
-                {
-                    var element1 = xmlDoc.CreateElement("Attributes");
-                    xmlDoc.AppendChild(element1);
-                }
-                else
-                {
-                    xmlDoc.LoadXml(attributes);
-                }
-                // If the loaded XML has no Attributes element, rootElement is null. Adding a new
-                // attribute element then throws, and the method returns an empty string.
-                var rootElement = (XmlElement)xmlDoc.SelectSingleNode(@"//Attributes");
-
-                XmlElement pvaElement = null;
-                //find existing
-                var nodeList1 = xmlDoc.SelectNodes(@"//Attributes/ProductVariantAttribute");
-                foreach (XmlNode node1 in nodeList1)
-                {
-                    if (node1.Attributes != null && node1.Attributes["ID"] != null)
-                    {
-                        string str1 = node1.Attributes["ID"].InnerText.Trim();
-                        int id = 0;
-                        if (int.TryParse(str1, out id))
-                        {
-                            // If an element already exists for this attribute ID, it is reused, so
-                            // the new value becomes one more value under it.
-                            if (id == pva.Id)
-                            {
-                                pvaElement = (XmlElement)node1;
-                                break;
-                            }
-                        }
-                    }
-                }
-
-                //create new one if not found
-                if (pvaElement == null)
-                {
-                    pvaElement = xmlDoc.CreateElement("ProductVariantAttribute");
-                    pvaElement.SetAttribute("ID", pva.Id.ToString());
-                    rootElement.AppendChild(pvaElement);
-                }
-
-                // A new value element is always appended. Calling this twice with the same value
-                // stores it twice.
-                var pvavElement = xmlDoc.CreateElement("ProductVariantAttributeValue");
-
-                pvaElement.AppendChild(pvavElement);
-
-                var valueElement = xmlDoc.CreateElement("Value");
-                valueElement.InnerText = value;
-                pvavElement.AppendChild(valueElement);
-
-                // Any failure along the way leaves the result as an empty string, and the input
-                // XML is lost rather than returned unchanged.
-                result = xmlDoc.OuterXml;
-            }
-            catch (Exception)
-            {
-            }
-            return result;
-        }
     }
 }

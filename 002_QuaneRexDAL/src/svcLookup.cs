@@ -80,6 +80,15 @@ namespace QuaneRex.DAL
             return returndata;
         }
 
+        public List<Setting> GetSettingsByName(string n)
+        {
+            // Exact match on Name; the list can hold several settings with the same name.
+            var query = from o in en.Settings
+                        where o.Name == n
+                        select o;
+            return query.ToList();
+        }
+
         /// <summary>
         /// value is the Id of the row to change, not a setting value. Only Name and Value are
         /// copied from model, so model's own Id and StoreId play no part. SingleOrDefault throws if

@@ -3,7 +3,9 @@
  * substring or on an exact price. Two of the searches are limited to the 100 lowest product ids.
  * When blnGetComplete is true, each search returns the queried entities as they are. Otherwise it
  * fetches only Name, Id, Sku and Price and copies them into new Product objects. A separate method
- * keeps products that have no picture mapping by joining products and mappings in memory.
+ * keeps products that have no picture mapping by joining products and mappings in memory. The
+ * category and manufacturer searches match the name of a category or manufacturer the product is
+ * mapped to.
  */
 using System;
 using System.Collections.Generic;
@@ -192,6 +194,94 @@ namespace QuaneRex.DAL
             }
 
             return results;
+        }
+
+        /// <summary>
+        /// Returns products mapped to a category whose name contains tmpCriteria, ordered by Name
+        /// </summary>
+        public List<Product> GetDataByCategory(bool chkDeleted, string tmpCriteria, bool blnGetComplete)
+        {
+            var ids = from m in en.Product_Category_Mapping
+                      join c in en.Categories on m.CategoryId equals c.Id
+                      where c.Name.Contains(tmpCriteria)
+                      select m.ProductId;
+            return GetDataByProductIds(ids, chkDeleted, blnGetComplete);
+        }
+
+        /// <summary>
+        /// GetDataByCategory among the first 100 products
+        /// </summary>
+        public List<Product> GetDataByCategoryNL(bool chkDeleted, string tmpCriteria, bool blnGetComplete)
+        {
+            var prev100 = (from o in en.Products orderby o.Id select o.Id).Take(100).ToList();
+            var ids = from m in en.Product_Category_Mapping
+                      join c in en.Categories on m.CategoryId equals c.Id
+                      where c.Name.Contains(tmpCriteria) && prev100.Contains(m.ProductId)
+                      select m.ProductId;
+            return GetDataByProductIds(ids, chkDeleted, blnGetComplete);
+        }
+
+        /// <summary>
+        /// Returns products mapped to a manufacturer whose name contains tmpCriteria, ordered by Name
+        /// </summary>
+        public List<Product> GetDataByManufacturer(bool chkDeleted, string tmpCriteria, bool blnGetComplete)
+        {
+            var ids = from m in en.Product_Manufacturer_Mapping
+                      join f in en.Manufacturers on m.ManufacturerId equals f.Id
+                      where f.Name.Contains(tmpCriteria)
+                      select m.ProductId;
+            return GetDataByProductIds(ids, chkDeleted, blnGetComplete);
+        }
+
+        /// <summary>
+        /// GetDataByManufacturer among the first 100 products
+        /// </summary>
+        public List<Product> GetDataByManufacturerNL(bool chkDeleted, string tmpCriteria, bool blnGetComplete)
+        {
+            var prev100 = (from o in en.Products orderby o.Id select o.Id).Take(100).ToList();
+            var ids = from m in en.Product_Manufacturer_Mapping
+                      join f in en.Manufacturers on m.ManufacturerId equals f.Id
+                      where f.Name.Contains(tmpCriteria) && prev100.Contains(m.ProductId)
+                      select m.ProductId;
+            return GetDataByProductIds(ids, chkDeleted, blnGetComplete);
+        }
+
+        // The two-argument searches return the Name, Id, Sku and Price objects.
+        public List<Product> GetDataOrderBySku(bool chkDeleted, string tmpCriteria) { return GetDataOrderBySku(chkDeleted, tmpCriteria, false); }
+        public List<Product> GetDataOrderBySkuNL(bool chkDeleted, string tmpCriteria) { return GetDataOrderBySkuNL(chkDeleted, tmpCriteria, false); }
+        public List<Product> GetDataOrderByPrice(bool chkDeleted, string tmpCriteria) { return GetDataOrderByPrice(chkDeleted, tmpCriteria, false); }
+        public List<Product> GetDataOrderBypriceNL(bool chkDeleted, string tmpCriteria) { return GetDataOrderBypriceNL(chkDeleted, tmpCriteria, false); }
+        public List<Product> GetDataByCategory(bool chkDeleted, string tmpCriteria) { return GetDataByCategory(chkDeleted, tmpCriteria, false); }
+        public List<Product> GetDataByCategoryNL(bool chkDeleted, string tmpCriteria) { return GetDataByCategoryNL(chkDeleted, tmpCriteria, false); }
+        public List<Product> GetDataByManufacturer(bool chkDeleted, string tmpCriteria) { return GetDataByManufacturer(chkDeleted, tmpCriteria, false); }
+        public List<Product> GetDataByManufacturerNL(bool chkDeleted, string tmpCriteria) { return GetDataByManufacturerNL(chkDeleted, tmpCriteria, false); }
+
+        /// <summary>
+        /// Returns the products that have attributes (a product-attribute mapping), ordered by
+        /// Name, as objects holding Name, Id and Sku. A blank tmpCriteria takes every name,
+        /// otherwise the name must contain it.
+        /// </summary>
+        public List<Product> GetProductNameandSkuOnlyWithAttributes(bool chkDeleted, string tmpCriteria)
+        {
+            string text = tmpCriteria == null ? "" : tmpCriteria.Trim();
+            var temporal = (from z in en.Products
+                            where z.Deleted == chkDeleted && z.Name.Contains(text)
+                               && en.Product_ProductAttribute_Mapping.Any(m => m.ProductId == z.Id)
+                            orderby z.Name
+                            select new { z.Name, z.Id, z.Sku }).ToList();
+            return temporal.Select(p => new Product { Name = p.Name, Id = p.Id, Sku = p.Sku }).ToList();
+        }
+
+        private List<Product> GetDataByProductIds(IQueryable<int> ids, bool chkDeleted, bool blnGetComplete)
+        {
+            var products = from z in en.Products
+                           where ids.Contains(z.Id) && z.Deleted == chkDeleted
+                           orderby z.Name
+                           select z;
+            if (blnGetComplete)
+                return products.ToList();
+            var temporal = products.Select(z => new { z.Name, z.Id, z.Sku, z.Price }).Distinct().OrderBy(z => z.Name).ToList();
+            return temporal.Select(p => new Product { Name = p.Name, Id = p.Id, Sku = p.Sku, Price = p.Price }).ToList();
         }
     }
 }

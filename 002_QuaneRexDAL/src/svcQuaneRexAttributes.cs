@@ -83,6 +83,33 @@ namespace QuaneRex.DAL
         }
 
         /// <summary>
+        /// The headers mapped to the product (variant) pvid, each once, in group-name order.
+        /// </summary>
+        public List<QuaneRexAttrHeader> GetAllAttrHeadersByPVId(int pvid)
+        {
+            var headerIds = (from m in en.QuaneRexAttrHeader_ProductVariant_Mapping
+                             where m.fkProductVariantId == pvid
+                             select m.fkQuaneRexAttrHeaderId).Distinct().ToList();
+            return (from z in en.QuaneRexAttrHeaders
+                    where headerIds.Contains(z.Id)
+                    orderby z.GroupName
+                    select z).ToList();
+        }
+
+        /// <summary>
+        /// The headers whose group name contains the text, in group-name order; an empty text
+        /// gives them all.
+        /// </summary>
+        public List<QuaneRexAttrHeader> GetAllAttrHeadersByGroupName(string groupName)
+        {
+            string text = groupName == null ? "" : groupName.Trim();
+            return (from z in en.QuaneRexAttrHeaders
+                    where z.GroupName.Contains(text)
+                    orderby z.GroupName
+                    select z).ToList();
+        }
+
+        /// <summary>
         /// The join matches the mapping's fkProductVariantId against Product.Id, and the header
         /// filter is applied after it; Distinct makes a product linked twice to header 3 come back
         /// once.

@@ -249,6 +249,37 @@ namespace QuaneRex.DAL {
             en.SaveChanges();
             return (sam.Id);
         }
+
+        /// <summary>
+        /// Saving specificaiton attribute to products
+        /// </summary>
+        /// <param name="specDetail">Specification name</param>
+        /// <param name="Displayorder">Specification attribute index</param>
+        /// <param name="hdnSku">hidden specification sku number</param>
+        /// <param name="hdnSpecDetail">hidden attribute sku number</param>
+        /// <param name="hdnSpecName">hidden sku product attribute name</param>
+        /// <param name="AllowFiltering">filter options</param>
+        /// <param name="ShowOnProductPage">show or hide attribute options on product page</param>
+        /// <returns>Returns the id of the new mapping</returns>
+        public int LoadSpecificationProductDetails(string specDetail, int Displayorder, string hdnSku, string hdnSpecDetail, string hdnSpecName, bool AllowFiltering, bool ShowOnProductPage)
+        {
+            var entity = new Product_SpecificationAttribute_Mapping();
+            
+            // The product is found through its variant SKU; an unknown SKU yields product id 0.
+            entity.ProductId = en.ProductVariants.Where(z => z.Sku == hdnSku).Select(z => z.Product.Id).FirstOrDefault();
+            // The group is looked up by name first so the option lookup below can be narrowed to
+            // it; options with the same name in other groups are not picked.
+            var tmpSpecID = en.SpecificationAttributes.Where(z => z.Name == hdnSpecName).Select(z => z.Id).FirstOrDefault();
+            // If either the group or the option is missing this falls back to 0.
+            entity.SpecificationAttributeOptionId = en.SpecificationAttributeOptions.Where(z => z.Name == hdnSpecDetail && z.SpecificationAttributeId == tmpSpecID).Select(z => z.Id).FirstOrDefault();
+            entity.AllowFiltering = AllowFiltering;
+            entity.ShowOnProductPage = ShowOnProductPage;
+            entity.DisplayOrder = Displayorder;
+            en.Product_SpecificationAttribute_Mapping.AddObject(entity);
+            en.SaveChanges();
+            return entity.Id;
+
+        }
         }
 
     }
