@@ -499,9 +499,9 @@ namespace Telerik.WinControls.UI
             if (suppress) return;
             var d = DisplayAt(e.RowIndex);
             if (d == null || d.Kind != Kind.Data) return;
-            if (e.ColumnIndex == ExpanderColumn && d.Row.CanHaveChildren)
+            if (e.ColumnIndex == ExpanderColumn)
             {
-                d.Row.IsExpanded = !d.Row.IsExpanded;
+                if (d.Row.CanHaveChildren) d.Row.IsExpanded = !d.Row.IsExpanded;
                 return;
             }
             if (CellClick != null) CellClick(this, new GridViewCellEventArgs(d.Row, ColumnAt(d, e.ColumnIndex), null));
