@@ -32,6 +32,16 @@ namespace QuaneRexDAL.Tests
         }
 
         [Fact]
+        public void Login_finds_the_sample_administrator_by_email_with_the_administrators_role()
+        {
+            var svc = new svcCust();
+            var admin = svc.GetCustomerByEmail("Admin@Example.com");
+            Assert.NotNull(admin);
+            Assert.Equal(1, svc.GetCustomerRoleByCustomerRoleIdandCustomerId(admin.Id, 1));
+            Assert.Equal(0, svc.GetCustomerRoleByCustomerRoleIdandCustomerId(admin.Id, 3));
+        }
+
+        [Fact]
         public void Store_mapping_is_inserted_once_found_and_deleted()
         {
             int eid = new Random().Next(100000000, 200000000);

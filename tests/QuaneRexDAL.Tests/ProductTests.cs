@@ -58,6 +58,27 @@ namespace QuaneRexDAL.Tests
         }
 
         [Fact]
+        public void Variant_is_inserted_and_found_by_sku_whatever_its_case()
+        {
+            string sku = Store.Mark().ToUpper();
+            var svc = new svcProduct();
+            int pid = svc.InsertProductQuery(Store.NewProduct(sku, "Variant parent"));
+            try
+            {
+                int pvid = svc.InsertVariantQuery(new ProductVariant { ProductId = pid, Name = "Variant", Sku = sku, Price = 3m,
+                    CreatedOnUtc = DateTime.UtcNow, UpdatedOnUtc = DateTime.UtcNow });
+                Assert.Equal(pvid, svc.GetAllVariantsBySKU(sku.ToLower()).Single().Id);
+                Assert.Equal(pvid, new svcProduct().GetAllVariantsByProductID(pid).Single().Id);
+                Assert.False(svc.DetermineIfProductVariantHasDiscountsApplied(pvid));
+            }
+            finally
+            {
+                Store.Remove(en => en.ProductVariants.Where(v => v.ProductId == pid));
+                Store.Remove(en => en.Products.Where(p => p.Id == pid));
+            }
+        }
+
+        [Fact]
         public void Tier_price_is_added_found_by_product_quantity_and_role_and_updated()
         {
             int pid = new Random().Next(100000000, 200000000);

@@ -61,8 +61,8 @@ namespace QuaneRexDAL.Tests
                     en.Product_Manufacturer_Mapping.AddObject(new Product_Manufacturer_Mapping { ProductId = pid, ManufacturerId = 5 });
                     en.SaveChanges();
                 }
-                int total = new svcProduct().CountAllProducts();
-                var row = new vwExcelExport().GetProductsForExport(false, 1, total).Single(r => r.Sku == sku);
+                var export = new vwExcelExport();
+                var row = export.GetProductsForExport(false, 1, export.GetTotalRecs(false)).Single(r => r.Sku == sku);
                 Assert.Contains("7;", row.CategoryList);
                 Assert.Contains("8;", row.CategoryList);
                 Assert.Equal("5;", row.ManufacturerList);

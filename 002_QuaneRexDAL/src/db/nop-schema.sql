@@ -415,6 +415,102 @@ CREATE TABLE IF NOT EXISTS `Warehouse` (
   `AddressId` int NOT NULL DEFAULT 0,
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB;
+CREATE TABLE IF NOT EXISTS `ProductVariant` (
+  `Id` int NOT NULL AUTO_INCREMENT,
+  `ProductId` int NOT NULL DEFAULT 0,
+  `Name` varchar(400) NULL,
+  `Sku` varchar(400) NULL,
+  `Description` longtext NULL,
+  `AdminComment` longtext NULL,
+  `ManufacturerPartNumber` varchar(400) NULL,
+  `Gtin` varchar(400) NULL,
+  `IsGiftCard` tinyint(1) NOT NULL DEFAULT 0,
+  `GiftCardTypeId` int NOT NULL DEFAULT 0,
+  `IsDownload` tinyint(1) NOT NULL DEFAULT 0,
+  `DownloadId` int NOT NULL DEFAULT 0,
+  `UnlimitedDownloads` tinyint(1) NOT NULL DEFAULT 0,
+  `MaxNumberOfDownloads` int NOT NULL DEFAULT 0,
+  `DownloadExpirationDays` int NULL,
+  `DownloadActivationTypeId` int NOT NULL DEFAULT 0,
+  `HasSampleDownload` tinyint(1) NOT NULL DEFAULT 0,
+  `SampleDownloadId` int NOT NULL DEFAULT 0,
+  `HasUserAgreement` tinyint(1) NOT NULL DEFAULT 0,
+  `UserAgreementText` longtext NULL,
+  `IsRecurring` tinyint(1) NOT NULL DEFAULT 0,
+  `RecurringCycleLength` int NOT NULL DEFAULT 0,
+  `RecurringCyclePeriodId` int NOT NULL DEFAULT 0,
+  `RecurringTotalCycles` int NOT NULL DEFAULT 0,
+  `IsShipEnabled` tinyint(1) NOT NULL DEFAULT 0,
+  `IsFreeShipping` tinyint(1) NOT NULL DEFAULT 0,
+  `AdditionalShippingCharge` decimal(18,4) NOT NULL DEFAULT 0,
+  `IsTaxExempt` tinyint(1) NOT NULL DEFAULT 0,
+  `TaxCategoryId` int NOT NULL DEFAULT 0,
+  `ManageInventoryMethodId` int NOT NULL DEFAULT 0,
+  `StockQuantity` int NOT NULL DEFAULT 0,
+  `DisplayStockAvailability` tinyint(1) NOT NULL DEFAULT 0,
+  `DisplayStockQuantity` tinyint(1) NOT NULL DEFAULT 0,
+  `MinStockQuantity` int NOT NULL DEFAULT 0,
+  `LowStockActivityId` int NOT NULL DEFAULT 0,
+  `NotifyAdminForQuantityBelow` int NOT NULL DEFAULT 0,
+  `BackorderModeId` int NOT NULL DEFAULT 0,
+  `OrderMinimumQuantity` int NOT NULL DEFAULT 0,
+  `OrderMaximumQuantity` int NOT NULL DEFAULT 0,
+  `AllowedQuantities` longtext NULL,
+  `DisableBuyButton` tinyint(1) NOT NULL DEFAULT 0,
+  `AvailableForPreOrder` tinyint(1) NOT NULL DEFAULT 0,
+  `CallForPrice` tinyint(1) NOT NULL DEFAULT 0,
+  `Price` decimal(18,4) NOT NULL DEFAULT 0,
+  `OldPrice` decimal(18,4) NOT NULL DEFAULT 0,
+  `ProductCost` decimal(18,4) NOT NULL DEFAULT 0,
+  `CustomerEntersPrice` tinyint(1) NOT NULL DEFAULT 0,
+  `MinimumCustomerEnteredPrice` decimal(18,4) NOT NULL DEFAULT 0,
+  `MaximumCustomerEnteredPrice` decimal(18,4) NOT NULL DEFAULT 0,
+  `HasTierPrices` tinyint(1) NOT NULL DEFAULT 0,
+  `HasDiscountsApplied` tinyint(1) NOT NULL DEFAULT 0,
+  `DisableWishlistButton` tinyint(1) NOT NULL DEFAULT 0,
+  `Weight` decimal(18,4) NOT NULL DEFAULT 0,
+  `Length` decimal(18,4) NOT NULL DEFAULT 0,
+  `Width` decimal(18,4) NOT NULL DEFAULT 0,
+  `Height` decimal(18,4) NOT NULL DEFAULT 0,
+  `PictureId` int NOT NULL DEFAULT 0,
+  `AvailableStartDateTimeUtc` datetime NULL,
+  `AvailableEndDateTimeUtc` datetime NULL,
+  `Published` tinyint(1) NOT NULL DEFAULT 0,
+  `Deleted` tinyint(1) NOT NULL DEFAULT 0,
+  `DisplayOrder` int NOT NULL DEFAULT 0,
+  `CreatedOnUtc` datetime NOT NULL,
+  `UpdatedOnUtc` datetime NOT NULL,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB;
+CREATE TABLE IF NOT EXISTS `ProductVariant_ProductAttribute_Mapping` (
+  `Id` int NOT NULL AUTO_INCREMENT,
+  `ProductVariantId` int NOT NULL DEFAULT 0,
+  `ProductAttributeId` int NOT NULL DEFAULT 0,
+  `TextPrompt` longtext NULL,
+  `IsRequired` tinyint(1) NOT NULL DEFAULT 0,
+  `AttributeControlTypeId` int NOT NULL DEFAULT 0,
+  `DisplayOrder` int NOT NULL DEFAULT 0,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB;
+CREATE TABLE IF NOT EXISTS `ProductVariantAttributeValue` (
+  `Id` int NOT NULL AUTO_INCREMENT,
+  `ProductVariantAttributeId` int NOT NULL DEFAULT 0,
+  `Name` varchar(400) NULL,
+  `PriceAdjustment` decimal(18,4) NOT NULL DEFAULT 0,
+  `WeightAdjustment` decimal(18,4) NOT NULL DEFAULT 0,
+  `IsPreSelected` tinyint(1) NOT NULL DEFAULT 0,
+  `DisplayOrder` int NOT NULL DEFAULT 0,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB;
+CREATE TABLE IF NOT EXISTS `ProductVariantAttributeCombination` (
+  `Id` int NOT NULL AUTO_INCREMENT,
+  `ProductVariantId` int NOT NULL DEFAULT 0,
+  `AttributesXml` longtext NULL,
+  `StockQuantity` int NOT NULL DEFAULT 0,
+  `AllowOutOfStockOrders` tinyint(1) NOT NULL DEFAULT 0,
+  `ERPItem` varchar(400) NULL,
+  PRIMARY KEY (`Id`)
+) ENGINE=InnoDB;
 CREATE TABLE IF NOT EXISTS `Discount_AppliedToProducts` (
   `Product_Id` int NOT NULL,
   `Discount_Id` int NOT NULL,
@@ -424,6 +520,11 @@ CREATE TABLE IF NOT EXISTS `Discount_AppliedToCategories` (
   `Category_Id` int NOT NULL,
   `Discount_Id` int NOT NULL,
   PRIMARY KEY (`Category_Id`, `Discount_Id`)
+) ENGINE=InnoDB;
+CREATE TABLE IF NOT EXISTS `Discount_AppliedToProductVariants` (
+  `ProductVariant_Id` int NOT NULL,
+  `Discount_Id` int NOT NULL,
+  PRIMARY KEY (`ProductVariant_Id`, `Discount_Id`)
 ) ENGINE=InnoDB;
 CREATE TABLE IF NOT EXISTS `Customer_CustomerRole_Mapping` (
   `Customer_Id` int NOT NULL,
