@@ -1021,7 +1021,8 @@ namespace QuaneRex.DAL
         /// Every combination of the values of the named attributes of the variants with this SKU,
         /// one row per combination: slot N holds attribute N (its mapping id, attribute id and
         /// name) and the value chosen for it. A named attribute the variant lacks, or one without
-        /// values, leaves its slot empty (AttrId 0). At most eight attributes fill slots.
+        /// values, leaves its slot empty (AttrId 0); a variant with none of them gives no row. At
+        /// most eight attributes fill slots.
         /// </summary>
         public List<clsAttrCombination> Get_AttrCombinations(string sku, params string[] attrNames)
         {
@@ -1041,7 +1042,8 @@ namespace QuaneRex.DAL
                         : en.ProductVariantAttributeValues.Where(z => z.ProductVariantAttributeId == map.Id).OrderBy(z => z.DisplayOrder).ThenBy(z => z.Id).ToList();
                     slots.Add(Tuple.Create(values.Count == 0 ? null : map, values));
                 }
-                AddAttrCombinations(result, sku, pvid, slots, new ProductVariantAttributeValue[slots.Count], 0);
+                if (slots.Any(z => z.Item1 != null))
+                    AddAttrCombinations(result, sku, pvid, slots, new ProductVariantAttributeValue[slots.Count], 0);
             }
             return result;
         }

@@ -1,10 +1,11 @@
 /*
  * Builds one page of flat product export rows in two passes. A single query over en.Products picks
  * products by their Deleted flag, sorts them by Id and cuts out the requested page. For each
- * product it pulls its URL slug and its distinct category, store and manufacturer ids, and it sets
+ * product it pulls its URL slug and its category, store and manufacturer ids, and it sets
  * the Process… and image columns to fixed values. Then a loop turns each projected product into a
- * vwExcelExport row: it joins the id collections into text, runs one more query per grouped child
- * to fetch the parent's SKU, and passes the boolean flags through ConvertBoolToString.
+ * vwExcelExport row: it joins the distinct ids of each collection into text, runs one more query
+ * per grouped child to fetch the parent's SKU, and passes the boolean flags through
+ * ConvertBoolToString.
  */
 using System.Collections.Generic;
 using System.Linq;
@@ -44,16 +45,16 @@ namespace QuaneRex.DAL
                          Published = p.Published, Sku = p.Sku, VariantName = p.Name, ProcessCategories = "'True",
                          Categories = (from c in en.Product_Category_Mapping
                                        where c.ProductId == p.Id
-                                       select c.CategoryId).Distinct(), 
+                                       select c.CategoryId), 
                         Stores = (from s in en.StoreMappings
                                        where (s.EntityId  == p.Id && s.EntityName == "Product")
-                                       select s.StoreId).Distinct(),
+                                       select s.StoreId),
                          ProcessImages = "'False", OverWriteImages = "'True",  ImageName ="",
 
                          ProcessManufacturers = "'False", 
                          Manufacturers = (from m in en.Product_Manufacturer_Mapping
                                           where m.ProductId == p.Id
-                                          select m.ManufacturerId).Distinct(),
+                                          select m.ManufacturerId),
 
                          ProcessVariantImage = "'False", VariantImageName="",
                          ManufacturerPartNumber = p.ManufacturerPartNumber, IsGiftCard = p.IsGiftCard,
@@ -93,7 +94,7 @@ namespace QuaneRex.DAL
                 string CategoryList = "";
                 // Distinct removes ids that repeat in the mapping table. No ordering is applied,
                 // so the order of ids inside the string is not guaranteed.
-                List<int> clist = item.Categories.ToList();
+                List<int> clist = Enumerable.Distinct(item.Categories).ToList();
                 // Repeated string concatenation is fine here because each product has only a few
                 // mappings.
                 foreach (int s in clist) 
@@ -104,9 +105,9 @@ namespace QuaneRex.DAL
                 // The store ids are built the same way as the categories. Only StoreMappings rows
                 // whose EntityName is "Product" count.
                 string StoreList = "";
-                // The store ids were made distinct in the query, so a store mapped twice appears
-                // only once.
-                List<int> slist = item.Stores.ToList();
+                // The store ids are made distinct here, so a store mapped twice appears only
+                // once.
+                List<int> slist = Enumerable.Distinct(item.Stores).ToList();
                 // Empty store mappings leave StoreList as "". LimitedToStores is exported
                 // separately.
                 foreach (int s in slist)
@@ -117,8 +118,8 @@ namespace QuaneRex.DAL
                 // Manufacturer ids are collected and formatted in the same way as the categories,
                 // even though ProcessManufacturers is fixed to "'False".
                 string ManufacturerList = "";
-                // The manufacturer ids were also made distinct in the query.
-                List<int> mlist = item.Manufacturers.ToList();
+                // The manufacturer ids are also made distinct here.
+                List<int> mlist = Enumerable.Distinct(item.Manufacturers).ToList();
                 // A product with no manufacturer mappings ends up with an empty ManufacturerList.
                 foreach (int s in mlist)
                 {
