@@ -472,10 +472,12 @@ namespace Telerik.WinControls.UI
         private void ViewSelectionChanged(object sender, EventArgs e)
         {
             if (suppress) return;
-            for (int i = 0; i < display.Count; i++)
+            foreach (var d in display)
+                if (d.Kind == Kind.Data) d.Row.SetSelectedSilently(false);
+            foreach (DataGridViewRow vr in view.SelectedRows)
             {
-                var d = display[i];
-                if (d.Kind == Kind.Data) d.Row.SetSelectedSilently(view.Rows[i].Selected);
+                var d = DisplayAt(vr.Index);
+                if (d != null && d.Kind == Kind.Data) d.Row.SetSelectedSilently(true);
             }
             if (SelectionChanged != null) SelectionChanged(this, EventArgs.Empty);
         }
