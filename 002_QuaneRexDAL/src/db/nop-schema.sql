@@ -74,6 +74,7 @@ CREATE TABLE IF NOT EXISTS `Download` (
   `ContentType` varchar(400) NULL,
   `Filename` varchar(400) NULL,
   `Extension` varchar(400) NULL,
+  `IsNew` tinyint(1) NOT NULL DEFAULT 0,
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB;
 CREATE TABLE IF NOT EXISTS `Language` (
@@ -132,6 +133,7 @@ CREATE TABLE IF NOT EXISTS `Picture` (
   `SeoFilename` varchar(400) NULL,
   `AltAttribute` varchar(400) NULL,
   `TitleAttribute` varchar(400) NULL,
+  `IsNew` tinyint(1) NOT NULL DEFAULT 0,
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB;
 CREATE TABLE IF NOT EXISTS `Product` (
