@@ -292,11 +292,6 @@ namespace Telerik.WinControls.UI
 
         internal GridViewTemplate Parent { get; set; }
 
-        internal int Level
-        {
-            get { int l = 1; for (var t = Parent; t != null; t = t.Parent) l++; return l; }
-        }
-
         public GridViewColumnCollection Columns { get; private set; }
         public GridViewRowCollection Rows { get; private set; }
         public GridViewTemplateCollection Templates { get; private set; }

@@ -25,7 +25,7 @@ namespace Telerik.WinControls.UI
         private readonly DataGridView view;
         private readonly MasterGridViewTemplate master;
         private readonly List<DisplayRow> display = new List<DisplayRow>();
-        private readonly Dictionary<GridViewTemplate, GridViewRowInfo> pending = new Dictionary<GridViewTemplate, GridViewRowInfo>();
+        private readonly Dictionary<Tuple<GridViewTemplate, GridViewRowInfo>, GridViewRowInfo> pending = new Dictionary<Tuple<GridViewTemplate, GridViewRowInfo>, GridViewRowInfo>();
         private GridViewRowInfo currentRow;
         private bool suppress;
         private bool rebuildPosted;
@@ -289,6 +289,8 @@ namespace Telerik.WinControls.UI
                 int curCol = view.CurrentCell == null ? -1 : view.CurrentCell.ColumnIndex;
 
                 var keepNew = lastShown != null && lastShown.Kind == Kind.NewRow ? lastShown.Row : null;
+                foreach (var key in new List<Tuple<GridViewTemplate, GridViewRowInfo>>(pending.Keys))
+                    if (key.Item2 != null && key.Item2.owner == null) pending.Remove(key);   // parent row gone
                 view.RowCount = 0;
                 view.Rows.Clear();
                 view.Columns.Clear();
@@ -402,12 +404,14 @@ namespace Telerik.WinControls.UI
             }
             if (template.AllowAddNewRow && !levelReadOnly)
             {
+                // one line for a new row per level, under each parent
                 GridViewRowInfo p;
-                if (!pending.TryGetValue(template, out p) || p.parentRow != parent)
+                var key = Tuple.Create(template, parent);
+                if (!pending.TryGetValue(key, out p))
                 {
                     p = template.Rows.NewRow();
                     p.parentRow = parent;
-                    pending[template] = p;
+                    pending[key] = p;
                 }
                 display.Add(new DisplayRow { Kind = Kind.NewRow, Row = p, Template = template, ParentRow = parent, Map = map, Depth = depth });
             }
@@ -588,9 +592,11 @@ namespace Telerik.WinControls.UI
         // Leaving the new-row line (or Enter on it) with values typed in adds the row, unless UserAddingRow cancels it.
         private void CommitNewRow(DisplayRow d)
         {
-            if (!d.Row.HasValues || !pending.ContainsValue(d.Row)) return;
+            var key = Tuple.Create(d.Template, d.ParentRow);
+            GridViewRowInfo p;
+            if (!d.Row.HasValues || !pending.TryGetValue(key, out p) || p != d.Row) return;
             var row = d.Row;
-            pending.Remove(d.Template);
+            pending.Remove(key);
             var args = new GridViewRowCancelEventArgs(row);
             if (UserAddingRow != null) UserAddingRow(this, args);
             if (args.Cancel) { InvalidateView(); return; }
