@@ -100,7 +100,7 @@ namespace Telerik.WinControls.UI
             return c;
         }
 
-        private void Changed()
+        internal void Changed()
         {
             if (OwnerTemplate != null) OwnerTemplate.OnChanged();
         }
@@ -131,10 +131,25 @@ namespace Telerik.WinControls.UI
         public GridViewComboBoxColumn(string fieldName) : base(fieldName) { }
         public GridViewComboBoxColumn(string uniqueName, string fieldName) : base(uniqueName, fieldName) { }
 
-        public object DataSource { get; set; }
+        private object dataSource;
+        private string displayMember, valueMember;
+
+        public object DataSource
+        {
+            get { return dataSource; }
+            set { dataSource = value; Changed(); }
+        }
+        public string DisplayMember
+        {
+            get { return displayMember; }
+            set { displayMember = value; Changed(); }
+        }
+        public string ValueMember
+        {
+            get { return valueMember; }
+            set { valueMember = value; Changed(); }
+        }
         public AutoCompleteMode AutoCompleteMode { get; set; }
-        public string DisplayMember { get; set; }
-        public string ValueMember { get; set; }
 
         internal override DataGridViewColumn CreateViewColumn()
         {
