@@ -79,10 +79,12 @@ namespace QuaneRexDAL.Tests
         }
 
         [Fact]
-        public void Tier_price_is_added_found_by_product_quantity_and_role_and_updated()
+        public void Tier_price_is_added_found_by_product_quantity_and_role_updated_and_listed()
         {
-            int pid = new Random().Next(100000000, 200000000);
+            string mark = Store.Mark();
             var svc = new svcProduct();
+            int pid = svc.InsertProductQuery(Store.NewProduct(mark + "-1", mark));
+            int bare = svc.InsertProductQuery(Store.NewProduct(mark + "-2", mark + " without tiers"));
             try
             {
                 svc.AddTierPrice(new TierPrice { ProductId = pid, Quantity = 10, Price = 5m, CustomerRoleId = 1 });
@@ -90,10 +92,18 @@ namespace QuaneRexDAL.Tests
                 Assert.Empty(svc.GetTierPricesByProductIdAndQuantity(pid, 10, 2));
                 svc.UpdateTierPrice(tp.Id, 4.5m);
                 Assert.Equal(4.5m, new svcProduct().GetTierPriceById(tp.Id).Single().Price);
+
+                // The tier-price sheet: left joins of products, tier prices and customer roles.
+                var sheet = new svcProduct().GetTierPricesWithProductAndProductVariant();
+                var row = sheet.Single(r => r.ProductId == pid);
+                Assert.Equal(10, row.Quantity);
+                Assert.Equal("Administrators", row.CustomerRoleName);
+                Assert.Equal(0, sheet.Single(r => r.ProductId == bare).Quantity);
             }
             finally
             {
                 Store.Remove(en => en.TierPrices.Where(t => t.ProductId == pid));
+                Store.Remove(en => en.Products.Where(p => p.Id == pid || p.Id == bare));
             }
         }
 
