@@ -128,6 +128,53 @@ Public Class clsProduct
         Return listProducts
     End Function
 
+    Public Function GetProductSelectedEF(ByVal tmpSelectedCriteria As String, ByVal tmpCriteria As String, ByVal chkDeletedOnly As Boolean) As List(Of DAL.Product)
+        Dim FullVersion As Boolean = False
+        FullVersion = frmMDI.isLicensed
+
+
+        Dim svcProduct As DAL.svcProduct
+        Dim lstProducts As List(Of DAL.Product) = Nothing
+        svcProduct = New DAL.svcProduct
+
+        ' The choice is matched against the menu text for the current language, so it must come
+        ' from the same language. If nothing matches, the result is Nothing.
+        If tmpSelectedCriteria = ClsLanguages.GetControlText(frmMDI.LanguageCode, "Constant", "dropdownlist", "cmbsearchby1", "") Then  'Product Name
+            ' Unlicensed copies use the NL queries, which give limited results.
+            If FullVersion Then
+                lstProducts = svcProduct.GetDataOrderByProductNameContains(chkDeletedOnly, tmpCriteria)
+            Else
+                lstProducts = svcProduct.GetDataOrderByProductNameNLContains(chkDeletedOnly, tmpCriteria)
+            End If
+        ElseIf tmpSelectedCriteria = ClsLanguages.GetControlText(frmMDI.LanguageCode, "Constant", "dropdownlist", "cmbsearchby2", "") Then  'SKU#
+            If FullVersion Then
+                lstProducts = svcProduct.GetDataOrderBySku(chkDeletedOnly, tmpCriteria)
+            Else
+                lstProducts = svcProduct.GetDataOrderBySkuNL(chkDeletedOnly, tmpCriteria)
+            End If
+        ElseIf tmpSelectedCriteria = ClsLanguages.GetControlText(frmMDI.LanguageCode, "Constant", "dropdownlist", "cmbsearchby3", "") Then  'Price
+            If FullVersion Then
+                lstProducts = svcProduct.GetDataOrderByPrice(chkDeletedOnly, tmpCriteria)
+            Else
+                lstProducts = svcProduct.GetDataOrderBypriceNL(chkDeletedOnly, tmpCriteria)
+            End If
+        ElseIf tmpSelectedCriteria = ClsLanguages.GetControlText(frmMDI.LanguageCode, "Constant", "dropdownlist", "cmbsearchby4", "") Then  'Caegory
+            If FullVersion Then
+                lstProducts = svcProduct.GetDataByCategory(chkDeletedOnly, tmpCriteria)
+            Else
+                lstProducts = svcProduct.GetDataByCategoryNL(chkDeletedOnly, tmpCriteria)
+            End If
+        ElseIf tmpSelectedCriteria = ClsLanguages.GetControlText(frmMDI.LanguageCode, "Constant", "dropdownlist", "cmbsearchby5", "") Then  'Manufacturer
+            If FullVersion Then
+                lstProducts = svcProduct.GetDataByManufacturer(False, tmpCriteria)
+            Else
+                lstProducts = svcProduct.GetDataByManufacturerNL(False, tmpCriteria)
+            End If
+        End If
+
+        GetProductSelectedEF = lstProducts
+    End Function
+
     Public Property ImportNoLic()
         Get
             Return intImportNoLicense

@@ -33,7 +33,7 @@ Public Class frmCategoryStoreMapping
     ''' closed form.
     ''' </summary>
     Private Sub noP_MaintProductStoreMapping_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
-        Forms.Remove(Me)
+        FormsCollection.Forms.Remove(Me)
     End Sub
 
     ''' <summary>
@@ -48,7 +48,7 @@ Public Class frmCategoryStoreMapping
         frmLoading.lblStatus.Refresh()
 
 
-        Forms.Add(Me) 'adds this form to the collection of open forms
+        FormsCollection.Forms.Add(Me) 'adds this form to the collection of open forms
 
         SetTreeview()
         SetCatTreeview()
