@@ -355,7 +355,11 @@ namespace Telerik.WinControls.UI
                         int col = FirstVisibleColumn();
                         if (col >= 0) view.CurrentCell = view[col, i];
                     }
-                if (firstShown >= 0 && firstShown < view.RowCount) view.FirstDisplayedScrollingRowIndex = firstShown;
+                if (firstShown >= 0 && firstShown < view.RowCount)
+                {
+                    try { view.FirstDisplayedScrollingRowIndex = firstShown; }
+                    catch (InvalidOperationException) { }   // nothing can scroll, e.g. no visible column
+                }
                 lastShown = view.CurrentCell == null ? null : DisplayAt(view.CurrentCell.RowIndex);
             }
             finally { suppress = false; }
