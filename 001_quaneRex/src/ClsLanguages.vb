@@ -24,7 +24,7 @@ Public Class ClsLanguages
     ''' A non-numeric langno returns ctext without opening the file. When langno is numeric but no
     ''' row matches, the "Language Error" text is returned and ends up shown on the control.
     ''' </summary>
-    Function GetControlText(ByVal langno As String, ByVal formName As String, ByVal contType As String, ByVal cName As String, ByVal ctext As String) As String
+    Function GetControlText(ByVal langno As String, ByVal formName As String, ByVal contType As String, ByVal cName As String, Optional ByVal ctext As String = "") As String
         Dim cn As New SqlCeConnection(connectString)
         Dim ct As String = ""
         If IsNumeric(langno) Then

@@ -24,11 +24,11 @@ Public Class clsCommon
 
         End Try
     End Function
-    Public Sub DetermineIfNoTables()
+    Public Sub DetermineIfNoTables(Optional ByVal blnForce As Boolean = False)
         Dim svcAttributes As New svcQuaneRexAttributes
         Dim NoTables As Integer = svcAttributes.TestIfNoTables
-        ' The script runs only when TestIfNoTables reports 0.
-        If NoTables = 0 Then
+        ' The script runs only when TestIfNoTables reports 0, or when the caller forces it.
+        If NoTables = 0 Or blnForce Then
             Dim fName As String = Application.StartupPath & "\QuaneRexAttributeTables.txt"
             Try
                 If IO.File.Exists(fName) Then
@@ -39,7 +39,7 @@ Public Class clsCommon
                         wLine = wLine & strLog(cnt) & vbCrLf
                     Next
                     Dim connstring As String = ""
-                    Dim conn As New OleDb.OleDbConnection
+                    Dim conn As New Common.DbConnectionStringBuilder
                     Dim wauth As String = My.Settings.WinAuth.Trim
                     Dim authtype As String = My.Settings.AuthType.Trim
                     Dim config As System.Configuration.Configuration = System.Configuration.ConfigurationManager.OpenExeConfiguration(System.Configuration.ConfigurationUserLevel.None)
@@ -75,8 +75,8 @@ Public Class clsCommon
                     Else
                         connstring = "Data Source=" & sservername & ";" & "Initial Catalog=" & sdatabase & ";" & "User Id=" & susername & ";" & "Password=" & spassword & ";"
                     End If
-                    Dim sqlcon As New SqlClient.SqlConnection
-                    Dim sqlcmd As New SqlClient.SqlCommand
+                    Dim sqlcon As New MySql.Data.MySqlClient.MySqlConnection
+                    Dim sqlcmd As New MySql.Data.MySqlClient.MySqlCommand
                     sqlcon.ConnectionString = connstring
                     sqlcon.Open()
                     sqlcmd.Connection = sqlcon
@@ -87,6 +87,45 @@ Public Class clsCommon
             End Try
         End If
     End Sub
+    ''' <summary>
+    ''' The bulk-edit layouts live in table QuaneRexBulkEdit, created by the same script as the
+    ''' attribute tables; it runs when the table cannot be read.
+    ''' </summary>
+    Public Sub DetermineIfNoBulkEditTables()
+        Try
+            Dim svcBE As New svcBulkEdit
+            svcBE.GetBulkEditLayoutsByScreenName("")
+        Catch ex As Exception
+            DetermineIfNoTables(True)
+        End Try
+    End Sub
+    ''' <summary>
+    ''' Saves one grid column of a bulk-edit layout: a new row for a new column name, else the
+    ''' existing row gets the new visibility and position.
+    ''' </summary>
+    Public Sub InsertUpdateColumnToBulkEditTable(ByVal ScreenName As String, ByVal LayoutName As String, ByVal CoName As String, ByVal CoIsVisible As Boolean, ByVal CoPosition As Integer)
+        Dim en As New nopEntities
+        Dim be As QuaneRexBulkEdit = en.QuaneRexBulkEdits.Where(Function(z) z.ScreenName = ScreenName And z.LayoutName = LayoutName And z.CoName = CoName).FirstOrDefault
+        If be Is Nothing Then
+            be = New QuaneRexBulkEdit With {.ScreenName = ScreenName, .LayoutName = LayoutName, .CoName = CoName}
+            en.QuaneRexBulkEdits.AddObject(be)
+        End If
+        be.CoIsVisible = CoIsVisible
+        be.CoPosition = CoPosition
+        en.SaveChanges()
+    End Sub
+    ''' <summary>
+    ''' The picture's MIME type from its file name's extension; jpeg when the extension is unknown.
+    ''' </summary>
+    Public Function DetermineImageMimeType(ByVal filePath As String) As String
+        Select Case IO.Path.GetExtension(filePath).ToLower
+            Case ".png" : Return "image/png"
+            Case ".gif" : Return "image/gif"
+            Case ".bmp" : Return "image/bmp"
+            Case ".tif", ".tiff" : Return "image/tiff"
+            Case Else : Return "image/jpeg"
+        End Select
+    End Function
     ''' <summary>
     ''' Nothing or DBNull becomes the empty string. Any other value is returned as it is, not
     ''' converted to text.

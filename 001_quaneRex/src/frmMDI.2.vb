@@ -437,7 +437,7 @@ Partial Public Class frmMDI
             End If
         Catch ex As Exception
         End Try
-        LicenseVer(licensever)
+        Me.LicenseVer(licensever)
         Me.Text = Me.Text + "  " + licensever
     End Sub
 End Class

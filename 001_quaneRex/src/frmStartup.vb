@@ -46,7 +46,7 @@ Public Class frmStartup
             FormsCollection.Forms.Add(Me)
 
             ' this is the connection string used to configure themost recent database
-            Dim myConnection As New System.Data.OleDb.OleDbConnection
+            Dim myConnection As New System.Data.Common.DbConnectionStringBuilder
             frmSplash.lblSplash.Text = "Checking Database Connection"
             frmSplash.lblSplash.Refresh()
             DoDelay(1000)
@@ -113,9 +113,9 @@ Public Class frmStartup
             ' The Entity Framework string is rebuilt from the parsed parts, with user id and
             ' password for SQL authentication, otherwise with integrated security.
             If intAuth = "SQL" Then
-                ConnectionString = "metadata=res://*/nopModel.csdl|res://*/nopModel.ssdl|res://*/nopModel.msl;provider=System.Data.SqlClient;provider connection string='data source=" & sourceserver & ";initial catalog=" & sourcedb & ";user id=" & sourceuid & ";password=" & sourcepwd & ";multipleactiveresultsets=True'"
+                ConnectionString = "metadata=res://*/nopModel.csdl|res://*/nopModel.ssdl|res://*/nopModel.msl;provider=MySql.Data.MySqlClient;provider connection string='data source=" & sourceserver & ";initial catalog=" & sourcedb & ";user id=" & sourceuid & ";password=" & sourcepwd & "'"
             Else
-                ConnectionString = "metadata=res://*/nopModel.csdl|res://*/nopModel.ssdl|res://*/nopModel.msl;provider=System.Data.SqlClient;provider connection string=&quot;Data Source=" & sourceserver & ";Initial Catalog=" & sourcedb & ";Integrated Security=True;MultipleActiveResultSets=True&quot;"
+                ConnectionString = "metadata=res://*/nopModel.csdl|res://*/nopModel.ssdl|res://*/nopModel.msl;provider=MySql.Data.MySqlClient;provider connection string=&quot;Data Source=" & sourceserver & ";Initial Catalog=" & sourcedb & ";Integrated Security=True&quot;"
             End If
 
             Try

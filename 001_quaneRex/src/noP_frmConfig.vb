@@ -37,9 +37,9 @@ Public Class noP_frmConfig
 #Region "Connections"
 
    Private Sub btnTest_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTest.Click
-      Dim sqlconn As New System.Data.SqlClient.SqlConnection
-      Dim sqlcmd As System.Data.SqlClient.SqlCommand
-      Dim sqlDap As System.Data.SqlClient.SqlDataAdapter
+      Dim sqlconn As New MySql.Data.MySqlClient.MySqlConnection
+      Dim sqlcmd As MySql.Data.MySqlClient.MySqlCommand
+      Dim sqlDap As MySql.Data.MySqlClient.MySqlDataAdapter
       Dim ds As New DataSet
       Dim connectionString As String
       Dim dtPackingLists As New DataSet
@@ -52,7 +52,7 @@ Public Class noP_frmConfig
       ' The entered values are saved to the user settings before the test runs, so they are kept
       ' even when the test fails.
       SetAppConfig("Servername", txtServerName.Text)
-      SetAppConfig("Databasename", txtDBName.Text)
+      SetAppConfig("DatabaseName", txtDBName.Text)
       SetAppConfig("Username", txtUserName.Text)
       SetAppConfig("Password", txtPassword.Text)
       If rbSQL.Checked = True Then
@@ -86,8 +86,8 @@ Public Class noP_frmConfig
 
 
          sqlconn.ConnectionString = connectionString
-         sqlcmd = New SqlClient.SqlCommand("select * from Setting where name = 'storeinformationsettings.currentversion'", sqlconn)
-         sqlDap = New System.Data.SqlClient.SqlDataAdapter(sqlcmd)
+         sqlcmd = New MySql.Data.MySqlClient.MySqlCommand("select * from Setting where name = 'storeinformationsettings.currentversion'", sqlconn)
+         sqlDap = New MySql.Data.MySqlClient.MySqlDataAdapter(sqlcmd)
          ds = New DataSet
          ' Fill opens and closes the connection itself, so running this query is the connectivity
          ' test. Any connection or SQL error goes to the Catch, and btnSet keeps its previous
@@ -407,11 +407,11 @@ Public Class noP_frmConfig
       Dim config As System.Configuration.Configuration
       lblconfirm.Visible = True
       If rbSQL.Checked = True Then
-         region = "metadata=res://*/nopModel.csdl|res://*/nopModel.ssdl|res://*/nopModel.msl;provider=System.Data.SqlClient;provider connection string='data source=" + _
-         Me.txtServerName.Text + ";initial catalog=" + txtDBName.Text + ";persist security info=True;user id=" + txtUserName.Text + ";password=" + txtPassword.Text + ";multipleactiveresultsets=True;App=EntityFramework'"
+         region = "metadata=res://*/nopModel.csdl|res://*/nopModel.ssdl|res://*/nopModel.msl;provider=MySql.Data.MySqlClient;provider connection string='data source=" + _
+         Me.txtServerName.Text + ";initial catalog=" + txtDBName.Text + ";user id=" + txtUserName.Text + ";password=" + txtPassword.Text + ";persist security info=True'"
       ElseIf rbWindows.Checked = True Then
-         region = "metadata=res://*/nopModel.csdl|res://*/nopModel.ssdl|res://*/nopModel.msl;provider=System.Data.SqlClient;provider connection string='data source=" + _
-         Me.txtServerName.Text + ";initial catalog=" + txtDBName.Text + ";persist security info=True;Integrated Security=True;MultipleActiveResultSets=True;App=EntityFramework'"
+         region = "metadata=res://*/nopModel.csdl|res://*/nopModel.ssdl|res://*/nopModel.msl;provider=MySql.Data.MySqlClient;provider connection string='data source=" + _
+         Me.txtServerName.Text + ";initial catalog=" + txtDBName.Text + ";persist security info=True;Integrated Security=True'"
       Else
          lblerr.Text = clsLanguages.GetControlText(LanguageCode, "System", "System", "AuthSelect", "")
          lblconfirm.Text = ""
