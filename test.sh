@@ -7,12 +7,14 @@ export MONO_IOMAP=all
 dotnet build QuaneRex.slnx -c Release -nologo -v q
 pkill -f LicenceServer.exe || true
 (mono stubs/LicenceServer/bin/Release/net48/LicenceServer.exe 8731 >/dev/null 2>&1 &)
-runner=$(ls "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
+runner=$(dirname "$(ls "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)")
 mkdir -p TestResults
 status=0
 for dll in tests/*/bin/Release/net48/*.Tests.dll; do
   name=$(basename "$dll" .dll)
-  (cd "$(dirname "$dll")" && xvfb-run -a mono "$runner" "$(basename "$dll")" -noshadow -parallel none -xml "$OLDPWD/TestResults/$name.xml") || status=1
+  # The runner sits beside the tests, so that Application.StartupPath is the program's folder.
+  cp "$runner"/* "$(dirname "$dll")"/
+  (cd "$(dirname "$dll")" && xvfb-run -a mono xunit.console.exe "$(basename "$dll")" -noshadow -parallel none -xml "$OLDPWD/TestResults/$name.xml") || status=1
 done
 python3 - TestResults/*.xml <<'PY'
 import sys, xml.etree.ElementTree as ET
