@@ -182,6 +182,7 @@ Partial Public Class frmImportXLSNew
         If Not chkRunTest.Checked Then
             Dim newProduct As New QuaneRex.DAL.Product
             newProduct.Name = tmpName
+            newProduct.Sku = tmpSKU
             newProduct.ShortDescription = tmpShortDescription
             newProduct.FullDescription = tmpFullDescription
             newProduct.AdminComment = ""

@@ -27,6 +27,7 @@ Partial Public Class frmImportXLSNew
 
             Dim arrProducts As New DAL.Product
             arrProducts.Name = tmpName
+            arrProducts.Sku = tmpSKU
             arrProducts.ShortDescription = tmpShortDescription
             arrProducts.FullDescription = tmpFullDescription
             arrProducts.AdminComment = ""

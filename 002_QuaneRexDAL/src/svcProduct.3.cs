@@ -477,13 +477,14 @@ namespace QuaneRex.DAL
         }
 
         /// <summary>
-        /// When no product has this Id, productA is null and setting the flag throws before
-        /// anything is saved.
+        /// Sets the flag of the product variant (the tier-price import passes a variant id, as tier
+        /// prices belong to variants there). When no variant has this Id, productA is null and
+        /// setting the flag throws before anything is saved.
         /// </summary>
-        public void UpdateHasTierPrices(bool HasTierPrices, int OriginalProductID)
+        public void UpdateHasTierPrices(bool HasTierPrices, int OriginalProductVariantID)
         {
-            //Used To Update The Tier Prices Flag For The Product
-            var productA = en.Products.Where(o => o.Id == OriginalProductID).SingleOrDefault();
+            //Used To Update The Tier Prices Flag For The Product Variant
+            var productA = en.ProductVariants.Where(o => o.Id == OriginalProductVariantID).SingleOrDefault();
 
             productA.HasTierPrices = HasTierPrices;
 
