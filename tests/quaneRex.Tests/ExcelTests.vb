@@ -1,0 +1,284 @@
+Imports System.Data
+Imports System.IO
+Imports System.Reflection
+Imports System.Threading
+Imports System.Windows.Forms
+Imports quaneRex
+Imports QuaneRex.DAL
+
+''' <summary>
+''' The Excel Operations screens on small workbooks written here through the VM.xPort writer, run
+''' unlicensed against the store database of the test config. Every name and SKU they create starts
+''' with "xlt"; Dispose removes those rows again.
+''' </summary>
+Public Class ExcelTests
+    Implements IDisposable
+
+    Private ReadOnly tag As String = "xlt" & Guid.NewGuid().ToString("N").Substring(0, 8)
+    Private ReadOnly folder As String = Path.Combine(Path.GetTempPath(), tag)
+    Private Const ProductCols As String = "ProcessThis,Name,Sku,Price,ProductDeleted,VariantDeleted,ProcessCategories,CategoryList," &
+        "ProcessManufacturers,ManufacturerList,ProcessImages,ImagePath,ImageName,ProcessVariantImage,VariantImageName," &
+        "AvailableStartDateTimeUtc,AvailableEndDateTimeUtc"
+
+    ' Writes a one-sheet workbook (first row the column names) and returns its path.
+    Private Function Book(sheet As String, cols As String, ParamArray rows As Object()()) As String
+        Dim dt As New DataTable(sheet)
+        For Each c In cols.Split(","c)
+            dt.Columns.Add(c, GetType(Object))
+        Next
+        For Each r In rows
+            dt.Rows.Add(r)
+        Next
+        Directory.CreateDirectory(folder)
+        Dim file = Path.Combine(folder, Guid.NewGuid().ToString("N") & ".xlsx")
+        Call New VM.xPort.DS2XL().Export(dt, file, VM.xPort.xpOutputFormat.XLSX, True, True)
+        Return file
+    End Function
+
+    Private Shared Function Row(sku As String, price As Object, cat As Object, mans As String, Optional name As String = Nothing) As Object()
+        Return {"True", If(name, sku & "N"), sku, price, "False", "False", "True", cat, "True", mans, "False", "", "", "False", "", "", ""}
+    End Function
+
+    ' Clicks a button as the user does: its Click event reaches the handler the screen joined to it.
+    Private Shared Sub Click(b As Control)
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(b, {EventArgs.Empty})
+        Application.DoEvents()
+    End Sub
+
+    ' Pumps messages until the worker thread the screen started has ended.
+    Private Shared Sub WaitWorker(f As Form)
+        Dim t = CType(f.GetType().GetField("demoThread", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), Thread)
+        Dim until = Now.AddMinutes(2)
+        Do While t IsNot Nothing AndAlso t.IsAlive AndAlso Now < until
+            Application.DoEvents()
+            Thread.Sleep(20)
+        Loop
+        Assert.False(t IsNot Nothing AndAlso t.IsAlive, "worker still running")
+    End Sub
+
+    ' Runs the action while every message box that opens is answered No; returns the boxes' texts.
+    Private Shared Function Answer(action As Action) As String
+        Dim said As New Text.StringBuilder
+        Dim tm As New Windows.Forms.Timer With {.Interval = 100}
+        AddHandler tm.Tick, Sub()
+                                For Each f In Application.OpenForms.Cast(Of Form).ToList()
+                                    If f.GetType().Name = "MessageBoxForm" Then
+                                        said.AppendLine(CStr(f.GetType().GetProperty("UIAMessage", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f, Nothing)))
+                                        f.DialogResult = DialogResult.No
+                                    End If
+                                Next
+                            End Sub
+        tm.Start()
+        Try
+            action()
+        Finally
+            tm.Dispose()
+        End Try
+        Return said.ToString()
+    End Function
+
+    ' Opens the screen, names the workbook, runs the button's job and returns the results list.
+    Private Shared Function Run(f As Form, file As String, button As Control, Optional threaded As Boolean = True) As String
+        f.Show()
+        Application.DoEvents()
+        f.Controls.Find("txtImport", True)(0).Text = file
+        Click(button)
+        If threaded Then WaitWorker(f)
+        Dim lv = CType(f.Controls.Find("ListView1", True)(0), ListView)
+        Dim log = String.Join(vbLf, lv.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+        f.Close()
+        Return log
+    End Function
+
+    Private Function ImportProducts(file As String, Optional runTest As Boolean = False) As String
+        Dim f As New frmImportXLSNew
+        f.Show()
+        f.chkRunTest.Checked = runTest
+        Return Run(f, file, f.btnProductImport)
+    End Function
+
+    Private Function NewProduct(sku As String, Optional deleted As Boolean = False) As Integer
+        Return New svcProduct().InsertProductQuery(New Product With {.Name = sku & "N", .Sku = sku, .Published = True, .Deleted = deleted, .CreatedOnUtc = Now, .UpdatedOnUtc = Now})
+    End Function
+
+    Private Function NewVariant(sku As String) As Integer
+        Return New svcProduct().InsertVariantQuery(New ProductVariant With {.ProductId = NewProduct(sku), .Sku = sku, .Published = True,
+            .CreatedOnUtc = Now, .UpdatedOnUtc = Now, .AvailableStartDateTimeUtc = Now, .AvailableEndDateTimeUtc = Now.AddYears(1)})
+    End Function
+
+    <Fact>
+    Public Sub ProductSheetCreatesProductsWithMappingsAndASecondRunUpdates()
+        Dim cat = New svcCategory.Nop_Category().InsertCategory(New Category With {.Name = tag & "cat", .Published = True, .CreatedOnUtc = Now, .UpdatedOnUtc = Now})
+        Dim sm As New svcManufacturer
+        Dim mans = sm.InsertManufacturer(New Manufacturer With {.Name = tag & "m1", .CreatedOnUtc = Now, .UpdatedOnUtc = Now}) & ";" &
+                   sm.InsertManufacturer(New Manufacturer With {.Name = tag & "m2", .CreatedOnUtc = Now, .UpdatedOnUtc = Now})
+        ImportProducts(Book("Products", ProductCols, Row(tag & "a", 10, cat, mans), Row(tag & "b", 20, cat, mans)))
+        ImportProducts(Book("Products", ProductCols, Row(tag & "a", 15, cat, mans), Row(tag & "b", 25, cat, mans)))
+        Using en As New nopEntities
+            For Each sku In {tag & "a", tag & "b"}
+                Dim v = en.ProductVariants.Where(Function(x) x.Sku = sku).ToList()
+                Assert.Single(v)
+                Dim pid = v(0).ProductId
+                Assert.Equal(1, en.Products.Count(Function(p) p.Name = sku & "N"))
+                Assert.Equal(pid, en.Products.Single(Function(p) p.Name = sku & "N").Id)
+                Assert.Equal(1, en.Product_Category_Mapping.Count(Function(m) m.ProductId = pid AndAlso m.CategoryId = cat))
+                Assert.Equal(2, en.Product_Manufacturer_Mapping.Count(Function(m) m.ProductId = pid))
+            Next
+            Assert.Equal(15D, en.ProductVariants.Single(Function(x) x.Sku = tag & "a").Price)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TestRunWritesNothing()
+        ImportProducts(Book("Products", ProductCols, Row(tag & "t", 5, "", "")), runTest:=True)
+        Using en As New nopEntities
+            Assert.Equal(0, en.ProductVariants.Count(Function(x) x.Sku = tag & "t"))
+            Assert.Equal(0, en.Products.Count(Function(p) p.Name = tag & "tN"))
+            Assert.Equal(0, en.UrlRecords.Count(Function(u) u.Slug = tag & "tn"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RowWithoutSkuOrNameIsLoggedAndSkipped()
+        Dim log = ImportProducts(Book("Products", ProductCols, Row("", 5, "", "", tag & "nosku"), Row(tag & "non", 5, "", "", "")))
+        Assert.Contains(tag & "nosku", log)
+        Assert.Contains(tag & "non", log)
+        Using en As New nopEntities
+            Assert.Equal(0, en.ProductVariants.Count(Function(x) x.Sku = tag & "non"))
+            Assert.Equal(0, en.Products.Count(Function(p) p.Name = tag & "nosku"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MissingSheetShowsTheMessage()
+        Dim f As New frmImportXLSNew
+        f.Show()
+        f.txtImport.Text = Book("Other", "ProcessThis", {"True"})
+        Dim said = Answer(Sub() Click(f.btnPreview))
+        f.Close()
+        Assert.Contains("Products", said)
+        Assert.Null(f.radGridPreview.DataSource)
+    End Sub
+
+    <Fact>
+    Public Sub CategorySheetBuildsTheTreeOnce()
+        ' The import reads the 15 level columns of the template by position.
+        Dim file = Book("Categories", "ProcessThis," & String.Join(",", Enumerable.Range(1, 15).Select(Function(i) "Level" & i)),
+                        {"True", tag & "root;;3", tag & "child"})
+        For i = 1 To 2
+            Dim f As New noP_frmImportCategories
+            f.chkAttr1.Checked = False
+            Run(f, file, f.btnLoad)
+        Next
+        Using en As New nopEntities
+            Dim root = en.Categories.Where(Function(c) c.Name = tag & "root").ToList()
+            Assert.Single(root)
+            Assert.Equal(0, root(0).ParentCategoryId)
+            Assert.Equal(3, root(0).DisplayOrder)
+            Dim rid = root(0).Id
+            Assert.Equal(1, en.Categories.Count(Function(c) c.Name = tag & "child" AndAlso c.ParentCategoryId = rid))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ManufacturerSheetInsertsThenUpdates()
+        For Each d In {"first", "second"}
+            Dim f As New noP_frmImportManufacturers
+            f.chkMans.Checked = False
+            Run(f, Book("QuaneRexManufacturers", "ProcessThis,Name,AllowCustomersToSelectPageSize,Deleted,Description,DisplayOrder," &
+                "ManufacturerTemplateId,MetaDescription,MetaKeywords,MetaTitle,PageSize,PageSizeOptions,PriceRanges,Published",
+                {"True", tag & "man", "True", "False", d, 2, 1, "", "", "", 10, "", "", "True"}), f.btnLoad)
+        Next
+        Using en As New nopEntities
+            Assert.Equal("second", en.Manufacturers.Single(Function(m) m.Name = tag & "man").Description)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TierPriceSheetAddsThenUpdates()
+        Dim vid = NewVariant(tag & "tp")
+        For Each price In {9.5, 8}
+            Dim f As New noP_frmImportTierPrices
+            f.chkTiers.Checked = False
+            Run(f, Book("QuaneRexTierPrices", "ProcessThis,ProductVariantId,Quantity,Price", {"True", vid, 5, price}), f.btnLoad)
+        Next
+        Using en As New nopEntities
+            Assert.Equal(8D, en.TierPrices.Single(Function(t) t.ProductVariantId = vid AndAlso t.Quantity = 5).Price)
+            Assert.True(en.ProductVariants.Single(Function(v) v.Id = vid).HasTierPrices)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LanguageSheetWritesLocalizedProperties()
+        Dim vid = NewVariant(tag & "lg")
+        Dim f As New noP_frmImportLanguages
+        f.chkAttr1.Checked = False
+        Run(f, Book("Languages", "ProcessThis,LanguageId,SKU,ProductName,ProductShortDescription,ProductFullDescription,MetaKeyWords," &
+            "MetaDescription,MetaTitle,SearchEngineName,VariantName,VariantDescription",
+            {"True", 1, tag & "lg", "Nom", "court", "long", "mots", "desc", "titre", tag & "se", "variante", "vdesc"}), f.btnLoad)
+        Using en As New nopEntities
+            Dim pid = en.ProductVariants.Single(Function(v) v.Id = vid).ProductId
+            Assert.Equal("Nom", en.LocalizedProperties.Single(Function(l) l.EntityId = pid AndAlso l.LanguageId = 1 AndAlso l.LocaleKeyGroup = "Product" AndAlso l.LocaleKey = "Name").LocaleValue)
+            Assert.Equal("variante", en.LocalizedProperties.Single(Function(l) l.EntityId = vid AndAlso l.LocaleKeyGroup = "ProductVariant" AndAlso l.LocaleKey = "Name").LocaleValue)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RelatedProductPairsAreStoredOnce()
+        Dim p1 = NewProduct(tag & "r1"), p2 = NewProduct(tag & "r2")
+        Dim file = Book("QuaneRexRelatedProducts", "ProcessThis,ProductSku,RelatedProductSku", {"True", tag & "r1", tag & "r2"})
+        For i = 1 To 2
+            Dim f As New noP_frmImportRelatedProducts
+            f.chkTest.Checked = False
+            Run(f, file, f.btnLoad, threaded:=False)
+        Next
+        Using en As New nopEntities
+            Assert.Equal(1, en.RelatedProducts.Count(Function(r) r.ProductId1 = p1 AndAlso r.ProductId2 = p2))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ExportWritesTheLiveProductsOfTheRange()
+        NewProduct(tag & "e1")
+        NewProduct(tag & "e2", deleted:=True)
+        Dim f As New frmExportToExcel
+        f.Show()
+        Application.DoEvents()
+        Dim file = Path.Combine(folder, "Products.xlsx")
+        Directory.CreateDirectory(folder)
+        Answer(Sub() f.GetType().GetMethod("ExporttoXLXporter", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {file, False}))
+        Dim last = CInt(f.txtTo.Value)
+        Dim total = f.lblTotal.Text
+        f.Close()
+        Dim cn As New VM.xPort.ExcelClient.ExcelConnection("Data Source=" & file & ";Format=xlsx;HDR=True;")
+        cn.Open()
+        Dim dt As New DataTable
+        Call New VM.xPort.ExcelClient.ExcelDataAdapter(New VM.xPort.ExcelClient.ExcelCommand("Products", cn)).Fill(dt)
+        cn.Close()
+        Using en As New nopEntities
+            Dim live = en.Products.Where(Function(p) Not p.Deleted)
+            Assert.Contains(" " & live.Count() & " ", total)
+            Dim ids = live.OrderBy(Function(p) p.Id).Take(last).Select(Function(p) p.Id).ToList()
+            Assert.Equal(ids, dt.Rows.Cast(Of DataRow).Select(Function(r) CInt(r("Id"))).ToList())
+            Assert.Contains(tag & "e1", dt.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Sku"))))
+        End Using
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Using en As New nopEntities
+            For Each t In {"Product_Category_Mapping", "Product_Manufacturer_Mapping"}
+                en.ExecuteStoreCommand("DELETE FROM " & t & " WHERE ProductId IN (SELECT Id FROM Product WHERE Name LIKE 'xlt%')")
+            Next
+            en.ExecuteStoreCommand("DELETE FROM RelatedProduct WHERE ProductId1 IN (SELECT Id FROM Product WHERE Name LIKE 'xlt%')")
+            en.ExecuteStoreCommand("DELETE FROM TierPrice WHERE ProductVariantId IN (SELECT Id FROM ProductVariant WHERE Sku LIKE 'xlt%')")
+            en.ExecuteStoreCommand("DELETE FROM LocalizedProperty WHERE LocaleValue IN ('Nom', 'variante')")
+            en.ExecuteStoreCommand("DELETE FROM UrlRecord WHERE Slug LIKE 'xlt%'")
+            en.ExecuteStoreCommand("DELETE FROM ProductVariant WHERE Sku LIKE 'xlt%'")
+            For Each t In {"Product", "Category", "Manufacturer"}
+                en.ExecuteStoreCommand("DELETE FROM " & t & " WHERE Name LIKE 'xlt%'")
+            Next
+        End Using
+        If Directory.Exists(folder) Then Directory.Delete(folder, True)
+    End Sub
+
+End Class
