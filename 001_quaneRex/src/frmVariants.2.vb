@@ -87,10 +87,6 @@ Partial Public Class frmVariants
 
             Dim AttributeId As Integer = 0
 
-            ' DoDragDrop returns only when the drag ends, so the label and the button below are
-            ' updated after the drop or cancel. The payload is the group Id as an Integer with the
-            ' Copy effect.
-            gvProducts2.DoDragDrop(quaneRexAttrHeaderId, DragDropEffects.Copy)
             lblQuaneRexHeaderId.Text = quaneRexAttrHeaderId
 
             ' Each pass overwrites the label and AttributeId, so with several selected rows the
@@ -107,6 +103,11 @@ Partial Public Class frmVariants
                 End If
 
             Next
+
+            ' The drop handler runs inside DoDragDrop and reads the labels set above. DoDragDrop
+            ' returns only when the drag ends, so the button below is updated after the drop or
+            ' cancel. The payload is the group Id as an Integer with the Copy effect.
+            gvProducts2.DoDragDrop(quaneRexAttrHeaderId, DragDropEffects.Copy)
 
             ' Only a single selection enables the button. The text comes from the last attribute
             ' the lookup returns, and if it returns none the button keeps its previous text and
@@ -145,9 +146,8 @@ Partial Public Class frmVariants
     Private Sub gvProducts2_UserAddingRow(ByVal sender As System.Object, ByVal e As Telerik.WinControls.UI.GridViewRowCancelEventArgs) Handles gvProducts2.UserAddingRow
 
         If e.Rows(0).Cells("ProductAttributeId") IsNot Nothing Then
-            ' Implicit string-to-Integer conversion: an empty or non-numeric label text throws
-            ' here, and nothing in this handler catches it.
-            Dim fkProductAttributeId As Integer = lblhdnSelectedAttributeIdForNewRow.Text
+            ' The attribute chosen in the row's Attribute column (its value is the attribute Id).
+            Dim fkProductAttributeId As Integer = e.Rows(0).Cells("AttributeName").Value
             Dim GroupName As String = e.Rows(0).Cells("GroupName").Value
 
             Dim ObjInsertNewAttrHeader As New QuaneRexAttrHeader
@@ -261,6 +261,7 @@ Partial Public Class frmVariants
             ' The returned Id of the new value links it to a pending product value and to every
             ' product value created below.
             NewAttrDetailId = svcQuaneRexAttr.InsertNewAttrDetail(ObjInsertNewAttrDetail)
+            e.Rows(0).Cells("Id").Value = NewAttrDetailId
 
 
             ' A pending product value Id is linked to this new value once and then reset to "0",
@@ -334,9 +335,6 @@ Partial Public Class frmVariants
                         fkProductAttributeMappingId = svcAttributes.InsertProduct_ProductAttribute_Mapping(ProductAttribute_ProductAttributeMapping)
 
                     End If
-                    ' These cells are overwritten on every pass, so after the loop the new row
-                    ' holds the mapping and value Ids of the last linked product.
-                    e.Rows(0).Cells("fkQuaneRexAttrHeaderId").Value = fkProductAttributeMappingId
                     Dim td As New ProductAttributeValue
                     td.ProductAttributeMappingId = fkProductAttributeMappingId
                     td.DisplayOrder = DisplayOrder
@@ -346,7 +344,6 @@ Partial Public Class frmVariants
                     td.ColorSquaresRgb = ColorSquaresRgb
                     td.WeightAdjustment = WeightAdjustment
                     Dim newProductAttributeValueId As Integer = svcAttributes.InsertProductAttributeValue(td)
-                    e.Rows(0).Cells("Id").Value = newProductAttributeValueId
 
                     ' Records which product value was created from this group value.
                     Dim a1 As New QuaneRexAttrDetail_PVAV_Mapping
@@ -491,6 +488,20 @@ Partial Public Class frmVariants
         End If
 
 
+    End Sub
+    ''' <summary>
+    ''' Saves an edited cell of a saved row at once, by the row's Id and the column's name: a group
+    ''' row (it has a GroupName column) through UpdateAttrHeaderSingleField, a value row through
+    ''' UpdateAttrDetailSingleField, which also copies the value to the products' values when
+    ''' "apply to products" is ticked. A new row has no Id yet; UserAddingRow saves it.
+    ''' </summary>
+    Private Sub gvProducts2_CellValueChanged(ByVal sender As Object, ByVal e As Telerik.WinControls.UI.GridViewCellEventArgs) Handles gvProducts2.CellValueChanged
+        If e.Row.Cells("Id") Is Nothing OrElse e.Row.Cells("Id").Value Is Nothing Then Exit Sub
+        If e.Row.Cells("GroupName") IsNot Nothing Then
+            svcQuaneRexAttr.UpdateAttrHeaderSingleField(CInt(e.Row.Cells("Id").Value), e.Column.Name, CStr(e.Value))
+        Else
+            svcQuaneRexAttr.UpdateAttrDetailSingleField(CInt(e.Row.Cells("Id").Value), e.Column.Name, CStr(e.Value), chkApplyChildChangestoProducts.Checked)
+        End If
     End Sub
     Private Sub gvProducts2_CellEndEdit(ByVal sender As Object, ByVal e As Telerik.WinControls.UI.GridViewCellEventArgs) Handles gvProducts2.CellEndEdit
 

@@ -8,7 +8,7 @@ Partial Public Class frmVariants
     Inherits frmCommon
 
     Private a As clsCommon
-    Private clscommon As clsCommon
+    Private clscommon As New clsCommon
 
     ''' <summary>
     ''' Fills the settings panel from the first mapping found for the attribute, then shows the
@@ -55,7 +55,7 @@ Partial Public Class frmVariants
         End If
 
         'Set Values
-        lblDefaultValue.Text = strDefaultValue
+        txtDefaultValue.Text = strDefaultValue
         txtTextPrompt.Text = tp
         ' Integers are converted to text when assigned, so a display order of 1 shows as "1".
         txtDisplayOrder.Text = int_DisplayOrder
@@ -145,9 +145,7 @@ Partial Public Class frmVariants
 
                     int_DisplayOrder = clscommon.DefaultTo1(txtDisplayOrder.Text)
                     strAllowedFileExt = clscommon.replNulls(txtValidationAllowedFileExtensions.Text)
-                    ' Reads back the default value that was loaded into the label, so it is saved
-                    ' as it was found.
-                    strDefaultValue = clscommon.replNulls(lblDefaultValue.Text)
+                    strDefaultValue = clscommon.replNulls(txtDefaultValue.Text)
                     intValFileMaxSize = clscommon.DefaultTo0(txtValidationMaxFileSize.Text)
                     intValMaxLength = clscommon.DefaultTo0(txtValidationMaxLength.Text)
                     intValMinLength = clscommon.DefaultTo0(txtValidationMinLength.Text)
@@ -186,7 +184,7 @@ Partial Public Class frmVariants
 
     ''' <summary>
     ''' Clears the inputs, resets the drop-down to the placeholder and hides the panel.
-    ''' lblDefaultValue is left as it is, but the next load overwrites it.
+    ''' txtDefaultValue is left as it is, but the next load overwrites it.
     ''' </summary>
     Private Sub btnManageElementsClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnManageElementsClose.Click
 

@@ -27,7 +27,6 @@ Partial Class frmVariants
     ''' These fields have no initializer, so each stays Nothing until it is assigned. Calling
     ''' through one before then raises a NullReferenceException.
     ''' </summary>
-    Private clsconn As clsConnStrings
     Private commonUtil As clsCommon
     Private docMenu As System.Windows.Forms.ContextMenuStrip
     Private objCommon As clsCommon

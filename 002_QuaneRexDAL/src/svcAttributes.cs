@@ -291,9 +291,12 @@ namespace QuaneRex.DAL
 
         public List<ProductAttribute> GetAttributes()
         {
-            // Sorted by name so lists built from it show attributes alphabetically.
-            var query = (from z in en.ProductAttributes orderby z.Name select z).ToList();
-            return query;
+            // Sorted by name so lists built from it show attributes alphabetically. Plain
+            // ProductAttribute objects, no proxies: Mono's BindingSource takes its item type from
+            // the first item, and the attribute manager adds a new ProductAttribute to this list.
+            en.ContextOptions.ProxyCreationEnabled = false;
+            try { return (from z in en.ProductAttributes orderby z.Name select z).ToList(); }
+            finally { en.ContextOptions.ProxyCreationEnabled = true; }
         }
         public List<ProductAttribute> GetAttributesById(int tmpId)
         {
