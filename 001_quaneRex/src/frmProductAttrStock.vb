@@ -525,9 +525,7 @@ Public Class frmProductAttrStock
     Private Sub btnStock_Click(sender As System.Object, e As System.EventArgs) Handles btnStock.Click
         For Each row As GridViewDataRowInfo In gvAttr.Rows
             Dim sortedList As System.Collections.SortedList = CreateSortedAttributeList(row)
-            Dim newRow As New GridViewDataRowInfo(gvAttr.MasterView)
-            newRow = GetStockQty(sortedList, newRow)
-            row = newRow
+            GetStockQty(sortedList, row)
         Next
     End Sub
 
