@@ -75,7 +75,7 @@ Public Class frmLanguage
             cn.Open()
         End If
         Dim cmd As SqlCeCommand = New SqlCeCommand(strSQl, cn)
-        cmd.Parameters.AddWithValue("@Id", id)
+        cmd.Parameters.AddWithValue("@id", id)
         ' The text is passed as a parameter, so quotes typed into it need no escaping.
         cmd.Parameters.AddWithValue("@ControlText", txt)
         cmd.ExecuteNonQuery()

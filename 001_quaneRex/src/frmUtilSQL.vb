@@ -21,7 +21,7 @@ Public Class frmUtilSQL
         Dim winauth As String = My.Settings.WinAuth.Trim
         Dim authtype As String = My.Settings.AuthType.Trim
         Dim cnstring As String
-        Dim consql As SqlClient.SqlConnection = New SqlClient.SqlConnection
+        Dim consql As MySql.Data.MySqlClient.MySqlConnection = New MySql.Data.MySqlClient.MySqlConnection
         Dim myds1 As DataSet = New DataSet
         Dim myds2 As DataSet = New DataSet
         Dim Err As String = ""
@@ -35,8 +35,8 @@ Public Class frmUtilSQL
         End If
         consql.ConnectionString = cnstring
 
-        Dim mycommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(txtsql.Text, consql)
-        Dim myadapter As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter(mycommand)
+        Dim mycommand As MySql.Data.MySqlClient.MySqlCommand = New MySql.Data.MySqlClient.MySqlCommand(txtsql.Text, consql)
+        Dim myadapter As MySql.Data.MySqlClient.MySqlDataAdapter = New MySql.Data.MySqlClient.MySqlDataAdapter(mycommand)
 
         myds1 = New DataSet
         Try
