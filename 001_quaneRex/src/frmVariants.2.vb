@@ -262,6 +262,7 @@ Partial Public Class frmVariants
             ' product value created below.
             NewAttrDetailId = svcQuaneRexAttr.InsertNewAttrDetail(ObjInsertNewAttrDetail)
             e.Rows(0).Cells("Id").Value = NewAttrDetailId
+            e.Rows(0).Cells("fkQuaneRexAttrHeaderId").Value = ObjInsertNewAttrDetail.fkQuaneRexAttrHeaderId
 
 
             ' A pending product value Id is linked to this new value once and then reset to "0",
