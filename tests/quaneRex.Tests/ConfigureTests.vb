@@ -1,0 +1,77 @@
+Imports System.Windows.Forms
+Imports quaneRex
+Imports QuaneRex.DAL
+
+''' <summary>
+''' The Configure page's screens: nopCommerce globals (noP_Settings), language texts (frmLanguage),
+''' branding (frmBrand) and getall's LoadARow, on rows each test adds (names start with "cfgt").
+''' </summary>
+Public Class ConfigureTests
+    Implements IDisposable
+
+    Private ReadOnly tag As String = "cfgt" & Guid.NewGuid().ToString("N").Substring(0, 8)
+
+    Public Sub New()
+        UseTestStore()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each f In Application.OpenForms.Cast(Of Form).ToList()
+            f.Close()
+        Next
+    End Sub
+
+    Private Shared Function Text(langNo As String, formName As String, controlName As String) As String
+        Return quaneRex.My.MyProject.Forms.ClsLanguages.GetControlText(langNo, formName, "", controlName, "")
+    End Function
+
+    <Fact>
+    Public Sub LoadARowInsertsThenUpdates()
+        Dim ga As New getall
+        ga.LoadARow("1", tag, "System.Windows.Forms.Label", "lblX", "first")
+        Assert.Equal("first", Text("1", tag, "lblX"))
+        ga.LoadARow("1", tag, "System.Windows.Forms.Label", "lblX", "second")
+        Assert.Equal("second", Text("1", tag, "lblX"))
+        Assert.Equal(Text("1", tag, "lblY"), Text("1", tag, "lblY"))
+        Assert.StartsWith("Language Error", Text("1", tag, "lblY"))
+    End Sub
+
+    <Fact>
+    Public Sub SavedBrandFieldIsReadBack()
+        Dim before = Text("998", "Brand", "URL")
+        Dim f As New frmBrand
+        f.Show()
+        Application.DoEvents()
+        Assert.Equal(before, f.txtURL.Text)
+        Try
+            f.txtURL.Text = "http://" & tag & ".example"
+            Click(f.btn)
+            Assert.Equal("http://" & tag & ".example", Text("998", "Brand", "URL"))
+        Finally
+            quaneRex.My.MyProject.Forms.getall.LoadARow("998", "Brand", "Brand", "URL", before)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub EditedSettingIsSaved()
+        Dim en As New nopEntities
+        Dim st As New Setting With {.Name = tag, .Value = "old"}
+        en.Settings.AddObject(st)
+        en.SaveChanges()
+        Dim f As New noP_Settings
+        f.Show()
+        Dim g = f.gvSettings
+        EditCell(g, Line(g, Function(r) CStr(r.Cells("Name").Value) = tag), "Value", "new")
+        Assert.Equal("new", New nopEntities().Settings.Single(Function(x) x.Id = st.Id).Value)
+    End Sub
+
+    <Fact>
+    Public Sub EditedLanguageTextIsSaved()
+        quaneRex.My.MyProject.Forms.getall.LoadARow("1", tag, "System.Windows.Forms.Label", "lblX", "before")
+        Dim f As New frmLanguage
+        f.Show()
+        Dim g = f.RadGridView1
+        EditCell(g, Line(g, Function(r) CStr(r.Cells("FormName").Value) = tag), "ControlText", "after")
+        Assert.Equal("after", Text("1", tag, "lblX"))
+    End Sub
+End Class
