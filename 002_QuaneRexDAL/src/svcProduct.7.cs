@@ -91,6 +91,7 @@ namespace QuaneRex.DAL
             // deleted. An empty list saves nothing.
             foreach (var item in UrlRecords)
             {
+                en.UrlRecords.Attach(item);
                 en.UrlRecords.Remove(item);
 
                 en.SaveChanges();
