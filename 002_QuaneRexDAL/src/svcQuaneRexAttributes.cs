@@ -31,7 +31,7 @@ namespace QuaneRex.DAL
             try
             {
                 tester = (from z in en.QuaneRexAttrHeaders
-                          select z.Id).Take(1).SingleOrDefault();
+                          select z.Id).FirstOrDefault();
             }
             catch
             {
@@ -370,10 +370,11 @@ namespace QuaneRex.DAL
             {
                 // The join yields one Id per link row, so a header linked twice to this variant
                 // appears twice. Each pass re-queries after the previous SaveChanges and removes
-                // one remaining link, so Take(1) still clears duplicates.
+                // one remaining link, so taking the first still clears duplicates. (FirstOrDefault:
+                // MySql.Data.Entity 6.9.5 cannot generate Take(1) followed by SingleOrDefault.)
                 QuaneRexAttrHeader_ProductVariant_Mapping mapping = (from z in en.QuaneRexAttrHeader_ProductVariant_Mapping
                                      where z.fkQuaneRexAttrHeaderId == r && z.fkProductVariantId == ProductVariantId
-                                     select z).Take(1).SingleOrDefault();
+                                     select z).FirstOrDefault();
                 en.QuaneRexAttrHeader_ProductVariant_Mapping.Remove(mapping);
                 en.SaveChanges();
 

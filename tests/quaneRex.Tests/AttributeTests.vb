@@ -180,6 +180,19 @@ Public Class AttributeTests
     End Sub
 
     <Fact>
+    Public Sub DeleteAttributesOfAProductRemovesItsMappingAndGroupLink()
+        Dim p = NewProduct()
+        Dim a = NewAttribute()
+        Dim f = AddGroup(a, "S")
+        Drop(f, a)
+        Answer(Sub() Click(f.btnGvProductsDelete), DialogResult.OK)
+        Dim db As New nopEntities
+        Assert.Empty(db.Product_ProductAttribute_Mapping.Where(Function(x) x.ProductId = p.Id))
+        Assert.Empty(db.QuaneRexAttrHeader_ProductVariant_Mapping.Where(Function(x) x.fkProductVariantId = p.Id))
+        Assert.NotEmpty(db.QuaneRexAttrHeaders.Where(Function(x) x.GroupName = tag))
+    End Sub
+
+    <Fact>
     Public Sub RebuildAllRecreatesGroupsFromProductsAndDeleteAllEmptiesThem()
         Dim p = NewProduct()
         Dim a = NewAttribute()
