@@ -38,7 +38,7 @@ namespace QuaneRex.DAL
                          ShowOnHomePage = p.ShowOnHomePage, MetaKeywords = p.MetaKeywords, MetaDescription = p.MetaDescription,
                          MetaTitle = p.MetaTitle, AdminComment = p.AdminComment,
                          SeName = (from q in en.UrlRecords                 
-                                   where q.EntityName == "Product" && q.IsActive == isDeleted &&    q.EntityId == p.Id && q.LanguageId == 0
+                                   where q.EntityName == "Product" && q.IsActive == !isDeleted &&    q.EntityId == p.Id && q.LanguageId == 0
                                    select q.Slug).FirstOrDefault(),
 
                          AllowCustomerReviews = p.AllowCustomerReviews, LimitedToStores = p.LimitedToStores,
