@@ -1182,6 +1182,7 @@ Partial Class noP_MaintProductsQuickEntry
         Me.txtParentProductid.Name = "txtParentProductid"
         Me.txtParentProductid.Size = New System.Drawing.Size(150, 20)
         Me.txtParentProductid.TabIndex = 3
+        Me.txtParentProductid.Text = "0"
         '
         'chkShowIndividually
         '

@@ -580,11 +580,11 @@ Partial Public Class noP_MaintProductsQuickEntry
                     ' Translated full description is taken straight from the editor, without the
                     ' gblFullDescription fallback used for the base product.
                     svcLanguage.InsertLocaleProperty(CInt(ddLanguage.SelectedValue), CInt(hdnProductID.Text), "Product", "FullDescription", fck1.HtmlContent)
-                    ' Meta title, keywords, description and SE name come from values not declared
-                    ' in this method, not from the meta boxes read earlier.
-                    svcLanguage.InsertLocaleProperty(CInt(ddLanguage.SelectedValue), CInt(hdnProductID.Text), "Product", "MetaTitle", tmpMetaTitleTextBox)
-                    svcLanguage.InsertLocaleProperty(CInt(ddLanguage.SelectedValue), CInt(hdnProductID.Text), "Product", "MetaKeywords", tmpMetaKeywordsTextBox)
-                    svcLanguage.InsertLocaleProperty(CInt(ddLanguage.SelectedValue), CInt(hdnProductID.Text), "Product", "MetaDescription", tmpMetaDescriptionTextBox)
+                    ' Meta title, keywords and description come from the meta boxes, the SE name
+                    ' from the value LanguageChangeHandler loaded.
+                    svcLanguage.InsertLocaleProperty(CInt(ddLanguage.SelectedValue), CInt(hdnProductID.Text), "Product", "MetaTitle", MetaTitleTextBox.Text)
+                    svcLanguage.InsertLocaleProperty(CInt(ddLanguage.SelectedValue), CInt(hdnProductID.Text), "Product", "MetaKeywords", MetaKeywordsTextBox.Text)
+                    svcLanguage.InsertLocaleProperty(CInt(ddLanguage.SelectedValue), CInt(hdnProductID.Text), "Product", "MetaDescription", MetaDescriptionTextBox.Text)
                     svcLanguage.InsertLocaleProperty(CInt(ddLanguage.SelectedValue), CInt(hdnProductID.Text), "Product", "SeName", tmpSENameTextBox)
                     lblConfirmProduct.Text = "Language Added Successfully"
 
@@ -593,9 +593,9 @@ Partial Public Class noP_MaintProductsQuickEntry
                     svcLanguage.UpdateLocaleProperty(CInt(ddLanguage.SelectedValue), CInt(hdnProductID.Text), "Product", "Name", NameTextBox1.Text)
                     svcLanguage.UpdateLocaleProperty(CInt(ddLanguage.SelectedValue), CInt(hdnProductID.Text), "Product", "ShortDescription", ShortDescriptionTextBox.Text)
                     svcLanguage.UpdateLocaleProperty(CInt(ddLanguage.SelectedValue), CInt(hdnProductID.Text), "Product", "FullDescription", fck1.HtmlContent)
-                    svcLanguage.UpdateLocaleProperty(CInt(ddLanguage.SelectedValue), CInt(hdnProductID.Text), "Product", "MetaTitle", tmpMetaTitleTextBox)
-                    svcLanguage.UpdateLocaleProperty(CInt(ddLanguage.SelectedValue), CInt(hdnProductID.Text), "Product", "MetaKeywords", tmpMetaKeywordsTextBox)
-                    svcLanguage.UpdateLocaleProperty(CInt(ddLanguage.SelectedValue), CInt(hdnProductID.Text), "Product", "MetaDescription", tmpMetaDescriptionTextBox)
+                    svcLanguage.UpdateLocaleProperty(CInt(ddLanguage.SelectedValue), CInt(hdnProductID.Text), "Product", "MetaTitle", MetaTitleTextBox.Text)
+                    svcLanguage.UpdateLocaleProperty(CInt(ddLanguage.SelectedValue), CInt(hdnProductID.Text), "Product", "MetaKeywords", MetaKeywordsTextBox.Text)
+                    svcLanguage.UpdateLocaleProperty(CInt(ddLanguage.SelectedValue), CInt(hdnProductID.Text), "Product", "MetaDescription", MetaDescriptionTextBox.Text)
                     svcLanguage.UpdateLocaleProperty(CInt(ddLanguage.SelectedValue), CInt(hdnProductID.Text), "Product", "SeName", tmpSENameTextBox)
                     lblConfirmProduct.Text = "Language Updated Successfully"
 

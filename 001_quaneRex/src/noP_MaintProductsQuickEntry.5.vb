@@ -575,7 +575,7 @@ Partial Public Class noP_MaintProductsQuickEntry
                             .PictureBinary = b
                             ' In database mode the MIME type comes from the file path through
                             ' clsCommon.
-                            .MimeType = ow.DetermineImageMimeType(filePath)
+                            .MimeType = a.DetermineImageMimeType(filePath)
                             .IsNew = 0
                         End With
                         rtn = svcProduct.InsertPicture(pic)
@@ -655,7 +655,7 @@ Partial Public Class noP_MaintProductsQuickEntry
                         Dim pic As New Picture
                         With pic
                             .PictureBinary = b
-                            .MimeType = ow.DetermineImageMimeType(filePaths(iCount - 1))
+                            .MimeType = a.DetermineImageMimeType(filePaths(iCount - 1))
                             .IsNew = 0
                         End With
                         rtn = svcProduct.InsertPicture(pic)

@@ -60,9 +60,9 @@ Partial Public Class noP_MaintProductsQuickEntry
         fck1.HtmlContent = ""
 
 
-        tmpMetaTitleTextBox = ""
-        tmpMetaKeywordsTextBox = ""
-        tmpMetaDescriptionTextBox = ""
+        MetaTitleTextBox.Text = ""
+        MetaKeywordsTextBox.Text = ""
+        MetaDescriptionTextBox.Text = ""
         tmpSENameTextBox = ""
         'Label Product Variant
         NameTextBox1.Text = ""
@@ -88,9 +88,9 @@ Partial Public Class noP_MaintProductsQuickEntry
                     fck1.HtmlContent = s.FullDescription
                     gblFullDescription = s.FullDescription
 
-                    tmpMetaTitleTextBox = s.MetaTitle
-                    tmpMetaKeywordsTextBox = s.MetaKeywords
-                    tmpMetaDescriptionTextBox = s.MetaDescription
+                    MetaTitleTextBox.Text = s.MetaTitle
+                    MetaKeywordsTextBox.Text = s.MetaKeywords
+                    MetaDescriptionTextBox.Text = s.MetaDescription
 
                 Next
 
@@ -113,11 +113,11 @@ Partial Public Class noP_MaintProductsQuickEntry
                             fck1.HtmlContent = s.LocaleValue
 
                         Case "MetaTitle"
-                            tmpMetaTitleTextBox = s.LocaleValue
+                            MetaTitleTextBox.Text = s.LocaleValue
                         Case "MetaKeywords"
-                            tmpMetaKeywordsTextBox = s.LocaleValue
+                            MetaKeywordsTextBox.Text = s.LocaleValue
                         Case "MetaDescription"
-                            tmpMetaDescriptionTextBox = s.LocaleValue
+                            MetaDescriptionTextBox.Text = s.LocaleValue
                         Case "SeName"
                             tmpSENameTextBox = s.LocaleValue
 
@@ -146,12 +146,9 @@ Partial Public Class noP_MaintProductsQuickEntry
     End Sub
 
     ''' <summary>
-    ''' The handler is attached on every call, before the folder checks. Calling this twice
-    ''' therefore runs watcher_FileCreated twice for each new file.
+    ''' Points the watcher at the monitor folder; watcher_FileCreated handles its Created events.
     ''' </summary>
     Private Function CreateWatcher()
-
-        AddHandler watcher.Created, AddressOf watcher_FileCreated
 
         ' With no folder chosen, only a message is shown and nothing is watched.
         If txtPicFolderMonitor.Text = "" Then
@@ -173,7 +170,7 @@ Partial Public Class noP_MaintProductsQuickEntry
     ''' as a picture. The picture is then mapped to the product, the file is copied to the backup
     ''' folder and removed, and the picture list is rebound.
     ''' </summary>
-    Private Sub watcher_FileCreated(ByVal sender As Object, ByVal e As FileSystemEventArgs)
+    Private Sub watcher_FileCreated(ByVal sender As Object, ByVal e As FileSystemEventArgs) Handles watcher.Created
 
         Dim tmpresult As String
         ' DoSave runs first so the product record exists; any result other than "OK" ignores the

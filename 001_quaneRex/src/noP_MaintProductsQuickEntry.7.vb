@@ -247,7 +247,7 @@ Partial Public Class noP_MaintProductsQuickEntry
                             row2.Cells("colValidationFileMaximumSize").Value = colValidationFileMaximumSize
                         End If
                     Next
-                    gvAttr.Refresh()
+                    gvatt.Refresh()
                 Next
 
             Else 'Insert into attributevalue
@@ -299,7 +299,7 @@ Partial Public Class noP_MaintProductsQuickEntry
                                     row2.Cells("colType").Value = colType
                                 End If
                             Next
-                            gvAttr.Refresh()
+                            gvatt.Refresh()
                         Catch ex As Exception
 
                         End Try

@@ -430,7 +430,7 @@ Partial Public Class noP_MaintProductsQuickEntry
     ''' Checks the box by trying to convert it with the current culture. Text that fails, including
     ''' empty text, turns the box yellow and pulls focus back to it.
     ''' </summary>
-    Private Sub txtBasePrice_MouseLeave(sender As Object, e As EventArgs)
+    Private Sub txtBasePrice_MouseLeave(sender As Object, e As EventArgs) Handles txtBasePrice.MouseLeave
         Try
             Convert.ToDouble(txtBasePrice.Text.Trim)
         Catch ex As Exception
@@ -442,7 +442,7 @@ Partial Public Class noP_MaintProductsQuickEntry
     ''' <summary>
     ''' Same check as txtBasePrice_MouseLeave, applied to the base amount box.
     ''' </summary>
-    Private Sub txtBasePriceBaseAmount_MouseLeave(sender As Object, e As EventArgs)
+    Private Sub txtBasePriceBaseAmount_MouseLeave(sender As Object, e As EventArgs) Handles txtBasePriceBaseAmount.MouseLeave
         Try
             Convert.ToDouble(txtBasePriceBaseAmount.Text.Trim)
         Catch ex As Exception

@@ -67,7 +67,7 @@ Partial Public Class noP_MaintProductsQuickEntry
     ''' Created unconfigured; a FileSystemWatcher raises no events until a path is set and
     ''' EnableRaisingEvents is turned on.
     ''' </summary>
-    Dim watcher As New FileSystemWatcher()
+    Dim WithEvents watcher As New FileSystemWatcher()
 
 #Region "Declare Const"
     ''' <summary>
