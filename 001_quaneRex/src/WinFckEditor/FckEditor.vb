@@ -20,12 +20,14 @@ Namespace WinFckEditor
 
         End Sub
 
+        Private HtmlWithoutPage As String = ""
         ''' <summary>
-        ''' Until a document has loaded, reading returns an empty string and writing does nothing.
+        ''' Until a document has loaded (Mono's WebBrowser has no engine and loads none), the
+        ''' control keeps the text written to it and reads it back unchanged.
         ''' </summary>
         Public Property HtmlContent() As String
             Get
-                Dim RetVal As String = ""
+                Dim RetVal As String = HtmlWithoutPage
                 If WebBrowser2.Document IsNot Nothing Then
 
                     Dim DocText = WebBrowser2.Document.InvokeScript("GetXHTML")
@@ -37,6 +39,7 @@ Namespace WinFckEditor
 
             End Get
             Set(ByVal value As String)
+                HtmlWithoutPage = value
                 If WebBrowser2.Document IsNot Nothing Then
                     Try
 
