@@ -21,7 +21,7 @@ Partial Public Class frmMDI
     ''' </summary>
     Public Function SetChildPropertiesandShow(ByVal child)
 
-        child.MdiParent = Me
+        child.TopLevel = False
         child.WindowState = FormWindowState.Maximized
         child.Dock = DockStyle.Fill
         child.ShowIcon = False

@@ -128,6 +128,8 @@ Public Class noP_frmConfig
       Me.TabControl1.TabPages.Remove(TabSelectDBType)
 
       Me.TabControl1.TabPages.Remove(TabSQLCE)
+      ' Mono leaves the page that becomes selected by the removal hidden.
+      Me.TabControl1.SelectedTab.Show()
       regno = lm.ReadLicenseForKey("ProductNo")
       LanguageCode = frmMDI.SetLanguageCode(regno)
       ' FormClosed removes this form from FormsCollection again.
