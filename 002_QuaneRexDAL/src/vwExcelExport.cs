@@ -28,6 +28,7 @@ namespace QuaneRex.DAL
             // Sorting by the unique Id also keeps pages stable, so consecutive pages neither
             // overlap nor skip products. The Process…, OverWriteImages and image-name columns are
             // fixed literals and are not read from the product.
+            bool isActive = !isDeleted;
             var products = (from p in en.Products
                      orderby p.Id
                      where (p.Deleted == isDeleted )
@@ -38,7 +39,7 @@ namespace QuaneRex.DAL
                          ShowOnHomePage = p.ShowOnHomePage, MetaKeywords = p.MetaKeywords, MetaDescription = p.MetaDescription,
                          MetaTitle = p.MetaTitle, AdminComment = p.AdminComment,
                          SeName = (from q in en.UrlRecords                 
-                                   where q.EntityName == "Product" && q.IsActive == !isDeleted &&    q.EntityId == p.Id && q.LanguageId == 0
+                                   where q.EntityName == "Product" && q.IsActive == isActive &&    q.EntityId == p.Id && q.LanguageId == 0
                                    select q.Slug).FirstOrDefault(),
 
                          AllowCustomerReviews = p.AllowCustomerReviews, LimitedToStores = p.LimitedToStores,
