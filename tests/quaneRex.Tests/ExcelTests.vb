@@ -6,13 +6,18 @@ Imports System.Windows.Forms
 Imports quaneRex
 Imports QuaneRex.DAL
 
-''' <summary>
-''' The Excel Operations screens on small workbooks written here through the VM.xPort writer, run
-''' unlicensed against the store database of the test config. Every name and SKU they create starts
-''' with "xlt"; Dispose removes those rows again.
-''' </summary>
+' The Excel Operations screens, unlicensed, on workbooks written here through the VM.xPort writer.
+' Every name and SKU the tests create starts with "xlt"; Dispose removes those rows again.
 Public Class ExcelTests
     Implements IDisposable
+
+    ' The program's language (English), so the screens log and show their own texts.
+    Private Shared ReadOnly mdi As New frmMDI
+    Private ReadOnly language As String = mdi.LanguageCode
+
+    Public Sub New()
+        mdi.LanguageCode = "1"
+    End Sub
 
     Private ReadOnly tag As String = "xlt" & Guid.NewGuid().ToString("N").Substring(0, 8)
     Private ReadOnly folder As String = Path.Combine(Path.GetTempPath(), tag)
@@ -156,7 +161,7 @@ Public Class ExcelTests
         f.txtImport.Text = Book("Other", "ProcessThis", {"True"})
         Dim said = Answer(Sub() Click(f.btnPreview))
         f.Close()
-        Assert.Contains("Products", said)
+        Assert.Contains("The sheet Products could not be read", said)
         Assert.Null(f.radGridPreview.DataSource)
     End Sub
 
@@ -279,6 +284,7 @@ Public Class ExcelTests
             Next
         End Using
         If Directory.Exists(folder) Then Directory.Delete(folder, True)
+        mdi.LanguageCode = language
     End Sub
 
 End Class
