@@ -25,7 +25,7 @@ Public Class ExcelTests
         "ProcessManufacturers,ManufacturerList,ProcessImages,ImagePath,ImageName,ProcessVariantImage,VariantImageName," &
         "AvailableStartDateTimeUtc,AvailableEndDateTimeUtc"
 
-    ' Writes a one-sheet workbook (first row the column names) and returns its path.
+    ' A one-sheet workbook, the first row the column names.
     Private Function Book(sheet As String, cols As String, ParamArray rows As Object()()) As String
         Dim dt As New DataTable(sheet)
         For Each c In cols.Split(","c)
@@ -61,7 +61,7 @@ Public Class ExcelTests
         Assert.False(t IsNot Nothing AndAlso t.IsAlive, "worker still running")
     End Sub
 
-    ' Runs the action while every message box that opens is answered No; returns the boxes' texts.
+    ' Runs the action answering No to every message box; returns their texts.
     Private Shared Function Answer(action As Action) As String
         Dim said As New Text.StringBuilder
         Dim tm As New Windows.Forms.Timer With {.Interval = 100}
@@ -82,7 +82,7 @@ Public Class ExcelTests
         Return said.ToString()
     End Function
 
-    ' Opens the screen, names the workbook, runs the button's job and returns the results list.
+    ' Opens the screen on the workbook, runs the button's job, returns the results list.
     Private Shared Function Run(f As Form, file As String, button As Control, Optional threaded As Boolean = True) As String
         f.Show()
         Application.DoEvents()
@@ -276,7 +276,8 @@ Public Class ExcelTests
             Next
             en.ExecuteStoreCommand("DELETE FROM RelatedProduct WHERE ProductId1 IN (SELECT Id FROM Product WHERE Name LIKE 'xlt%')")
             en.ExecuteStoreCommand("DELETE FROM TierPrice WHERE ProductVariantId IN (SELECT Id FROM ProductVariant WHERE Sku LIKE 'xlt%')")
-            en.ExecuteStoreCommand("DELETE FROM LocalizedProperty WHERE LocaleValue IN ('Nom', 'variante')")
+            en.ExecuteStoreCommand("DELETE FROM LocalizedProperty WHERE LocaleKeyGroup LIKE 'Product%' AND EntityId IN (SELECT Id FROM Product WHERE Name LIKE 'xlt%' " &
+                                   "UNION SELECT Id FROM ProductVariant WHERE Sku LIKE 'xlt%')")
             en.ExecuteStoreCommand("DELETE FROM UrlRecord WHERE Slug LIKE 'xlt%'")
             en.ExecuteStoreCommand("DELETE FROM ProductVariant WHERE Sku LIKE 'xlt%'")
             For Each t In {"Product", "Category", "Manufacturer"}
