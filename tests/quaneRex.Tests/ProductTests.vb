@@ -1,0 +1,268 @@
+Imports System.Windows.Forms
+Imports quaneRex
+Imports QuaneRex.DAL
+
+' Product screens (Quick Entry, Bulk Edit, images, related products, cross sells) behind the licence
+' check: no QuaneRex.lic, so the program runs as an unlicensed trial.
+Public Class ProductTests
+
+    Public Sub New()
+        quaneRex.My.MyProject.Forms.frmMDI.LanguageCode = "1"
+    End Sub
+
+    Private Shared Function NewImage() As String
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".png")
+        Using bm As New Drawing.Bitmap(8, 6)
+            bm.Save(path, Drawing.Imaging.ImageFormat.Png)
+        End Using
+        Return path
+    End Function
+
+    ' Raises the control's DragDrop event as a file dropped from the desktop does.
+    Private Shared Sub DropFile(ctl As Control, path As String)
+        Dim e As New DragEventArgs(New DataObject(DataFormats.FileDrop, New String() {path}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)
+        GetType(Control).GetMethod("OnDragDrop", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ctl, New Object() {e})
+    End Sub
+
+    ' Answers the next message box the screen shows with the given button, as a user would.
+    Private Shared Sub AnswerNextMessageBox(button As String)
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               For Each frm As Form In Application.OpenForms
+                                   If frm.Modal Then
+                                       t.Stop()
+                                       For Each b As Button In frm.Controls.OfType(Of Button)()
+                                           If b.Text.Replace("&", "") = button Then b.PerformClick()
+                                       Next
+                                       Exit For
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+    End Sub
+
+    ' Drops a tree node on the node under it in the target tree, as a drag with the mouse does.
+    Private Shared Sub DragNode(node As TreeNode, target As TreeNode)
+        Dim p As Drawing.Point = target.TreeView.PointToScreen(New Drawing.Point(target.Bounds.X + 2, target.Bounds.Y + 2))
+        Dim e As New DragEventArgs(New DataObject(node), 0, p.X, p.Y, DragDropEffects.Move, DragDropEffects.Move)
+        GetType(Control).GetMethod("OnDragDrop", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(target.TreeView, New Object() {e})
+    End Sub
+
+    ' Types a value into a grid cell and leaves the cell, as a user editing the grid does.
+    Private Shared Sub EditCell(grid As Control, row As Integer, column As String, value As String)
+        Dim view As DataGridView = grid.Controls.OfType(Of DataGridView)().First()
+        Application.DoEvents()
+        view.CurrentCell = view.Rows(row).Cells(column)
+        view.BeginEdit(True)
+        view.EditingControl.Text = value
+        view.EndEdit()
+        Application.DoEvents()
+    End Sub
+
+    Private Shared Function NewProduct(name As String) As Integer
+        Return New svcProduct().InsertProductQuery(New Product With {.Name = name, .CreatedOnUtc = Now, .UpdatedOnUtc = Now, .Published = True})
+    End Function
+
+    Private Shared Function NewCategory() As Integer
+        Return New QuaneRex.BAL.Categories().InsertCategory("Cat " & Guid.NewGuid().ToString("N").Substring(0, 6), False, "", 1, "", "", "", "", 0, 0, 4, "", True, False, 1, Now, Now)
+    End Function
+
+    <Fact>
+    Public Sub QuickEntryInsertsUpdatesAndDeletesProductWithCategoryPictureAndUrl()
+        Dim catId As Integer = NewCategory()
+        Dim name As String = "Quick " & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim pid As Integer
+        Using f As New noP_MaintProductsQuickEntry()
+            f.Show()
+            f.NameTextBox1.Text = name
+            f.PriceTextBox.Text = "12.5"
+            f.gblFullDescription = "<p>Long text</p>"
+            f.btnProductSubmit.PerformClick()
+            pid = CInt(f.hdnProductID.Text)
+            Assert.Equal(name.ToLower.Replace(" ", "-"), New svcProduct().GetSlugByEntID_EntName_Language(pid, 0, "Product"))
+
+            f.LoadGlobalCatTable()
+            f.pg.SelectedPage = f.pgCat
+            f.listCat.SetItemChecked(Enumerable.Range(0, f.listCat.Items.Count).First(Function(i) f.listCat.Items(i).ToString.EndsWith("(Id=" & catId & ")")), True)
+            Assert.Single(New QuaneRex.BAL.Category_Mappings().GetDataByProductIDCatID(pid, catId))
+
+            DropFile(f.txtAddproductImage, NewImage())
+            Assert.Equal(1, f.lcPic.Items.Count)
+        End Using
+
+        Using f As New noP_MaintProductsQuickEntry()
+            f.Show()
+            f.txtSearchBy.Text = name
+            f.btnGetProducts.PerformClick()
+            Assert.Equal(name, f.NameTextBox1.Text)
+            Assert.Equal(1, f.lcPic.Items.Count)
+            f.PriceTextBox.Text = "20"
+            f.btnProductSubmit.PerformClick()
+            Dim saved As Product = New svcProduct().GetProductDataByProductID(pid).Single
+            Assert.Equal(20D, saved.Price)
+            Assert.Equal("<p>Long text</p>", saved.FullDescription)
+            Assert.Equal(name.ToLower.Replace(" ", "-"), f.txtSEOName.Text)
+
+            f.btnproductdelete.PerformClick()
+            Assert.Empty(New svcProduct().GetProductDataByProductID(pid))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub QuickEntryRefusesInsertAtUnlicensedLimit()
+        Dim svc As New svcProduct
+        Dim fillers As New List(Of Integer)
+        Try
+            While svc.CountAllProducts() < 100
+                fillers.Add(NewProduct("Limit filler"))
+            End While
+            Dim before As Integer = svc.CountAllProducts()
+            Using f As New noP_MaintProductsQuickEntry()
+                f.Show()
+                f.NameTextBox1.Text = "Over the limit"
+                AnswerNextMessageBox("OK")
+                f.btnProductSubmit.PerformClick()
+                Assert.Equal("", f.hdnProductID.Text)
+                Assert.Equal("", f.NameTextBox1.Text)
+            End Using
+            Assert.Equal(before, svc.CountAllProducts())
+        Finally
+            fillers.ForEach(Sub(id) svc.DeleteProductByProductID(id))
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub QuickEntrySavesTranslatedMetaTextsFromTheirBoxes()
+        Dim en As New nopEntities
+        Dim lang As New Language With {.Name = "Zz test", .Published = True, .DisplayOrder = 99}
+        en.Languages.AddObject(lang)
+        en.SaveChanges()
+        Dim pid As Integer = NewProduct("Translated " & Guid.NewGuid().ToString("N").Substring(0, 8))
+        Try
+            Using f As New noP_MaintProductsQuickEntry()
+                f.Show()
+                f.txtSearchBy.Text = New svcProduct().GetProductDataByProductID(pid).Single.Name
+                f.btnGetProducts.PerformClick()
+                f.ddLanguage.SelectedIndex = f.ddLanguage.Items.Count - 1
+                f.NameTextBox1.Text = "Nom"
+                f.MetaTitleTextBox.Text = "Titre"
+                f.btnProductSubmit.PerformClick()
+                f.ddLanguage.SelectedIndex = 0
+                Assert.NotEqual("Titre", f.MetaTitleTextBox.Text)
+                f.ddLanguage.SelectedIndex = f.ddLanguage.Items.Count - 1
+                Assert.Equal("Titre", f.MetaTitleTextBox.Text)
+                Assert.Equal("Nom", f.NameTextBox1.Text)
+            End Using
+            Assert.Equal("Titre", New svcLanguage().GetLocalizedPropertiesForProductIDandLanguageIDandLocale(lang.Id, pid, "Product", "MetaTitle").Single.LocaleValue)
+        Finally
+            For Each lp In en.LocalizedProperties.Where(Function(z) z.LanguageId = lang.Id).ToList()
+                en.LocalizedProperties.DeleteObject(lp)
+            Next
+            en.Languages.DeleteObject(lang)
+            en.SaveChanges()
+            Call New svcProduct().DeleteProductByProductID(pid)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ImagesScreenAddsAndRemovesDroppedPicture()
+        Dim name As String = "Imaged " & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim pid As Integer = NewProduct(name)
+        Try
+            Using f As New noP_MaintImages()
+                f.Show()
+                f.txtSearchBy.Text = name
+                f.btnLoadProducts.PerformClick()
+                DropFile(f.txtDragDrop, NewImage())
+                Assert.Equal(1, f.drImages.ItemCount)
+                Assert.Single(New svcProduct().GetAllProductPictureDataByProductID(pid))
+                f.BindingNavigatorDeleteItem.PerformClick()
+                Assert.Empty(New svcProduct().GetAllProductPictureDataByProductID(pid))
+            End Using
+        Finally
+            Call New svcProduct().DeleteProductByProductID(pid)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub RelatedAndCrossSellPairsAreAddedAndRemovedByDragging()
+        Dim prefix As String = "Pair " & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim a As Integer = NewProduct(prefix & " A")
+        Dim b As Integer = NewProduct(prefix & " B")
+        Dim svc As New svcProduct
+        Try
+            Using f As New noP_MaintRelatedProducts()
+                f.Show()
+                f.txtSearchBy.Text = prefix
+                f.txtSearchByProd.Text = prefix
+                f.btnFilterRel.PerformClick()
+                f.btnFilterProd.PerformClick()
+                DragNode(f.tvProducts.Nodes(b.ToString), f.tvMap.Nodes(a.ToString))
+                Assert.Equal(b, svc.FillByProductID1(a).Single.ProductId2)
+                DragNode(f.tvMap.Nodes(a.ToString).Nodes(0), f.tvProducts.Nodes(0))
+                Assert.Empty(svc.FillByProductID1(a))
+            End Using
+            Using f As New noP_MaintProductsCrossSell()
+                f.Show()
+                f.txtSearchBy.Text = prefix
+                f.txtSearchByProd.Text = prefix
+                f.btnFilterRel.PerformClick()
+                f.btnFilterProd.PerformClick()
+                DragNode(f.tvProducts.Nodes(b.ToString), f.tvMap.Nodes(a.ToString))
+                Assert.Equal(b, svc.FillByProductID1CrossSell(a).Single.ProductId2)
+                DragNode(f.tvMap.Nodes(a.ToString).Nodes(0), f.tvProducts.Nodes(0))
+                Assert.Empty(svc.FillByProductID1CrossSell(a))
+            End Using
+        Finally
+            svc.DeleteProductByProductID(a)
+            svc.DeleteProductByProductID(b)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub BulkEditWritesEditedCellsAndSavesLoadsAndDeletesLayout()
+        Dim name As String = "Bulk " & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim layout As String = "layout " & Guid.NewGuid().ToString("N").Substring(0, 6)
+        Dim a As Integer = NewProduct(name & " A")
+        Dim b As Integer = NewProduct(name & " B")
+        Dim svc As New svcProduct
+        Try
+            Using f As New frmBulkEdit()
+                f.Show()
+                f.txtSearchBy.Text = name
+                f.btnGetProducts.PerformClick()
+                ' With several rows an edit waits until the user moves to another row.
+                Dim rowA As Integer = If(CInt(f.gvProducts.Rows(0).Cells("Id").Value) = a, 0, 1)
+                EditCell(f.gvProducts, rowA, "MetaTitle", "Row title")
+                Assert.Null(svc.GetProductDataByProductID(a).Single.MetaTitle)
+                EditCell(f.gvProducts, 1 - rowA, "MetaTitle", "")
+                Assert.Equal("Row title", svc.GetProductDataByProductID(a).Single.MetaTitle)
+                ' With one row the edit is written at once.
+                f.txtSearchBy.Text = name & " B"
+                f.btnGetProducts.PerformClick()
+                EditCell(f.gvProducts, 0, "MetaTitle", "Bulk title")
+                Assert.Equal("Bulk title", svc.GetProductDataByProductID(b).Single.MetaTitle)
+
+                f.gvProducts.Columns("Sku").IsVisible = False
+                f.ddGridLayout.Text = layout
+                AnswerNextMessageBox("Yes")
+                f.btnSaveLayout.PerformClick()
+                Dim saved As List(Of QuaneRexBulkEdit) = New svcBulkEdit().GetBulkEditByScreenNameLayoutName("BulkEditProducts", layout)
+                Assert.Contains(saved, Function(c) c.CoName = "Name")
+                Assert.DoesNotContain(saved, Function(c) c.CoName = "Sku")
+
+                f.ddGridLayout.SelectedIndex = f.ddGridLayout.FindStringExact("default")
+                Assert.True(f.gvProducts.Columns("Sku").IsVisible)
+                f.ddGridLayout.SelectedIndex = f.ddGridLayout.FindStringExact(layout)
+                Assert.False(f.gvProducts.Columns("Sku").IsVisible)
+
+                AnswerNextMessageBox("Yes")
+                f.btnDelete.PerformClick()
+                Assert.Empty(New svcBulkEdit().GetBulkEditByScreenNameLayoutName("BulkEditProducts", layout))
+            End Using
+        Finally
+            svc.DeleteProductByProductID(a)
+            svc.DeleteProductByProductID(b)
+        End Try
+    End Sub
+End Class
