@@ -3,7 +3,10 @@
 set -euo pipefail
 cd "$(dirname "$0")"
 export MONO_IOMAP=all
-[ -f stubs/database/start-db.sh ] && bash stubs/database/start-db.sh
+# The tests get a fresh store of their own (nop_test), so the program's database nop is left alone.
+bash stubs/database/start-db.sh
+mariadb --protocol=socket -uroot -e "DROP DATABASE IF EXISTS nop_test"
+bash stubs/database/start-db.sh nop_test
 dotnet build QuaneRex.slnx -c Release -nologo -v q
 pkill -f LicenceServer.exe || true
 (mono stubs/LicenceServer/bin/Release/net48/LicenceServer.exe 8731 >/dev/null 2>&1 &)
@@ -14,6 +17,7 @@ for dll in tests/*/bin/Release/net48/*.Tests.dll; do
   name=$(basename "$dll" .dll)
   # The runner sits beside the tests, so that Application.StartupPath is the program's folder.
   cp "$runner"/* "$(dirname "$dll")"/
+  sed -i 's/initial catalog=nop;/initial catalog=nop_test;/' "$dll.config"
   (cd "$(dirname "$dll")" && xvfb-run -a mono xunit.console.exe "$(basename "$dll")" -noshadow -parallel none -xml "$OLDPWD/TestResults/$name.xml") || status=1
 done
 python3 - TestResults/*.xml <<'PY'

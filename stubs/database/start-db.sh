@@ -3,12 +3,12 @@
 # Run as root. Starts MariaDB when it is not running (old_mode=NO_NULL_COLLATION_IDS, which the
 # MySql.Data 6.9 connector needs), creates the user that app.config names and, when database `nop`
 # is missing, creates it from the DAL's schema script, the program's QuaneRex tables script and the
-# sample store in this folder.
+# sample store in this folder. ./start-db.sh NAME does the same for database NAME.
 # Idempotent and quiet; prints only errors.
 set -e
 here=$(cd "$(dirname "$0")" && pwd)
 root=$(cd "$here/../.." && pwd)
-db=nop
+db=${1:-nop}   # the database to make sure of: nop, or the one named on the command line
 dbuser=quanerex
 dbpass=quanerex
 sql() { mariadb --protocol=socket -uroot "$@"; }
