@@ -91,8 +91,8 @@ namespace QuaneRex.DAL
             // deleted. An empty list saves nothing.
             foreach (var item in UrlRecords)
             {
-                en.UrlRecords.Attach(item);
-                en.UrlRecords.Remove(item);
+                // The list is untracked: remove the context's own copy of each record.
+                en.UrlRecords.Remove(en.UrlRecords.Single(u => u.Id == item.Id));
 
                 en.SaveChanges();
             }
