@@ -822,8 +822,9 @@ Partial Public Class noP_MaintProductsQuickEntry
         Dim fi As New IO.FileInfo(filepath)
         myExtension = LCase(fi.Extension)
 
+        ' A registry without the MIME database (Mono's) gives no match.
         For Each mimeKey In _
-            root.OpenSubKey("MIME\Database\Content Type").GetSubKeyNames()
+            If(root.OpenSubKey("MIME\Database\Content Type")?.GetSubKeyNames(), New String() {})
 
             Dim rkThisMime As Microsoft.Win32.RegistryKey = _
                 root.OpenSubKey("MIME\Database\Content Type\" _
