@@ -90,6 +90,20 @@ Public Class StartTests
         Assert.False(m.lblProductsEditVariants.Enabled)
     End Sub
 
+    <Fact>
+    Public Sub ActivationScreenShowsTheLicenceServersRefusal()
+        WriteLicence("ProductNo", "NOPPR-ENXXX-XXXXX-XXXXX-XXXXX", "ThisIsTheEnd", "NOPPR-ENXXX-XXXXX-XXXXX-XXXXX")
+        Dim f As New frmLicense
+        f.Show()
+        Application.DoEvents()
+        Assert.True(f.pnlVerify.Enabled)
+        f.txtOrderNo.Text = tag
+        f.txtEmail.Text = tag & "@example.com"
+        Click(f.btnVerify)
+        Assert.Equal("The order number and email address could not be verified.", f.lblVerify.Text)
+        Assert.False(f.btnUpdate.Visible)
+    End Sub
+
     Private Function AddCustomer(name As String, formatId As Integer, password As String, Optional salt As String = Nothing,
                                  Optional admin As Boolean = True, Optional active As Boolean = True, Optional deleted As Boolean = False) As String
         Dim c As New Customer With {.Email = tag & name & "@example.com", .Username = tag & name, .PasswordFormatId = formatId,
