@@ -209,14 +209,18 @@ Public Class frmCategoryStoreMapping
                 For Each nodeMoving In tvcat1.SelectedNodes
 
                     ' blnTop becomes True only when the node dropped on has a parent, so
-                    ' intParentId takes the parent's Name. A drop on a store root throws on
-                    ' Parent, which leaves blnTop False and takes the store Id from the root
-                    ' itself.
+                    ' intParentId takes the Name of its store root. A drop on a store root
+                    ' throws on Parent, which leaves blnTop False and takes the store Id from
+                    ' the root itself.
                     Dim blnTop As Boolean = False
                     Dim intCatID As Integer = nodeMoving.Name
                     Dim intParentId As Integer
                     Try
-                        intParentId = nodeOver.Parent.Name
+                        Dim storeNode As TreeNode = nodeOver.Parent
+                        Do While storeNode.Parent IsNot Nothing
+                            storeNode = storeNode.Parent
+                        Loop
+                        intParentId = storeNode.Name
                         blnTop = True
                     Catch ex As Exception
                         intParentId = nodeOver.Name
@@ -307,7 +311,7 @@ Public Class frmCategoryStoreMapping
 
 
                 For Each n As TreeNode In list
-                    tvStores.Nodes.Remove(n)
+                    n.Remove()
                 Next
 
             End If

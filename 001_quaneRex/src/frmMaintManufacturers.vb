@@ -15,7 +15,7 @@ Imports QuaneRex.BAL
 
 Public Class frmMaintManufacturers
 
-    Private Sub noP_MaintValueTables_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
+    Private Sub noP_MaintValueTables_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         FormsCollection.Forms.Remove(Me)
     End Sub
     Private bsSetting As New BindingSource
@@ -52,7 +52,7 @@ Public Class frmMaintManufacturers
         ClearFields()
     End Sub
 
-    Private Sub noP_MaintValueTables_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub noP_MaintValueTables_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         FormsCollection.Forms.Add(Me)
     End Sub
 

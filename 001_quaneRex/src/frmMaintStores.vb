@@ -11,7 +11,7 @@ Imports QuaneRex.DAL
 Public Class frmMaintStores
     Inherits frmCommon
 
-    Private Sub noP_MaintValueTables_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
+    Private Sub noP_MaintValueTables_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' Takes this form out of the shared FormsCollection list that the load handler adds it to.
         FormsCollection.Forms.Remove(Me)
     End Sub
@@ -48,7 +48,7 @@ Public Class frmMaintStores
 
     End Sub
 
-    Private Sub noP_MaintValueTables_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub noP_MaintValueTables_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         FormsCollection.Forms.Add(Me)
     End Sub
 

@@ -222,7 +222,7 @@ Public Class frmManufacturerStoreMapping
                 Next
 
                 For Each node In nodelist
-                    tvStores.Nodes.Remove(node)
+                    node.Remove()
                 Next
             End If
         End If

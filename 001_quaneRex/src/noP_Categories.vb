@@ -498,7 +498,7 @@ Public Class noP_Categories
         Dim catID As String = lblPID.Text
         If (e.Data.GetDataPresent(DataFormats.FileDrop)) Then
             Dim myFiles() As String = e.Data.GetData(DataFormats.FileDrop)
-            For i As Integer = 1 To myFiles.Length Step 2
+            For i As Integer = 1 To myFiles.Length
                 Dim sr_Stream As New System.IO.FileStream(myFiles(i - 1), System.IO.FileMode.Open)
                 Dim imageByteArray(sr_Stream.Length) As Byte
                 sr_Stream.Read(imageByteArray, 0, sr_Stream.Length)

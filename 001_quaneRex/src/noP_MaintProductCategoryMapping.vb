@@ -278,7 +278,7 @@ Public Class noP_MaintProductCategoryMapping
                         Next
 
                         For Each noder2 As TreeNode In mylist
-                            tvcat1.Nodes.Remove(noder2)
+                            noder2.Remove()
                         Next
                     End If
                 End If

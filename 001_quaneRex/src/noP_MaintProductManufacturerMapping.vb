@@ -225,7 +225,7 @@ Public Class noP_MaintProductManufacturerMapping
                     Next
 
                     For Each node As TreeNode In nodelist
-                        tvcat1.Nodes.Remove(node)
+                        node.Remove()
                     Next
 
                 End If
