@@ -138,7 +138,7 @@ Public Class noP_MaintImages
             Exit Sub
         End If
         ' The selected option's translated text is passed as the kind of search.
-        products = prods.GetProductSelectedEF(cmbSearchBy.SelectedItem, criteria, False)
+        products = prods.GetProductSelectedEF(cmbSearchBy.SelectedItem, criteria, False, False, False)
         ' When nothing comes back, the grid keeps its previous rows.
         If products Is Nothing Then
             drImages.Refresh()
@@ -453,7 +453,7 @@ Public Class noP_MaintImages
             If dgProducts.Columns(item).HeaderText = "Name" Then
                 dgProducts.Columns.Item(item).Visible = True
                 dgProducts.Columns.Item(item).Width = 300
-            ElseIf dgProducts.Columns(item).HeaderText = "SKU" Then
+            ElseIf dgProducts.Columns(item).HeaderText = "Sku" Then
                 dgProducts.Columns.Item(item).Width = 100
                 dgProducts.Columns(item).Visible = True
             Else
