@@ -197,13 +197,14 @@ namespace QuaneRex.DAL
         }
 
         /// <summary>
-        /// Returns products mapped to a category whose name contains tmpCriteria, ordered by Name
+        /// Returns products mapped to the category whose id is tmpCriteria (the search screens pass
+        /// the id of the category chosen in their list), ordered by Name
         /// </summary>
         public List<Product> GetDataByCategory(bool chkDeleted, string tmpCriteria, bool blnGetComplete)
         {
+            int catId = Convert.ToInt32(tmpCriteria);
             var ids = from m in en.Product_Category_Mapping
-                      join c in en.Categories on m.CategoryId equals c.Id
-                      where c.Name.Contains(tmpCriteria)
+                      where m.CategoryId == catId
                       select m.ProductId;
             return GetDataByProductIds(ids, chkDeleted, blnGetComplete);
         }
@@ -214,21 +215,22 @@ namespace QuaneRex.DAL
         public List<Product> GetDataByCategoryNL(bool chkDeleted, string tmpCriteria, bool blnGetComplete)
         {
             var prev100 = (from o in en.Products orderby o.Id select o.Id).Take(100).ToList();
+            int catId = Convert.ToInt32(tmpCriteria);
             var ids = from m in en.Product_Category_Mapping
-                      join c in en.Categories on m.CategoryId equals c.Id
-                      where c.Name.Contains(tmpCriteria) && prev100.Contains(m.ProductId)
+                      where m.CategoryId == catId && prev100.Contains(m.ProductId)
                       select m.ProductId;
             return GetDataByProductIds(ids, chkDeleted, blnGetComplete);
         }
 
         /// <summary>
-        /// Returns products mapped to a manufacturer whose name contains tmpCriteria, ordered by Name
+        /// Returns products mapped to the manufacturer whose id is tmpCriteria (the search screens
+        /// pass the id of the manufacturer chosen in their list), ordered by Name
         /// </summary>
         public List<Product> GetDataByManufacturer(bool chkDeleted, string tmpCriteria, bool blnGetComplete)
         {
+            int manId = Convert.ToInt32(tmpCriteria);
             var ids = from m in en.Product_Manufacturer_Mapping
-                      join f in en.Manufacturers on m.ManufacturerId equals f.Id
-                      where f.Name.Contains(tmpCriteria)
+                      where m.ManufacturerId == manId
                       select m.ProductId;
             return GetDataByProductIds(ids, chkDeleted, blnGetComplete);
         }
@@ -239,9 +241,9 @@ namespace QuaneRex.DAL
         public List<Product> GetDataByManufacturerNL(bool chkDeleted, string tmpCriteria, bool blnGetComplete)
         {
             var prev100 = (from o in en.Products orderby o.Id select o.Id).Take(100).ToList();
+            int manId = Convert.ToInt32(tmpCriteria);
             var ids = from m in en.Product_Manufacturer_Mapping
-                      join f in en.Manufacturers on m.ManufacturerId equals f.Id
-                      where f.Name.Contains(tmpCriteria) && prev100.Contains(m.ProductId)
+                      where m.ManufacturerId == manId && prev100.Contains(m.ProductId)
                       select m.ProductId;
             return GetDataByProductIds(ids, chkDeleted, blnGetComplete);
         }
