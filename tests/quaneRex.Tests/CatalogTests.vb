@@ -15,6 +15,11 @@ Public Class CatalogTests
 
     Private ReadOnly tag As String = "cat" & Guid.NewGuid().ToString("N").Substring(0, 8)
 
+    Public Sub New()
+        ' English, as the program's start sets it; the search drop-downs hold its texts.
+        quaneRex.My.MyProject.Forms.frmMDI.LanguageCode = "1"
+    End Sub
+
     Private Shared Sub Raise(c As Control, name As String, e As EventArgs)
         GetType(Control).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {e})
         Application.DoEvents()
@@ -245,6 +250,10 @@ Public Class CatalogTests
         Click(f.btnLoadProducts)
         Drag(Find(f.tvProducts, p.Id), Find(f.tvcat1, cat))
         Assert.Single(New BAL.Category_Mappings().GetDataByProductIDCatID(p.Id, cat))
+        f.cmbSearchBy.SelectedIndex = 3
+        f.cmbSearchCriteria.SelectedItem = f.cmbSearchCriteria.Items.Cast(Of ComboBoxItem).Single(Function(i) CStr(i.Value) = CStr(cat))
+        Click(f.btnLoadProducts)
+        Assert.Equal(CStr(p.Id), f.tvProducts.Nodes.Cast(Of TreeNode).Single().Name)
         Answer(DialogResult.Yes, Sub() f.chkLoadExistingAssignments.Checked = True)
         Dim mapped = Find(f.tvcat1, cat).Nodes.Cast(Of TreeNode).Single()
         Assert.Equal(CStr(p.Id), mapped.Name)
