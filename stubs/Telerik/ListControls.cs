@@ -183,7 +183,21 @@ namespace Telerik.WinControls.UI
         public new object DataSource
         {
             get { return dataSource; }
-            set { dataSource = value; Items.Fill(dataSource, displayMember, valueMember); }
+            set
+            {
+                // A bound list that changes later (e.g. a BindingSource filled after binding) refills the items.
+                var oldList = dataSource as IBindingList;
+                if (oldList != null) oldList.ListChanged -= OnSourceListChanged;
+                dataSource = value;
+                var newList = dataSource as IBindingList;
+                if (newList != null) newList.ListChanged += OnSourceListChanged;
+                Items.Fill(dataSource, displayMember, valueMember);
+            }
+        }
+
+        private void OnSourceListChanged(object sender, ListChangedEventArgs e)
+        {
+            if (e.ListChangedType == ListChangedType.Reset) Items.Fill(dataSource, displayMember, valueMember);
         }
 
         public new string DisplayMember

@@ -19,7 +19,7 @@ VALUES (1, 'admin', 'admin@example.com', 'D4B9789EC1CD36387F2107DDF1B7E330C6A077
 INSERT INTO `Customer_CustomerRole_Mapping` (`Customer_Id`, `CustomerRole_Id`) VALUES (1, 1), (1, 2);
 
 INSERT INTO `Language` (`Id`, `Name`, `Published`, `DisplayOrder`) VALUES (1, 'English', 1, 1);
-INSERT INTO `CategoryTemplate` (`Id`, `Name`, `DisplayOrder`) VALUES (1, 'Products in Grid or Lines', 1);
-INSERT INTO `ManufacturerTemplate` (`Id`, `Name`, `DisplayOrder`) VALUES (1, 'Products in Grid or Lines', 1);
+INSERT INTO `CategoryTemplate` (`Id`, `Name`, `DisplayOrder`) VALUES (1, 'Products in Grid or Lines', 1), (2, 'Products in Lines', 2);
+INSERT INTO `ManufacturerTemplate` (`Id`, `Name`, `DisplayOrder`) VALUES (1, 'Products in Grid or Lines', 1), (2, 'Products in Lines', 2);
 INSERT INTO `ProductTemplate` (`Id`, `Name`, `DisplayOrder`) VALUES (1, 'Simple product', 1);
 INSERT INTO `TaxCategory` (`Id`, `Name`, `DisplayOrder`) VALUES (1, 'Books', 1), (2, 'Electronics', 2), (3, 'Apparel', 3);
