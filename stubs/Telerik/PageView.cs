@@ -130,7 +130,8 @@ namespace Telerik.WinControls.UI
         public override string Text
         {
             get { return base.Text; }
-            set { base.Text = value; Item.Button.Text = value; }
+            // The button takes the page's name too, so a form's label pass gives it the page's text.
+            set { base.Text = value; Item.Button.Text = value; Item.Button.Name = Name; }
         }
     }
 
