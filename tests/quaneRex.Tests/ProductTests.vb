@@ -72,40 +72,44 @@ Public Class ProductTests
         Dim catId As Integer = NewCategory()
         Dim name As String = "Quick " & Guid.NewGuid().ToString("N").Substring(0, 8)
         Dim pid As Integer
-        Using f As New noP_MaintProductsQuickEntry()
-            f.Show()
-            f.NameTextBox1.Text = name
-            f.PriceTextBox.Text = "12.5"
-            f.gblFullDescription = "<p>Long text</p>"
-            f.btnProductSubmit.PerformClick()
-            pid = CInt(f.hdnProductID.Text)
-            Assert.Equal(name.ToLower.Replace(" ", "-"), New svcProduct().GetSlugByEntID_EntName_Language(pid, 0, "Product"))
+        Try
+            Using f As New noP_MaintProductsQuickEntry()
+                f.Show()
+                f.NameTextBox1.Text = name
+                f.PriceTextBox.Text = "12.5"
+                f.gblFullDescription = "<p>Long text</p>"
+                f.btnProductSubmit.PerformClick()
+                pid = CInt(f.hdnProductID.Text)
+                Assert.Equal(name.ToLower.Replace(" ", "-"), New svcProduct().GetSlugByEntID_EntName_Language(pid, 0, "Product"))
 
-            f.LoadGlobalCatTable()
-            f.pg.SelectedPage = f.pgCat
-            f.listCat.SetItemChecked(Enumerable.Range(0, f.listCat.Items.Count).First(Function(i) f.listCat.Items(i).ToString.EndsWith("(Id=" & catId & ")")), True)
-            Assert.Single(New QuaneRex.BAL.Category_Mappings().GetDataByProductIDCatID(pid, catId))
+                f.LoadGlobalCatTable()
+                f.pg.SelectedPage = f.pgCat
+                f.listCat.SetItemChecked(Enumerable.Range(0, f.listCat.Items.Count).First(Function(i) f.listCat.Items(i).ToString.EndsWith("(Id=" & catId & ")")), True)
+                Assert.Single(New QuaneRex.BAL.Category_Mappings().GetDataByProductIDCatID(pid, catId))
 
-            DropFile(f.txtAddproductImage, NewImage())
-            Assert.Equal(1, f.lcPic.Items.Count)
-        End Using
+                DropFile(f.txtAddproductImage, NewImage())
+                Assert.Equal(1, f.lcPic.Items.Count)
+            End Using
 
-        Using f As New noP_MaintProductsQuickEntry()
-            f.Show()
-            f.txtSearchBy.Text = name
-            f.btnGetProducts.PerformClick()
-            Assert.Equal(name, f.NameTextBox1.Text)
-            Assert.Equal(1, f.lcPic.Items.Count)
-            f.PriceTextBox.Text = "20"
-            f.btnProductSubmit.PerformClick()
-            Dim saved As Product = New svcProduct().GetProductDataByProductID(pid).Single
-            Assert.Equal(20D, saved.Price)
-            Assert.Equal("<p>Long text</p>", saved.FullDescription)
-            Assert.Equal(name.ToLower.Replace(" ", "-"), f.txtSEOName.Text)
+            Using f As New noP_MaintProductsQuickEntry()
+                f.Show()
+                f.txtSearchBy.Text = name
+                f.btnGetProducts.PerformClick()
+                Assert.Equal(name, f.NameTextBox1.Text)
+                Assert.Equal(1, f.lcPic.Items.Count)
+                f.PriceTextBox.Text = "20"
+                f.btnProductSubmit.PerformClick()
+                Dim saved As Product = New svcProduct().GetProductDataByProductID(pid).Single
+                Assert.Equal(20D, saved.Price)
+                Assert.Equal("<p>Long text</p>", saved.FullDescription)
+                Assert.Equal(name.ToLower.Replace(" ", "-"), f.txtSEOName.Text)
 
-            f.btnproductdelete.PerformClick()
-            Assert.Empty(New svcProduct().GetProductDataByProductID(pid))
-        End Using
+                f.btnproductdelete.PerformClick()
+                Assert.Empty(New svcProduct().GetProductDataByProductID(pid))
+            End Using
+        Finally
+            Call New QuaneRex.BAL.Categories().DeleteByCategoryID(catId)
+        End Try
     End Sub
 
     <Fact>
