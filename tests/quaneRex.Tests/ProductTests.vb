@@ -6,6 +6,8 @@ Imports QuaneRex.DAL
 ' check: no QuaneRex.lic, so the program runs as an unlicensed trial.
 Public Class ProductTests
 
+    ' The screens read the language through the main window; Quick Entry's searches need the
+    ' category list its constructor loads on another thread, so tests load it first (LoadGlobalCatTable).
     Public Sub New()
         quaneRex.My.MyProject.Forms.frmMDI.LanguageCode = "1"
     End Sub
@@ -93,6 +95,7 @@ Public Class ProductTests
 
             Using f As New noP_MaintProductsQuickEntry()
                 f.Show()
+                f.LoadGlobalCatTable()
                 f.txtSearchBy.Text = name
                 f.btnGetProducts.PerformClick()
                 Assert.Equal(name, f.NameTextBox1.Text)
@@ -145,6 +148,7 @@ Public Class ProductTests
         Try
             Using f As New noP_MaintProductsQuickEntry()
                 f.Show()
+                f.LoadGlobalCatTable()
                 f.txtSearchBy.Text = New svcProduct().GetProductDataByProductID(pid).Single.Name
                 f.btnGetProducts.PerformClick()
                 f.ddLanguage.SelectedIndex = f.ddLanguage.Items.Count - 1
