@@ -383,7 +383,9 @@ Partial Public Class frmVariants
     Private Sub gvProducts2_CellEditorInitialized(ByVal sender As System.Object, ByVal e As Telerik.WinControls.UI.GridViewCellEventArgs) Handles gvProducts2.CellEditorInitialized
 
         If TypeOf e.Column Is GridViewComboBoxColumn AndAlso CType(e.Column, Telerik.WinControls.UI.GridViewComboBoxColumn).Name = "AttributeName" Then
-
+            Dim editorElement As RadDropDownListEditorElement = CType(CType(e.ActiveEditor, RadDropDownListEditor).EditorElement, RadDropDownListEditorElement)
+            RemoveHandler editorElement.SelectedIndexChanged, AddressOf SelectedIndexChanged
+            AddHandler editorElement.SelectedIndexChanged, AddressOf SelectedIndexChanged
         End If
 
     End Sub

@@ -147,4 +147,34 @@ namespace Telerik.WinControls.UI
             box.TextChanged -= OnTextChanged;
         }
     }
+
+    // The drop-down editor of a grid combo cell while it is being edited: the grid's list for that cell.
+    public class RadDropDownListEditor
+    {
+        private readonly RadDropDownListEditorElement element = new RadDropDownListEditorElement();
+        private ComboBox box;
+
+        public object EditorElement { get { return element; } }
+
+        internal void Attach(ComboBox list)
+        {
+            Detach();
+            box = list;
+            element.Text = box.Text;
+            box.SelectedIndexChanged += OnSelectedIndexChanged;
+        }
+
+        internal void Detach()
+        {
+            if (box != null) box.SelectedIndexChanged -= OnSelectedIndexChanged;
+            box = null;
+        }
+
+        // An item picked in the list: the element takes its text and raises SelectedIndexChanged.
+        private void OnSelectedIndexChanged(object sender, EventArgs e)
+        {
+            element.Text = box.GetItemText(box.SelectedItem);
+            element.OnSelectedIndexChanged(box.SelectedIndex);
+        }
+    }
 }

@@ -263,6 +263,17 @@ namespace Telerik.WinControls.UI
         public string Text { get; set; }
     }
 
+    // The editor part of a grid cell's drop-down editor.
+    public class RadDropDownListEditorElement : RadDropDownListElement
+    {
+        public event PositionChangedEventHandler SelectedIndexChanged;
+
+        internal void OnSelectedIndexChanged(int position)
+        {
+            if (SelectedIndexChanged != null) SelectedIndexChanged(this, new PositionChangedEventArgs(position));
+        }
+    }
+
     // A list of text and picture items; selecting an item marks it Selected.
     public class RadListControl : ListBox, ISupportInitialize
     {

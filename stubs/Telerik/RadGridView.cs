@@ -33,6 +33,7 @@ namespace Telerik.WinControls.UI
         private int initCount;
         private bool readOnly;
         private RadTextBoxEditor activeEditor;
+        private RadDropDownListEditor listEditor;   // one for every combo cell, as the vendor's grid reuses its editors
         private const int ExpanderColumn = 0;
 
         public RadGridView()
@@ -531,9 +532,11 @@ namespace Telerik.WinControls.UI
             var c = d == null ? null : ColumnAt(d, view.CurrentCell.ColumnIndex);
             if (c == null) return;
             var tb = e.Control as TextBox;
+            var cb = e.Control as ComboBox;
             if (activeEditor != null) activeEditor.Detach();
             activeEditor = tb == null ? null : new RadTextBoxEditor(tb, new GridDataCellElement(c), this);
-            if (CellEditorInitialized != null) CellEditorInitialized(EditManager, new GridViewCellEventArgs(d.Row, c, activeEditor));
+            if (cb != null) (listEditor ?? (listEditor = new RadDropDownListEditor())).Attach(cb);
+            if (CellEditorInitialized != null) CellEditorInitialized(EditManager, new GridViewCellEventArgs(d.Row, c, cb != null ? (object)listEditor : activeEditor));
         }
 
         internal void RaiseValueChanged(RadTextBoxEditor editor)
@@ -579,6 +582,7 @@ namespace Telerik.WinControls.UI
         private void ViewCellEndEdit(object sender, DataGridViewCellEventArgs e)
         {
             if (activeEditor != null) { activeEditor.Detach(); activeEditor = null; }
+            if (listEditor != null) listEditor.Detach();
             if (suppress) return;
             var d = DisplayAt(e.RowIndex);
             var c = d == null ? null : ColumnAt(d, e.ColumnIndex);
