@@ -220,6 +220,19 @@ Public Class AttributeTests
     End Sub
 
     <Fact>
+    Public Sub PickingAddNewInAGroupsAttributeListShowsTheAddAttributePanel()
+        Dim f As New frmVariants
+        f.Show()
+        Dim v = View(f.gvProducts2)
+        v.CurrentCell = v(v.Columns("AttributeName").Index, Line(f.gvProducts2, Function(r) CStr(r.Cells(0).Value) = "*"))
+        v.BeginEdit(True)
+        Dim list = CType(v.EditingControl, ComboBox)
+        list.SelectedIndex = list.FindStringExact("Add New")
+        Application.DoEvents()
+        Assert.True(f.Panel1.Visible)
+    End Sub
+
+    <Fact>
     Public Sub CombinationStockIsInsertedThenUpdated()
         Dim p = NewProduct()
         Dim a = NewAttribute()
