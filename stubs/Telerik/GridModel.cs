@@ -151,6 +151,38 @@ namespace Telerik.WinControls.UI
         }
         public AutoCompleteMode AutoCompleteMode { get; set; }
 
+        // The list's items as (ValueMember, shown DisplayMember text).
+        private IEnumerable<KeyValuePair<object, string>> Items()
+        {
+            var list = dataSource == null ? null : ListBindingHelper.GetList(dataSource) as IEnumerable;
+            if (list == null) yield break;
+            foreach (var item in list)
+                yield return new KeyValuePair<object, string>(Member(item, valueMember), Convert.ToString(Member(item, displayMember)));
+        }
+
+        private static object Member(object item, string name)
+        {
+            var pd = string.IsNullOrEmpty(name) || item == null ? null : TypeDescriptor.GetProperties(item).Find(name, true);
+            return pd == null ? item : pd.GetValue(item);
+        }
+
+        // The text of a picked item becomes the item's value: the cell holds the ValueMember.
+        internal object ToValue(object shown)
+        {
+            var s = shown as string;
+            if (s == null || string.IsNullOrEmpty(valueMember)) return shown;
+            foreach (var kv in Items()) if (kv.Value == s) return kv.Key;
+            return shown;
+        }
+
+        // The cell shows the DisplayMember of the item whose value it holds.
+        internal object ToDisplay(object value)
+        {
+            if (value == null || string.IsNullOrEmpty(displayMember)) return value;
+            foreach (var kv in Items()) if (kv.Key != null && kv.Key.ToString() == value.ToString()) return kv.Value;
+            return value;
+        }
+
         internal override DataGridViewColumn CreateViewColumn()
         {
             var c = new DataGridViewComboBoxColumn();
@@ -204,8 +236,12 @@ namespace Telerik.WinControls.UI
             owner.OnChanged();
         }
 
+        // A column whose name the template already holds is refused; screens that add their columns
+        // again on each load (inside a Try) keep one set.
         protected override void InsertItem(int index, GridViewDataColumn item)
         {
+            if (item.Name != "" && this[item.Name] != null)
+                throw new InvalidOperationException("A column with the name '" + item.Name + "' already exists.");
             item.OwnerTemplate = owner;
             base.InsertItem(index, item);
             owner.OnChanged();
@@ -437,7 +473,7 @@ namespace Telerik.WinControls.UI
             {
                 bool exists = false;
                 foreach (var c in Columns)
-                    if (string.Equals(c.FieldName, pd.Name, StringComparison.OrdinalIgnoreCase)) { exists = true; break; }
+                    if (string.Equals(c.FieldName, pd.Name, StringComparison.OrdinalIgnoreCase) || string.Equals(c.Name, pd.Name, StringComparison.OrdinalIgnoreCase)) { exists = true; break; }
                 if (exists) continue;
                 var type = Nullable.GetUnderlyingType(pd.PropertyType) ?? pd.PropertyType;
                 GridViewDataColumn col = type == typeof(bool)

@@ -496,6 +496,11 @@ namespace Telerik.WinControls.UI
             var d = DisplayAt(e.RowIndex);
             if (d != null) ViewCellStyle(e, d);
             var c = d == null || d.Kind == Kind.Header ? null : ColumnAt(d, e.ColumnIndex);
+            if (c is GridViewComboBoxColumn && e.Value != null && !(e.Value is DBNull))
+            {
+                e.Value = ((GridViewComboBoxColumn)c).ToDisplay(e.Value);
+                e.FormattingApplied = true;
+            }
             if (c == null || string.IsNullOrEmpty(c.FormatString) || e.Value == null || e.Value is DBNull) return;
             try
             {
@@ -571,6 +576,7 @@ namespace Telerik.WinControls.UI
             if (c == null || d.Kind == Kind.Header) return;
             object v = e.Value;
             if (v is DBNull) v = null;
+            if (c is GridViewComboBoxColumn) v = ((GridViewComboBoxColumn)c).ToValue(v);
             suppress = true;
             try { d.Row.SetValue(c, v); }
             catch (Exception ex) { MessageBox.Show(this, ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error); }
@@ -586,7 +592,7 @@ namespace Telerik.WinControls.UI
             if (suppress) return;
             var d = DisplayAt(e.RowIndex);
             var c = d == null ? null : ColumnAt(d, e.ColumnIndex);
-            if (d != null && c != null && d.Kind == Kind.Data && CellEndEdit != null)
+            if (d != null && c != null && d.Kind != Kind.Header && CellEndEdit != null)   // the new-row line's cells too
                 CellEndEdit(this, new GridViewCellEventArgs(d.Row, c, null));
             if (dirty) InvalidateViewAfterEdit();
         }

@@ -273,4 +273,35 @@ Public Class ProductTests
             svc.DeleteProductByProductID(b)
         End Try
     End Sub
+
+    <Fact>
+    Public Sub QuickEntryAddsAttributeValueOnTheGridsNewRow()
+        Dim en As New nopEntities
+        Dim att As New ProductAttribute With {.Name = "Att " & Guid.NewGuid().ToString("N").Substring(0, 8)}
+        en.ProductAttributes.AddObject(att)
+        en.SaveChanges()
+        Dim pid As Integer = NewProduct(att.Name)
+        Try
+            Using f As New noP_MaintProductsQuickEntry()
+                f.Show()
+                f.LoadGlobalCatTable()
+                f.txtSearchBy.Text = att.Name
+                f.btnGetProducts.PerformClick()
+                f.pg.SelectedPage = f.pgAttr
+                f.pg.SelectedPage = f.pgProduct
+                f.pg.SelectedPage = f.pgAttr
+                Assert.Equal(19, f.gvatt.Columns.Count)
+                ' No values yet: line 0 is the new-row line.
+                EditCell(f.gvatt, 0, "cmbattr", att.Name)
+                EditCell(f.gvatt, 0, "colValue", "Blue")
+            End Using
+            Dim db As New nopEntities
+            Dim m As Integer = db.Product_ProductAttribute_Mapping.Single(Function(x) x.ProductId = pid And x.ProductAttributeId = att.Id).Id
+            Assert.Equal("Blue", db.ProductAttributeValues.Single(Function(v) v.ProductAttributeMappingId = m).Name)
+        Finally
+            Call New svcProduct().DeleteProductByProductID(pid)
+            en.ProductAttributes.DeleteObject(att)
+            en.SaveChanges()
+        End Try
+    End Sub
 End Class
