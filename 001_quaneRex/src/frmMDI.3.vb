@@ -233,14 +233,14 @@ Partial Public Class frmMDI
 
     Private Sub lblQuaneRexCompareEditions_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblQuaneRexCompareEditions.Click
 
-        ' Passing a web address to Process.Start hands it to the shell, which opens it in the
-        ' user's default browser; the tool does not wait for the page.
-        System.Diagnostics.Process.Start("http://www.storetool.example/topic/20-fast-and-easy-store-administration.aspx")
+        ' The web address goes to xdg-open, which opens it in the user's default browser (Mono's
+        ' Process.Start of a bare address finds no file); the tool does not wait for the page.
+        System.Diagnostics.Process.Start("xdg-open", "http://www.storetool.example/topic/20-fast-and-easy-store-administration.aspx")
 
     End Sub
     Private Sub lblQuanerexPurchaseQuanerex_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblQuanerexPurchaseQuanerex.Click
 
-        System.Diagnostics.Process.Start("http://www.storetool.example/BuyStoreTool.aspx")
+        System.Diagnostics.Process.Start("xdg-open", "http://www.storetool.example/BuyStoreTool.aspx")
 
     End Sub
 
@@ -253,17 +253,17 @@ Partial Public Class frmMDI
 
     Private Sub lblQuaneRexSupportForums_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblQuaneRexSupportForums.Click
 
-        System.Diagnostics.Process.Start("http://www.storetool.example/boards/")
+        System.Diagnostics.Process.Start("xdg-open", "http://www.storetool.example/boards/")
 
     End Sub
     Private Sub lblQuaneRexContactSupport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblQuaneRexContactSupport.Click
 
-        System.Diagnostics.Process.Start("http://www.storetool.example/topic/14-support-options.aspx")
+        System.Diagnostics.Process.Start("xdg-open", "http://www.storetool.example/topic/14-support-options.aspx")
 
     End Sub
     Private Sub lblQuaneRexQuanerexdotcom_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblQuaneRexQuanerexdotcom.Click
 
-        System.Diagnostics.Process.Start("http://www.storetool.example")
+        System.Diagnostics.Process.Start("xdg-open", "http://www.storetool.example")
 
     End Sub
 
