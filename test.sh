@@ -18,6 +18,7 @@ for dll in tests/*/bin/Release/net48/*.Tests.dll; do
   # The runner sits beside the tests, so that Application.StartupPath is the program's folder.
   cp "$runner"/* "$(dirname "$dll")"/
   sed -i 's/initial catalog=nop;/initial catalog=nop_test;/' "$dll.config"
+  rm -f "$(dirname "$dll")/app_data/quaneRexLanguage.sdf"   # made afresh from its .sql on first use
   (cd "$(dirname "$dll")" && xvfb-run -a mono xunit.console.exe "$(basename "$dll")" -noshadow -parallel none -xml "$OLDPWD/TestResults/$name.xml") || status=1
 done
 python3 - TestResults/*.xml <<'PY'

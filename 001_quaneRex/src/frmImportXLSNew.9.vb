@@ -414,24 +414,24 @@ Partial Public Class frmImportXLSNew
             Dim s As String = Mid(strProductNo, 1, 5)
             Select Case s
                 Case "NOPFR"
-                    System.Diagnostics.Process.Start(mFilename)
+                    System.Diagnostics.Process.Start("xdg-open", """" & mFilename & """")
                     Exit Sub
 
                 Case "NOPFU"
-                    System.Diagnostics.Process.Start(mFilename)
+                    System.Diagnostics.Process.Start("xdg-open", """" & mFilename & """")
                     Exit Sub
 
                 Case "NOPPR"
-                    System.Diagnostics.Process.Start(mFilePREMIUM)
+                    System.Diagnostics.Process.Start("xdg-open", """" & mFilePREMIUM & """")
                     Exit Sub
 
                 Case "NOPIF"
-                    System.Diagnostics.Process.Start(mFilename)
+                    System.Diagnostics.Process.Start("xdg-open", """" & mFilename & """")
                     Exit Sub
 
 
                 Case "NOPIP"
-                    System.Diagnostics.Process.Start(mFilePREMIUM)
+                    System.Diagnostics.Process.Start("xdg-open", """" & mFilePREMIUM & """")
             End Select
 
         Catch ex As Exception
@@ -496,7 +496,7 @@ Partial Public Class frmImportXLSNew
 
     Private Sub btnProductViewResults_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnProductViewResults.Click
         ' launch the TEMP notepad file
-        System.Diagnostics.Process.Start(tmpResultsFile)
+        System.Diagnostics.Process.Start("xdg-open", """" & tmpResultsFile & """")
     End Sub
 
     Private Sub btnAttr1Preview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAttr1Preview.Click

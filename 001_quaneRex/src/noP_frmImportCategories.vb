@@ -128,16 +128,16 @@ Public Class noP_frmImportCategories
             ' Only these product-number prefixes open the template; any other prefix does nothing.
             Select Case Mid(productno, 1, 5)
                 Case "NOPFR"
-                    System.Diagnostics.Process.Start(fileStr)
+                    System.Diagnostics.Process.Start("xdg-open", """" & fileStr & """")
                 Case "NOPFU"
-                    System.Diagnostics.Process.Start(fileStr)
+                    System.Diagnostics.Process.Start("xdg-open", """" & fileStr & """")
                 Case "NOPPR"
-                    System.Diagnostics.Process.Start(fileStr)
+                    System.Diagnostics.Process.Start("xdg-open", """" & fileStr & """")
                 Case "NOPIF"
-                    System.Diagnostics.Process.Start(fileStr)
+                    System.Diagnostics.Process.Start("xdg-open", """" & fileStr & """")
                 Case "NOPIP"
 
-                    System.Diagnostics.Process.Start(fileStr)
+                    System.Diagnostics.Process.Start("xdg-open", """" & fileStr & """")
 
             End Select
         Catch ex As Exception
