@@ -25,10 +25,6 @@ Public Class CatalogTests
         Application.DoEvents()
     End Sub
 
-    Private Shared Sub Click(c As Control)
-        Raise(c, "OnClick", EventArgs.Empty)
-    End Sub
-
     Private Shared Function At(n As TreeNode) As Point
         n.EnsureVisible()
         Application.DoEvents()
@@ -48,27 +44,6 @@ Public Class CatalogTests
 
     Private Shared Function Find(tv As TreeView, id As Integer) As TreeNode
         Return tv.Nodes.Find(CStr(id), True).FirstOrDefault()
-    End Function
-
-    ' Runs the action while every message box that opens is answered; returns the boxes' texts.
-    Private Shared Function Answer(result As DialogResult, action As Action) As String
-        Dim said As New System.Text.StringBuilder
-        Dim tm As New Windows.Forms.Timer With {.Interval = 100}
-        AddHandler tm.Tick, Sub()
-                                For Each f In Application.OpenForms.Cast(Of Form).ToList()
-                                    If f.GetType().Name = "MessageBoxForm" Then
-                                        said.AppendLine(CStr(f.GetType().GetProperty("UIAMessage", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f, Nothing)))
-                                        f.DialogResult = result
-                                    End If
-                                Next
-                            End Sub
-        tm.Start()
-        Try
-            action()
-        Finally
-            tm.Dispose()
-        End Try
-        Return said.ToString()
     End Function
 
     Private Function NewCategory(name As String, Optional parent As Integer = 0) As Integer
@@ -119,7 +94,7 @@ Public Class CatalogTests
         Dim f As New noP_Categories
         Dim e As New TreeNodeMouseClickEventArgs(Find(f.tvCat, top), MouseButtons.Left, 1, 0, 0)
         f.GetType().GetMethod("tvCat_NodeMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {f.tvCat, e})
-        Answer(DialogResult.Yes, Sub() Click(f.btnDelete))
+        Answer(Sub() Click(f.btnDelete), DialogResult.Yes)
         Using en As New nopEntities
             Assert.Empty(en.Categories.Where(Function(c) c.Id = top OrElse c.ParentCategoryId = top))
             Assert.Empty(en.Product_Category_Mapping.Where(Function(m) m.CategoryId = top))
@@ -254,7 +229,7 @@ Public Class CatalogTests
         f.cmbSearchCriteria.SelectedItem = f.cmbSearchCriteria.Items.Cast(Of ComboBoxItem).Single(Function(i) CStr(i.Value) = CStr(cat))
         Click(f.btnLoadProducts)
         Assert.Equal(CStr(p.Id), f.tvProducts.Nodes.Cast(Of TreeNode).Single().Name)
-        Answer(DialogResult.Yes, Sub() f.chkLoadExistingAssignments.Checked = True)
+        Answer(Sub() f.chkLoadExistingAssignments.Checked = True, DialogResult.Yes)
         Dim mapped = Find(f.tvcat1, cat).Nodes.Cast(Of TreeNode).Single()
         Assert.Equal(CStr(p.Id), mapped.Name)
         Drag(mapped, Find(f.tvProducts, p.Id))

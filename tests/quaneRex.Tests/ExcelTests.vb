@@ -44,12 +44,6 @@ Public Class ExcelTests
         Return {"True", If(name, sku & "N"), sku, price, "False", "False", "True", cat, "True", mans, "False", "", "", "False", "", "", ""}
     End Function
 
-    ' Clicks a button as the user does: its Click event reaches the handler the screen joined to it.
-    Private Shared Sub Click(b As Control)
-        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(b, {EventArgs.Empty})
-        Application.DoEvents()
-    End Sub
-
     ' Pumps messages until the worker thread the screen started has ended.
     Private Shared Sub WaitWorker(f As Form)
         Dim t = CType(f.GetType().GetField("demoThread", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), Thread)
@@ -62,26 +56,6 @@ Public Class ExcelTests
     End Sub
 
     ' Runs the action answering No to every message box; returns their texts.
-    Private Shared Function Answer(action As Action) As String
-        Dim said As New Text.StringBuilder
-        Dim tm As New Windows.Forms.Timer With {.Interval = 100}
-        AddHandler tm.Tick, Sub()
-                                For Each f In Application.OpenForms.Cast(Of Form).ToList()
-                                    If f.GetType().Name = "MessageBoxForm" Then
-                                        said.AppendLine(CStr(f.GetType().GetProperty("UIAMessage", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f, Nothing)))
-                                        f.DialogResult = DialogResult.No
-                                    End If
-                                Next
-                            End Sub
-        tm.Start()
-        Try
-            action()
-        Finally
-            tm.Dispose()
-        End Try
-        Return said.ToString()
-    End Function
-
     ' Opens the screen on the workbook, runs the button's job, returns the results list.
     Private Shared Function Run(f As Form, file As String, button As Control, Optional threaded As Boolean = True) As String
         f.Show()

@@ -16,7 +16,6 @@ Public Class UtilityTests
 
     Public Sub New()
         UseTestStore()
-        mdi.LanguageCode = "1"
         p = New Product With {.Name = tag, .Sku = tag, .Price = 10, .CreatedOnUtc = DateTime.UtcNow, .UpdatedOnUtc = DateTime.UtcNow}
         Add(p)
     End Sub
