@@ -23,6 +23,11 @@ Public Class StartTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         IO.File.Delete(licFile)
+        ' The main window's licence flag and edition are shared by every instance: back to the
+        ' unlicensed trial the other tests run as.
+        Dim mdi = quaneRex.My.MyProject.Forms.frmMDI
+        mdi.isLicensed = False
+        mdi.Version = Nothing
         For Each c In en.Customers.Where(Function(z) z.Email.StartsWith(tag)).ToList()
             c.CustomerRoles.Clear()
             en.Customers.DeleteObject(c)
