@@ -3,6 +3,9 @@
 set -euo pipefail
 cd "$(dirname "$0")"
 export MONO_IOMAP=all
+# The import screens' tests leave worker threads of the thread pool waiting; with Mono's small
+# default pool a later licence-service call then never got a thread for its answer and timed out.
+export MONO_THREADS_PER_CPU=50
 # The tests get a fresh store of their own (nop_test), so the program's database nop is left alone.
 bash stubs/database/start-db.sh
 mariadb --protocol=socket -uroot -e "DROP DATABASE IF EXISTS nop_test"
