@@ -3,9 +3,6 @@
 set -euo pipefail
 cd "$(dirname "$0")"
 export MONO_IOMAP=all
-# The import screens' tests leave worker threads of the thread pool waiting; with Mono's small
-# default pool a later licence-service call then never got a thread for its answer and timed out.
-export MONO_THREADS_PER_CPU=50
 # The tests get a fresh store of their own (nop_test), so the program's database nop is left alone.
 bash stubs/database/start-db.sh
 mariadb --protocol=socket -uroot -e "DROP DATABASE IF EXISTS nop_test"
@@ -14,7 +11,7 @@ dotnet build QuaneRex.slnx -c Release -nologo -v q
 pkill -f LicenceServer.exe || true
 (mono stubs/LicenceServer/bin/Release/net48/LicenceServer.exe 8731 >/dev/null 2>&1 &)
 runner=$(dirname "$(ls "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)")
-mkdir -p TestResults
+rm -rf TestResults; mkdir -p TestResults
 status=0
 for dll in tests/*/bin/Release/net48/*.Tests.dll; do
   name=$(basename "$dll" .dll)
@@ -22,7 +19,13 @@ for dll in tests/*/bin/Release/net48/*.Tests.dll; do
   cp "$runner"/* "$(dirname "$dll")"/
   sed -i 's/initial catalog=nop;/initial catalog=nop_test;/' "$dll.config"
   rm -f "$(dirname "$dll")/app_data/quaneRexLanguage.sdf"   # made afresh from its .sql on first use
-  (cd "$(dirname "$dll")" && xvfb-run -a mono xunit.console.exe "$(basename "$dll")" -noshadow -parallel none -xml "$OLDPWD/TestResults/$name.xml") || status=1
+  # The screens' tests run one class a process: worker threads that the import screens' tests leave
+  # waiting starved a later class's licence-service call of pool threads.
+  classes=$(sed -n 's/^Public Class \([A-Za-z]*Tests\)$/\1/p' "tests/$name"/*.vb 2>/dev/null || true)
+  for cls in ${classes:-all}; do
+    filter=(); [ "$cls" = all ] || filter=(-class "$name.$cls")
+    (cd "$(dirname "$dll")" && xvfb-run -a mono xunit.console.exe "$(basename "$dll")" "${filter[@]}" -noshadow -parallel none -xml "$OLDPWD/TestResults/$name.$cls.xml") || status=1
+  done
 done
 python3 - TestResults/*.xml <<'PY'
 import sys, xml.etree.ElementTree as ET
