@@ -19,13 +19,7 @@ for dll in tests/*/bin/Release/net48/*.Tests.dll; do
   cp "$runner"/* "$(dirname "$dll")"/
   sed -i 's/initial catalog=nop;/initial catalog=nop_test;/' "$dll.config"
   rm -f "$(dirname "$dll")/app_data/quaneRexLanguage.sdf"   # made afresh from its .sql on first use
-  # The screens' tests run one class a process: worker threads that the import screens' tests leave
-  # waiting starved a later class's licence-service call of pool threads.
-  classes=$(sed -n 's/^Public Class \([A-Za-z]*Tests\)$/\1/p' "tests/$name"/*.vb 2>/dev/null || true)
-  for cls in ${classes:-all}; do
-    filter=(); [ "$cls" = all ] || filter=(-class "$name.$cls")
-    (cd "$(dirname "$dll")" && xvfb-run -a mono xunit.console.exe "$(basename "$dll")" "${filter[@]}" -noshadow -parallel none -xml "$OLDPWD/TestResults/$name.$cls.xml") || status=1
-  done
+  (cd "$(dirname "$dll")" && xvfb-run -a mono xunit.console.exe "$(basename "$dll")" -noshadow -parallel none -xml "$OLDPWD/TestResults/$name.xml") || status=1
 done
 python3 - TestResults/*.xml <<'PY'
 import sys, xml.etree.ElementTree as ET

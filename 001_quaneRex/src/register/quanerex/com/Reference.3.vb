@@ -503,9 +503,22 @@ Namespace register.quanerex.com
             MyBase.New(binding, remoteAddress)
         End Sub
         
+        ' Mono's HTTP client finishes a call through the caller's SynchronizationContext; on the
+        ' screen's thread, which waits for the answer, that wait ran out its timeout. Each call
+        ' runs without it.
+        Private Function WithoutUiContext(Of T)(ByVal operation As System.Func(Of T)) As T
+            Dim ui As System.Threading.SynchronizationContext = System.Threading.SynchronizationContext.Current
+            System.Threading.SynchronizationContext.SetSynchronizationContext(Nothing)
+            Try
+                Return operation()
+            Finally
+                System.Threading.SynchronizationContext.SetSynchronizationContext(ui)
+            End Try
+        End Function
+        
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
         Function quaneRex_register_quanerex_com_svcSoap_GetNotifications(ByVal request As Global.quaneRex.register.quanerex.com.GetNotificationsRequest) As Global.quaneRex.register.quanerex.com.GetNotificationsResponse Implements Global.quaneRex.register.quanerex.com.svcSoap.GetNotifications
-            Return MyBase.Channel.GetNotifications(request)
+            Return WithoutUiContext(Function() Channel.GetNotifications(request))
         End Function
         
         Public Function GetNotifications(ByVal SoftwareCode As String, ByVal SoftwareVersion As String, ByVal PageCode As String, ByVal SoftwareProductCode As String, ByVal tmpActiveInd As Boolean) As String
@@ -522,7 +535,7 @@ Namespace register.quanerex.com
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
         Function quaneRex_register_quanerex_com_svcSoap_DetermineIfMachineIsRegistered(ByVal request As Global.quaneRex.register.quanerex.com.DetermineIfMachineIsRegisteredRequest) As Global.quaneRex.register.quanerex.com.DetermineIfMachineIsRegisteredResponse Implements Global.quaneRex.register.quanerex.com.svcSoap.DetermineIfMachineIsRegistered
-            Return MyBase.Channel.DetermineIfMachineIsRegistered(request)
+            Return WithoutUiContext(Function() Channel.DetermineIfMachineIsRegistered(request))
         End Function
         
         Public Function DetermineIfMachineIsRegistered(ByVal orderno As String, ByVal machinename As String) As Boolean
@@ -536,7 +549,7 @@ Namespace register.quanerex.com
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
         Function quaneRex_register_quanerex_com_svcSoap_GetNumberOfLicensesUsingOrderNoandEmail(ByVal request As Global.quaneRex.register.quanerex.com.GetNumberOfLicensesUsingOrderNoandEmailRequest) As Global.quaneRex.register.quanerex.com.GetNumberOfLicensesUsingOrderNoandEmailResponse Implements Global.quaneRex.register.quanerex.com.svcSoap.GetNumberOfLicensesUsingOrderNoandEmail
-            Return MyBase.Channel.GetNumberOfLicensesUsingOrderNoandEmail(request)
+            Return WithoutUiContext(Function() Channel.GetNumberOfLicensesUsingOrderNoandEmail(request))
         End Function
         
         Public Function GetNumberOfLicensesUsingOrderNoandEmail(ByVal orderno As String, ByVal custemail As String) As String
@@ -550,7 +563,7 @@ Namespace register.quanerex.com
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
         Function quaneRex_register_quanerex_com_svcSoap_GetVersionNumberUsingOrderNoandEmail(ByVal request As Global.quaneRex.register.quanerex.com.GetVersionNumberUsingOrderNoandEmailRequest) As Global.quaneRex.register.quanerex.com.GetVersionNumberUsingOrderNoandEmailResponse Implements Global.quaneRex.register.quanerex.com.svcSoap.GetVersionNumberUsingOrderNoandEmail
-            Return MyBase.Channel.GetVersionNumberUsingOrderNoandEmail(request)
+            Return WithoutUiContext(Function() Channel.GetVersionNumberUsingOrderNoandEmail(request))
         End Function
         
         Public Function GetVersionNumberUsingOrderNoandEmail(ByVal orderno As String, ByVal custemail As String) As String
@@ -564,7 +577,7 @@ Namespace register.quanerex.com
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
         Function quaneRex_register_quanerex_com_svcSoap_GetRegCodeUsingOrderNoandEmail(ByVal request As Global.quaneRex.register.quanerex.com.GetRegCodeUsingOrderNoandEmailRequest) As Global.quaneRex.register.quanerex.com.GetRegCodeUsingOrderNoandEmailResponse Implements Global.quaneRex.register.quanerex.com.svcSoap.GetRegCodeUsingOrderNoandEmail
-            Return MyBase.Channel.GetRegCodeUsingOrderNoandEmail(request)
+            Return WithoutUiContext(Function() Channel.GetRegCodeUsingOrderNoandEmail(request))
         End Function
         
         Public Function GetRegCodeUsingOrderNoandEmail(ByVal orderno As String, ByVal custemail As String) As String
@@ -578,7 +591,7 @@ Namespace register.quanerex.com
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
         Function quaneRex_register_quanerex_com_svcSoap_GetMachinesRegisteredByOrderNo(ByVal request As Global.quaneRex.register.quanerex.com.GetMachinesRegisteredByOrderNoRequest) As Global.quaneRex.register.quanerex.com.GetMachinesRegisteredByOrderNoResponse Implements Global.quaneRex.register.quanerex.com.svcSoap.GetMachinesRegisteredByOrderNo
-            Return MyBase.Channel.GetMachinesRegisteredByOrderNo(request)
+            Return WithoutUiContext(Function() Channel.GetMachinesRegisteredByOrderNo(request))
         End Function
         
         Public Function GetMachinesRegisteredByOrderNo(ByVal orderno As String) As Integer
@@ -591,7 +604,7 @@ Namespace register.quanerex.com
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
         Function quaneRex_register_quanerex_com_svcSoap_InsertMachine(ByVal request As Global.quaneRex.register.quanerex.com.InsertMachineRequest) As Global.quaneRex.register.quanerex.com.InsertMachineResponse Implements Global.quaneRex.register.quanerex.com.svcSoap.InsertMachine
-            Return MyBase.Channel.InsertMachine(request)
+            Return WithoutUiContext(Function() Channel.InsertMachine(request))
         End Function
         
         Public Sub InsertMachine(ByVal orderno As String, ByVal machinename As String, ByVal version As String)
@@ -605,7 +618,7 @@ Namespace register.quanerex.com
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
         Function quaneRex_register_quanerex_com_svcSoap_VerifyURLandOrder(ByVal request As Global.quaneRex.register.quanerex.com.VerifyURLandOrderRequest) As Global.quaneRex.register.quanerex.com.VerifyURLandOrderResponse Implements Global.quaneRex.register.quanerex.com.svcSoap.VerifyURLandOrder
-            Return MyBase.Channel.VerifyURLandOrder(request)
+            Return WithoutUiContext(Function() Channel.VerifyURLandOrder(request))
         End Function
         
         Public Function VerifyURLandOrder(ByVal orderID As String, ByVal URL As String) As Integer
@@ -619,7 +632,7 @@ Namespace register.quanerex.com
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
         Function quaneRex_register_quanerex_com_svcSoap_InsertURLs(ByVal request As Global.quaneRex.register.quanerex.com.InsertURLsRequest) As Global.quaneRex.register.quanerex.com.InsertURLsResponse Implements Global.quaneRex.register.quanerex.com.svcSoap.InsertURLs
-            Return MyBase.Channel.InsertURLs(request)
+            Return WithoutUiContext(Function() Channel.InsertURLs(request))
         End Function
         
         Public Sub InsertURLs(ByVal orderID As String, ByVal testURL As String, ByVal prodURL As String)
@@ -633,7 +646,7 @@ Namespace register.quanerex.com
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
         Function quaneRex_register_quanerex_com_svcSoap_GetTestURLsByOrder(ByVal request As Global.quaneRex.register.quanerex.com.GetTestURLsByOrderRequest) As Global.quaneRex.register.quanerex.com.GetTestURLsByOrderResponse Implements Global.quaneRex.register.quanerex.com.svcSoap.GetTestURLsByOrder
-            Return MyBase.Channel.GetTestURLsByOrder(request)
+            Return WithoutUiContext(Function() Channel.GetTestURLsByOrder(request))
         End Function
         
         Public Function GetTestURLsByOrder(ByVal orderID As String) As Global.quaneRex.register.quanerex.com.ArrayOfString
@@ -646,7 +659,7 @@ Namespace register.quanerex.com
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
         Function quaneRex_register_quanerex_com_svcSoap_GetProductionURLsByOrder(ByVal request As Global.quaneRex.register.quanerex.com.GetProductionURLsByOrderRequest) As Global.quaneRex.register.quanerex.com.GetProductionURLsByOrderResponse Implements Global.quaneRex.register.quanerex.com.svcSoap.GetProductionURLsByOrder
-            Return MyBase.Channel.GetProductionURLsByOrder(request)
+            Return WithoutUiContext(Function() Channel.GetProductionURLsByOrder(request))
         End Function
         
         Public Function GetProductionURLsByOrder(ByVal orderID As String) As Global.quaneRex.register.quanerex.com.ArrayOfString
