@@ -22,7 +22,12 @@ Friend Module Ui
     End Sub
 
     Sub Click(c As Control)
-        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
+        Raise(c, "OnClick", EventArgs.Empty)
+    End Sub
+
+    ''' <summary>Raises a control's event through its On... method, as the user's action does.</summary>
+    Sub Raise(c As Control, name As String, e As EventArgs)
+        GetType(Control).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {e})
         Application.DoEvents()
     End Sub
 
@@ -66,6 +71,7 @@ Friend Module Ui
 
     ''' <summary>Edits a text cell as a user does: begin the edit, type, end it.</summary>
     Sub EditCell(g As RadGridView, line As Integer, column As String, text As String)
+        Application.DoEvents()   ' lets a grid filled just before finish binding
         Dim v = View(g)
         v.CurrentCell = v(v.Columns(column).Index, line)
         v.BeginEdit(True)

@@ -20,11 +20,6 @@ Public Class CatalogTests
         quaneRex.My.MyProject.Forms.frmMDI.LanguageCode = "1"
     End Sub
 
-    Private Shared Sub Raise(c As Control, name As String, e As EventArgs)
-        GetType(Control).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {e})
-        Application.DoEvents()
-    End Sub
-
     Private Shared Function At(n As TreeNode) As Point
         n.EnsureVisible()
         Application.DoEvents()

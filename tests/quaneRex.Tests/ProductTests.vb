@@ -23,42 +23,14 @@ Public Class ProductTests
     ' Raises the control's DragDrop event as a file dropped from the desktop does.
     Private Shared Sub DropFile(ctl As Control, path As String)
         Dim e As New DragEventArgs(New DataObject(DataFormats.FileDrop, New String() {path}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)
-        GetType(Control).GetMethod("OnDragDrop", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ctl, New Object() {e})
-    End Sub
-
-    ' Answers the next message box the screen shows with the given button, as a user would.
-    Private Shared Sub AnswerNextMessageBox(button As String)
-        Dim t As New Timer With {.Interval = 100}
-        AddHandler t.Tick, Sub()
-                               For Each frm As Form In Application.OpenForms
-                                   If frm.Modal Then
-                                       t.Stop()
-                                       For Each b As Button In frm.Controls.OfType(Of Button)()
-                                           If b.Text.Replace("&", "") = button Then b.PerformClick()
-                                       Next
-                                       Exit For
-                                   End If
-                               Next
-                           End Sub
-        t.Start()
+        Raise(ctl, "OnDragDrop", e)
     End Sub
 
     ' Drops a tree node on the node under it in the target tree, as a drag with the mouse does.
     Private Shared Sub DragNode(node As TreeNode, target As TreeNode)
         Dim p As Drawing.Point = target.TreeView.PointToScreen(New Drawing.Point(target.Bounds.X + 2, target.Bounds.Y + 2))
         Dim e As New DragEventArgs(New DataObject(node), 0, p.X, p.Y, DragDropEffects.Move, DragDropEffects.Move)
-        GetType(Control).GetMethod("OnDragDrop", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(target.TreeView, New Object() {e})
-    End Sub
-
-    ' Types a value into a grid cell and leaves the cell, as a user editing the grid does.
-    Private Shared Sub EditCell(grid As Control, row As Integer, column As String, value As String)
-        Dim view As DataGridView = grid.Controls.OfType(Of DataGridView)().First()
-        Application.DoEvents()
-        view.CurrentCell = view.Rows(row).Cells(column)
-        view.BeginEdit(True)
-        view.EditingControl.Text = value
-        view.EndEdit()
-        Application.DoEvents()
+        Raise(target.TreeView, "OnDragDrop", e)
     End Sub
 
     Private Shared Function NewProduct(name As String) As Integer
@@ -127,8 +99,7 @@ Public Class ProductTests
             Using f As New noP_MaintProductsQuickEntry()
                 f.Show()
                 f.NameTextBox1.Text = "Over the limit"
-                AnswerNextMessageBox("OK")
-                f.btnProductSubmit.PerformClick()
+                Answer(Sub() f.btnProductSubmit.PerformClick())
                 Assert.Equal("", f.hdnProductID.Text)
                 Assert.Equal("", f.NameTextBox1.Text)
             End Using
@@ -253,8 +224,7 @@ Public Class ProductTests
 
                 f.gvProducts.Columns("Sku").IsVisible = False
                 f.ddGridLayout.Text = layout
-                AnswerNextMessageBox("Yes")
-                f.btnSaveLayout.PerformClick()
+                Answer(Sub() f.btnSaveLayout.PerformClick(), DialogResult.Yes)
                 Dim saved As List(Of QuaneRexBulkEdit) = New svcBulkEdit().GetBulkEditByScreenNameLayoutName("BulkEditProducts", layout)
                 Assert.Contains(saved, Function(c) c.CoName = "Name")
                 Assert.DoesNotContain(saved, Function(c) c.CoName = "Sku")
@@ -264,8 +234,7 @@ Public Class ProductTests
                 f.ddGridLayout.SelectedIndex = f.ddGridLayout.FindStringExact(layout)
                 Assert.False(f.gvProducts.Columns("Sku").IsVisible)
 
-                AnswerNextMessageBox("Yes")
-                f.btnDelete.PerformClick()
+                Answer(Sub() f.btnDelete.PerformClick(), DialogResult.Yes)
                 Assert.Empty(New svcBulkEdit().GetBulkEditByScreenNameLayoutName("BulkEditProducts", layout))
             End Using
         Finally
