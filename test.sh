@@ -8,8 +8,10 @@ bash stubs/database/start-db.sh
 mariadb --protocol=socket -uroot -e "DROP DATABASE IF EXISTS nop_test"
 bash stubs/database/start-db.sh nop_test
 dotnet build QuaneRex.slnx -c Release -nologo -v q
-pkill -f LicenceServer.exe || true
-(mono stubs/LicenceServer/bin/Release/net48/LicenceServer.exe 8731 >/dev/null 2>&1 &)
+# The licence-server stand-in runs for the tests and is ended with them, by its own process id.
+mono stubs/LicenceServer/bin/Release/net48/LicenceServer.exe 8731 >/dev/null 2>&1 &
+licence_server=$!
+trap 'kill "$licence_server" 2>/dev/null || true' EXIT
 runner=$(dirname "$(ls "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)")
 rm -rf TestResults; mkdir -p TestResults
 status=0
