@@ -161,7 +161,7 @@ Public Class frmExportToExcel
                 Try
                     ' Opens the file with the program the desktop associates with its extension (xdg-open).
                     ' Failures are shown, not thrown.
-                    System.Diagnostics.Process.Start("xdg-open", """" & gblfilename & """")
+                    System.Diagnostics.Process.Start("xdg-open", """" & gblfilename.Replace("\", "/") & """")
                 Catch ex As Exception
                     Dim message As String = String.Format("The file cannot be opened on your system." & vbLf & "Error message: {0}", ex.Message)
                     RadMessageBox.Show(message, ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid5", ""), MessageBoxButtons.OK, RadMessageIcon.Error)
@@ -193,7 +193,7 @@ Public Class frmExportToExcel
             Dim result As DialogResult = RadMessageBox.Show(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "TierPrices6", ""), "Export to Excel", MessageBoxButtons.YesNo, RadMessageIcon.Question)
 
             If result = DialogResult.Yes Then
-                System.Diagnostics.Process.Start("xdg-open", """" & fileName & """")
+                System.Diagnostics.Process.Start("xdg-open", """" & fileName.Replace("\", "/") & """")
             End If
 
         Catch ioException As IOException
@@ -272,7 +272,7 @@ Public Class frmExportToExcel
             Dim result As DialogResult = RadMessageBox.Show(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "TierPrices6", ""), "Export to Excel", MessageBoxButtons.YesNo, RadMessageIcon.Question)
 
             If result = DialogResult.Yes Then
-                System.Diagnostics.Process.Start("xdg-open", """" & filename & """")
+                System.Diagnostics.Process.Start("xdg-open", """" & filename.Replace("\", "/") & """")
             End If
         Catch ex As Exception
             ' Any failure shows only its message, and the open prompt is skipped.

@@ -414,24 +414,24 @@ Partial Public Class frmImportXLSNew
             Dim s As String = Mid(strProductNo, 1, 5)
             Select Case s
                 Case "NOPFR"
-                    System.Diagnostics.Process.Start("xdg-open", """" & mFilename & """")
+                    System.Diagnostics.Process.Start("xdg-open", """" & mFilename.Replace("\", "/") & """")
                     Exit Sub
 
                 Case "NOPFU"
-                    System.Diagnostics.Process.Start("xdg-open", """" & mFilename & """")
+                    System.Diagnostics.Process.Start("xdg-open", """" & mFilename.Replace("\", "/") & """")
                     Exit Sub
 
                 Case "NOPPR"
-                    System.Diagnostics.Process.Start("xdg-open", """" & mFilePREMIUM & """")
+                    System.Diagnostics.Process.Start("xdg-open", """" & mFilePREMIUM.Replace("\", "/") & """")
                     Exit Sub
 
                 Case "NOPIF"
-                    System.Diagnostics.Process.Start("xdg-open", """" & mFilename & """")
+                    System.Diagnostics.Process.Start("xdg-open", """" & mFilename.Replace("\", "/") & """")
                     Exit Sub
 
 
                 Case "NOPIP"
-                    System.Diagnostics.Process.Start("xdg-open", """" & mFilePREMIUM & """")
+                    System.Diagnostics.Process.Start("xdg-open", """" & mFilePREMIUM.Replace("\", "/") & """")
             End Select
 
         Catch ex As Exception
@@ -496,7 +496,7 @@ Partial Public Class frmImportXLSNew
 
     Private Sub btnProductViewResults_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnProductViewResults.Click
         ' launch the TEMP notepad file
-        System.Diagnostics.Process.Start("xdg-open", """" & tmpResultsFile & """")
+        System.Diagnostics.Process.Start("xdg-open", """" & tmpResultsFile.Replace("\", "/") & """")
     End Sub
 
     Private Sub btnAttr1Preview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAttr1Preview.Click

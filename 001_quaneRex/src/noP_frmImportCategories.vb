@@ -128,16 +128,16 @@ Public Class noP_frmImportCategories
             ' Only these product-number prefixes open the template; any other prefix does nothing.
             Select Case Mid(productno, 1, 5)
                 Case "NOPFR"
-                    System.Diagnostics.Process.Start("xdg-open", """" & fileStr & """")
+                    System.Diagnostics.Process.Start("xdg-open", """" & fileStr.Replace("\", "/") & """")
                 Case "NOPFU"
-                    System.Diagnostics.Process.Start("xdg-open", """" & fileStr & """")
+                    System.Diagnostics.Process.Start("xdg-open", """" & fileStr.Replace("\", "/") & """")
                 Case "NOPPR"
-                    System.Diagnostics.Process.Start("xdg-open", """" & fileStr & """")
+                    System.Diagnostics.Process.Start("xdg-open", """" & fileStr.Replace("\", "/") & """")
                 Case "NOPIF"
-                    System.Diagnostics.Process.Start("xdg-open", """" & fileStr & """")
+                    System.Diagnostics.Process.Start("xdg-open", """" & fileStr.Replace("\", "/") & """")
                 Case "NOPIP"
 
-                    System.Diagnostics.Process.Start("xdg-open", """" & fileStr & """")
+                    System.Diagnostics.Process.Start("xdg-open", """" & fileStr.Replace("\", "/") & """")
 
             End Select
         Catch ex As Exception

@@ -111,15 +111,15 @@ Partial Public Class noP_frmImportLanguages
             ' value not listed here, the template is not opened and no message appears.
             Select Case Mid(licno, 1, 5)
                 Case "NOPFR"
-                    System.Diagnostics.Process.Start("xdg-open", """" & tmpNopFile & """")
+                    System.Diagnostics.Process.Start("xdg-open", """" & tmpNopFile.Replace("\", "/") & """")
                 Case "NOPFU"
-                    System.Diagnostics.Process.Start("xdg-open", """" & tmpNopFile & """")
+                    System.Diagnostics.Process.Start("xdg-open", """" & tmpNopFile.Replace("\", "/") & """")
                 Case "NOPPR"
-                    System.Diagnostics.Process.Start("xdg-open", """" & tmpNopFile & """")
+                    System.Diagnostics.Process.Start("xdg-open", """" & tmpNopFile.Replace("\", "/") & """")
                 Case "NOPIF"
-                    System.Diagnostics.Process.Start("xdg-open", """" & tmpNopFile & """")
+                    System.Diagnostics.Process.Start("xdg-open", """" & tmpNopFile.Replace("\", "/") & """")
                 Case "NOPIP"
-                    System.Diagnostics.Process.Start("xdg-open", """" & tmpNopFile & """")
+                    System.Diagnostics.Process.Start("xdg-open", """" & tmpNopFile.Replace("\", "/") & """")
             End Select
         Catch ex As Exception
             MessageBox.Show(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "ImportCat3", ""), ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid25", ""))

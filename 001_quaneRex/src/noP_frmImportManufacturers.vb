@@ -156,7 +156,7 @@ Public Class noP_frmImportManufacturers
 
             Dim result As DialogResult = RadMessageBox.Show(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "TierPrices6", ""), "Export to Excel", MessageBoxButtons.YesNo, Telerik.WinControls.RadMessageIcon.Question)
             If result = DialogResult.Yes Then
-                Process.Start("xdg-open", """" & filename & """")
+                Process.Start("xdg-open", """" & filename.Replace("\", "/") & """")
             End If
         Catch genEx As Exception
             ' When opening document like excel, word etc. first make sure it is not already opened by customer or user.
@@ -493,7 +493,7 @@ Public Class noP_frmImportManufacturers
             exporter.RunExport(fileName)
             Dim result As DialogResult = RadMessageBox.Show(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "TierPrices6", ""), ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid2", ""), MessageBoxButtons.YesNo, Telerik.WinControls.RadMessageIcon.Question)
             If result = Windows.Forms.DialogResult.Yes Then
-                Process.Start("xdg-open", """" & fileName & """")
+                Process.Start("xdg-open", """" & fileName.Replace("\", "/") & """")
             End If
         Catch iex As System.IO.IOException
             RadMessageBox.Show(Me, iex.Message, ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid6", ""), MessageBoxButtons.OK, Telerik.WinControls.RadMessageIcon.Error)
@@ -509,7 +509,7 @@ Public Class noP_frmImportManufacturers
             myExporter.Export(dg, filename, "Products")
             Dim result As DialogResult = RadMessageBox.Show(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "TierPrices6", ""), ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid2", ""), MessageBoxButtons.YesNo, Telerik.WinControls.RadMessageIcon.Question)
             If result = Windows.Forms.DialogResult.Yes Then
-                Process.Start("xdg-open", """" & filename & """")
+                Process.Start("xdg-open", """" & filename.Replace("\", "/") & """")
             End If
         Catch iex As System.IO.IOException
             RadMessageBox.Show(Me, iex.Message, ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid6", ""), MessageBoxButtons.OK, Telerik.WinControls.RadMessageIcon.Error)

@@ -144,7 +144,7 @@ Public Class noP_frmImportTierPrices
             MessageBox.Show("Export completed.")
             Dim response As DialogResult = Telerik.WinControls.RadMessageBox.Show(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "TierPrices6", ""), "Export to Excel", MessageBoxButtons.YesNo, Telerik.WinControls.RadMessageIcon.Question)
             If response = DialogResult.Yes Then
-                System.Diagnostics.Process.Start("xdg-open", """" & filename & """")
+                System.Diagnostics.Process.Start("xdg-open", """" & filename.Replace("\", "/") & """")
             End If
         Catch ex As System.Exception
             MessageBox.Show(ex.Message)
@@ -435,7 +435,7 @@ Public Class noP_frmImportTierPrices
 
             Dim result As DialogResult = Telerik.WinControls.RadMessageBox.Show(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "TierPrices6", ""), ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid2", ""), MessageBoxButtons.YesNo, Telerik.WinControls.RadMessageIcon.Question)
             If result = DialogResult.Yes Then
-                System.Diagnostics.Process.Start("xdg-open", """" & fileName & """")
+                System.Diagnostics.Process.Start("xdg-open", """" & fileName.Replace("\", "/") & """")
             End If
 
         Catch ioEx As IOException
@@ -453,7 +453,7 @@ Public Class noP_frmImportTierPrices
 
             Dim result As DialogResult = Telerik.WinControls.RadMessageBox.Show(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "TierPrices6", ""), ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid2", ""), MessageBoxButtons.YesNo, Telerik.WinControls.RadMessageIcon.Question)
             If result = DialogResult.Yes Then
-                System.Diagnostics.Process.Start("xdg-open", """" & filename & """")
+                System.Diagnostics.Process.Start("xdg-open", """" & filename.Replace("\", "/") & """")
             End If
 
         Catch ioEx As IOException
