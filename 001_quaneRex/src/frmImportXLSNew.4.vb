@@ -213,11 +213,9 @@ Partial Public Class frmImportXLSNew
                                     ' so a read-only or locked file lands in the Catch and is
                                     ' logged as an error.
                                     FS = New System.IO.FileStream(theImgName, IO.FileMode.Open)
-                                    ' VB array bounds are upper bounds, so this allocates
-                                    ' FS.Length + 1 bytes, e.g. 101 for a 100-byte file. The bytes
-                                    ' are never used; the read only proves the file can be opened
-                                    ' and read.
-                                    variBinary = New Byte((FS.Length)) {}
+                                    ' The bytes are never used; the read only proves the file can
+                                    ' be opened and read.
+                                    variBinary = New Byte((FS.Length - 1)) {}
 
                                     FS.Read(variBinary, 0, CInt(FS.Length))
                                     FS.Close()

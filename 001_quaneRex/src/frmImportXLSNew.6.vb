@@ -48,7 +48,7 @@ Partial Public Class frmImportXLSNew
                         If System.IO.File.Exists(tmpImg.Trim) Then
                             Try
                                 fs = New FileStream(tmpImg, FileMode.Open)
-                                ReDim Pict(fs.Length)
+                                ReDim Pict(fs.Length - 1)
                                 fs.Read(Pict, 0, fs.Length)
                                 fs.Close()
                             Catch ex As Exception
@@ -82,7 +82,7 @@ Partial Public Class frmImportXLSNew
                 Try
                     'read the fileStream into the byte array
                     fs = New FileStream(tmpImg, FileMode.Open)
-                    ReDim Pict(fs.Length)
+                    ReDim Pict(fs.Length - 1)
                     fs.Read(Pict, 0, fs.Length)
 
 

@@ -203,8 +203,8 @@ Public Class frmManufacturerStoreMapping
                     Dim tmpStoreId As Integer
                     ' Assumes each selected store-tree node is a manufacturer child, whose
                     ' parent's Name is the store id.
-                    tmpStoreId = i.Parent.Name
                     Try
+                        tmpStoreId = i.Parent.Name
                         SetStoreMappings("remove", tmpManId, tmpStoreId)
                         ' Clears the manufacturer's limited-to-stores flag after each removal.
                         svcStore.UpdateLimitedToStoresFlagByEntityName("Manufacturer", tmpManId, False)

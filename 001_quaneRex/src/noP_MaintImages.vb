@@ -239,7 +239,7 @@ Public Class noP_MaintImages
 
                 Dim fStream As New System.IO.FileStream(fileNames(i - 1), System.IO.FileMode.Open)
                 Dim b() As Byte
-                ReDim b(fStream.Length)
+                ReDim b(fStream.Length - 1)
                 Dim newpictureid As Integer
                 fStream.Read(b, 0, CInt(fStream.Length))
                 fStream.Close()
@@ -474,7 +474,7 @@ Public Class noP_MaintImages
 
                 Dim fStream As New System.IO.FileStream(fileNames(i - 1), System.IO.FileMode.Open)
                 Dim b() As Byte
-                ReDim b(fStream.Length)
+                ReDim b(fStream.Length - 1)
                 Dim newpictureid As Integer
                 fStream.Read(b, 0, CInt(fStream.Length))
                 fStream.Close()

@@ -387,6 +387,7 @@ Partial Public Class noP_MaintProductsQuickEntry
         ' cmbBackorders is set to index 0, "No Backorders", only at this point in the method.
         cmbBackorders.SelectedIndex = 0
         cmbGiftCard.SelectedIndex = 0
+        cmbProductType.SelectedIndex = 0
         Me.IsFreeShippingCheckBox.Checked = False
         Me.DisableBuyButtonCheckBox.Checked = False
         Me.chkCallForPrice.Checked = False

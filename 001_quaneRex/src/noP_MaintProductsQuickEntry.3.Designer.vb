@@ -1167,6 +1167,7 @@ Partial Class noP_MaintProductsQuickEntry
         Me.cmbProductType.Size = New System.Drawing.Size(150, 20)
         Me.cmbProductType.TabIndex = 1
         Me.cmbProductType.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cmbProductType.Items.AddRange(New Object() {"Simple product", "Grouped product"})
         '
         'ParentProductIdLabel
         '

@@ -367,7 +367,7 @@ namespace QuaneRex.DAL
         }
         public List<ProductAttributeValue> Get_ProductAttributeValueByProductAttributeMappingId(int tmpPVAId)
         {
-            var query = (from z in en.ProductAttributeValues where z.ProductAttributeMappingId == tmpPVAId select z).ToList();
+            var query = (from z in en.ProductAttributeValues.AsNoTracking() where z.ProductAttributeMappingId == tmpPVAId select z).ToList();
             return query;
         }
         /// <summary>

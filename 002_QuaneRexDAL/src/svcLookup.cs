@@ -120,7 +120,7 @@ namespace QuaneRex.DAL
 
         public List<Manufacturer> GetManufacturerAll()
         {
-            var data = from o in en.Manufacturers
+            var data = from o in en.Manufacturers.AsNoTracking()
                        select o;
 
             List<Manufacturer> returndata = data.ToList();

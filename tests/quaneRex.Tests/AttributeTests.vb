@@ -186,6 +186,19 @@ Public Class AttributeTests
     End Sub
 
     <Fact>
+    Public Sub RebuildAllAfterAValueEditCopiesTheNewName()
+        Dim p = NewProduct()
+        Dim a = NewAttribute()
+        Dim f = AddGroup(a, "S")
+        Drop(f, a)
+        f.chkApplyChildChangestoProducts.Checked = True
+        Dim g = f.gvProducts2
+        TypeCell(g, Line(g, Function(r) CStr(r.Cells(3).Value) = tag & "S"), g.Templates(0), "name", tag & "X")
+        Answer(Sub() Click(f.btnLoadExisting), DialogResult.OK)
+        Assert.Equal({tag & "X"}, New nopEntities().QuaneRexAttrDetails.Where(Function(d) d.Name.StartsWith(tag)).Select(Function(d) d.Name).ToArray())
+    End Sub
+
+    <Fact>
     Public Sub DeleteAttributesOfAProductRemovesItsMappingAndGroupLink()
         Dim p = NewProduct()
         Dim a = NewAttribute()

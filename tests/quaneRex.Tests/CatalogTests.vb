@@ -144,6 +144,19 @@ Public Class CatalogTests
     End Sub
 
     <Fact>
+    Public Sub RenamedManufacturerShowsItsNewNameInTheTree()
+        Dim id = NewManufacturer()
+        Dim f As New frmMaintManufacturers
+        f.Show()
+        f.tvMan.SelectedNode = f.tvMan.Nodes(id.ToString)
+        GetType(TreeView).GetMethod("OnNodeMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.tvMan, {New TreeNodeMouseClickEventArgs(f.tvMan.SelectedNode, MouseButtons.Left, 1, 0, 0)})
+        f.NameTextBox.Text = tag & "Renamed"
+        Click(f.btnSave)
+        Assert.Equal(tag & "Renamed (ID=" & id & ") ", f.tvMan.Nodes(id.ToString).Text)
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub StoreInsertUpdateAndDelete()
         Dim f As New frmMaintStores
         f.Show()
@@ -206,6 +219,12 @@ Public Class CatalogTests
         Using en As New nopEntities
             Assert.Empty(en.StoreMappings.Where(Function(m) m.StoreId = store))
             Assert.False(en.Manufacturers.Single(Function(m) m.Id = man).LimitedToStores)
+        End Using
+        ' A store node itself dropped on the manufacturers removes no mapping and throws nothing
+        Drag(Find(f.tvman, man), Find(f.tvStores, store))
+        Drag(Find(f.tvStores, store), Find(f.tvman, man))
+        Using en As New nopEntities
+            Assert.Single(en.StoreMappings.Where(Function(m) m.StoreId = store))
         End Using
         f.Close()
     End Sub

@@ -144,6 +144,30 @@ Public Class ProductTests
     End Sub
 
     <Fact>
+    Public Sub QuickEntrySavesANewProductAsSimpleAndKeepsAGroupedProductsType()
+        Dim name As String = "Typed " & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim grouped As Integer = New svcProduct().InsertProductQuery(New Product With {.Name = name & " G", .ProductTypeId = 10, .CreatedOnUtc = Now, .UpdatedOnUtc = Now, .Published = True})
+        Dim simple As Integer
+        Try
+            Using f As New noP_MaintProductsQuickEntry()
+                f.Show()
+                f.NameTextBox1.Text = name & " S"
+                f.btnProductSubmit.PerformClick()
+                simple = CInt(f.hdnProductID.Text)
+                f.LoadGlobalCatTable()
+                f.txtSearchBy.Text = name & " G"
+                f.btnGetProducts.PerformClick()
+                f.btnProductSubmit.PerformClick()
+            End Using
+            Assert.Equal(5, New svcProduct().GetProductDataByProductID(simple).Single.ProductTypeId)
+            Assert.Equal(10, New svcProduct().GetProductDataByProductID(grouped).Single.ProductTypeId)
+        Finally
+            Call New svcProduct().DeleteProductByProductID(grouped)
+            If simple <> 0 Then Call New svcProduct().DeleteProductByProductID(simple)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ImagesScreenAddsAndRemovesDroppedPicture()
         Dim name As String = "Imaged " & Guid.NewGuid().ToString("N").Substring(0, 8)
         Dim pid As Integer = NewProduct(name)
@@ -152,9 +176,10 @@ Public Class ProductTests
                 f.Show()
                 f.txtSearchBy.Text = name
                 f.btnLoadProducts.PerformClick()
-                DropFile(f.txtDragDrop, NewImage())
+                Dim image As String = NewImage()
+                DropFile(f.txtDragDrop, image)
                 Assert.Equal(1, f.drImages.ItemCount)
-                Assert.Single(New svcProduct().GetAllProductPictureDataByProductID(pid))
+                Assert.Equal(IO.File.ReadAllBytes(image), New svcProduct().GetAllProductPictureDataByProductID(pid).Single.PictureBinary)
                 f.BindingNavigatorDeleteItem.PerformClick()
                 Assert.Empty(New svcProduct().GetAllProductPictureDataByProductID(pid))
             End Using
