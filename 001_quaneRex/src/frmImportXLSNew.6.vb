@@ -173,6 +173,63 @@ Partial Public Class frmImportXLSNew
     End Sub
 
     ''' <summary>
+    ''' Gives the product the current row's variant values where the product has the same column,
+    ''' as the product screens read the prices, stock and the like from the product.
+    ''' </summary>
+    Sub SetProductVariantValues(ByVal p As QuaneRex.DAL.Product)
+        p.AdditionalShippingCharge = tmpAdditionalShippingCharge
+        p.CallForPrice = tmpCallForPrice
+        p.CustomerEntersPrice = tmpCustomerEntersPrice
+        p.DisableBuyButton = tmpDisableBuyButton
+        p.DisableWishlistButton = tmpDisableWishlistButton
+        p.DisplayOrder = tmpDisplayOrder
+        p.DisplayStockAvailability = tmpDisplayStockAvailability
+        p.DisplayStockQuantity = tmpDisplayStockQuantity
+        p.DownloadActivationTypeId = tmpDownloadActivationType
+        p.DownloadExpirationDays = tmpDownloadExpirationDays
+        p.DownloadId = tmpDownloadID
+        p.GiftCardTypeId = tmpGiftCardType
+        p.Gtin = tmpGTIN
+        p.HasSampleDownload = tmpHasSampleDownload
+        p.HasUserAgreement = tmpHasUserAgreement
+        p.IsDownload = tmpIsDownload
+        p.IsFreeShipping = tmpIsFreeShipping
+        p.IsGiftCard = tmpIsGiftcard
+        p.IsRecurring = tmpIsRecurriung
+        p.IsShipEnabled = tmpIsShipEnabled
+        p.IsTaxExempt = tmpIsTaxExempt
+        p.LowStockActivityId = tmpLowStockActivityID
+        p.ManageInventoryMethodId = tmpManageInventory
+        p.ManufacturerPartNumber = tmpManufacturerPartNumber
+        p.MaximumCustomerEnteredPrice = tmpMaximumCustomerEnteredPrice
+        p.MaxNumberOfDownloads = tmpMaxNumberOfDownloads
+        p.MinimumCustomerEnteredPrice = tmpMinimumCustomerEnteredPrice
+        p.MinStockQuantity = tmpMinStockQuantity
+        p.NotifyAdminForQuantityBelow = tmpNotifyAdminForQuantityBelow
+        p.OldPrice = tmpOldPrice
+        p.OrderMaximumQuantity = tmpOrderMaximumQuantity
+        p.OrderMinimumQuantity = tmpOrderMinimumQuantity
+        p.AllowedQuantities = tmpAllowedQuantities
+        p.Price = tmpPrice
+        p.ProductCost = tmpProductCost
+        p.RecurringCycleLength = tmpCycleLength
+        p.RecurringCyclePeriodId = tmpCyclePeriod
+        p.RecurringTotalCycles = tmpTotalCycles
+        p.SampleDownloadId = tmpSampleDownloadID
+        p.StockQuantity = tmpStockQuantity
+        p.TaxCategoryId = tmpTaxCategoryID
+        p.UnlimitedDownloads = tmpUnlimitedDownloads
+        p.UserAgreementText = tmpUserAgreementText
+        p.AvailableForPreOrder = tmpAvailableForPreOrder
+        p.AvailableStartDateTimeUtc = tmpAvailableStartDateTimeUtc
+        p.AvailableEndDateTimeUtc = tmpAvailableEndDateTimeUtc
+        p.Weight = tmpWeight
+        p.Length = tmpLength
+        p.Width = tmpWidth
+        p.Height = tmpHeight
+    End Sub
+
+    ''' <summary>
     ''' In test mode no product is built or inserted, and retProductID is left untouched.
     ''' </summary>
     Sub InsertProduct(ByRef retProductID As Object)
@@ -199,6 +256,7 @@ Partial Public Class frmImportXLSNew
             newProduct.UpdatedOnUtc = tmpUpdatedOn
             ' This later assignment decides Deleted and overwrites the False set above.
             newProduct.Deleted = tmpProductDeleted
+            SetProductVariantValues(newProduct)
 
             Try
                 ' If the insert throws, retProductID keeps whatever value the caller passed in.

@@ -47,6 +47,7 @@ Partial Public Class frmImportXLSNew
             ' This assignment wins over the False set above, so the spreadsheet's deleted flag is
             ' what gets saved.
             arrProducts.Deleted = tmpProductDeleted
+            SetProductVariantValues(arrProducts)
             Try
                 objProduct1.UpdateProductQueryByID(arrProducts, retProductID)
 

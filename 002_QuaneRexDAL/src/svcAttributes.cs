@@ -333,23 +333,25 @@ namespace QuaneRex.DAL
         }
 
         /// <summary>
-        /// Returns one flat clsPVAVMap per mapping whose product has this SKU, carrying the
-        /// attribute name so callers need no further lookup.
+        /// Returns one flat clsPVAVMap per mapping whose product variant has this SKU, carrying the
+        /// attribute name so callers need no further lookup. Product Attribute Stock reads the
+        /// variants' combinations (Get_AttrCombinations), so it takes the names from the variant
+        /// mappings too.
         /// </summary>
         public List<clsPVAVMap> Get_PVAVMapBySKU(string tmpsku)
         {
-            // The anonymous projection pulls Product.Sku and ProductAttribute.Name through the
-            // navigation properties in one query, avoiding lazy loads per row.
-            var query = (from z in en.Product_ProductAttribute_Mapping where z.Product.Sku == tmpsku select new { z.Id, z.ProductId, z.ProductAttributeId, z.ProductAttribute.Name }).ToList();
+            // The anonymous projection joins the variant for its Sku and pulls ProductAttribute.Name
+            // through the navigation property in one query, avoiding lazy loads per row.
+            var query = (from z in en.ProductVariant_ProductAttribute_Mapping join v in en.ProductVariants on z.ProductVariantId equals v.Id where v.Sku == tmpsku select new { z.Id, z.ProductVariantId, z.ProductAttributeId, z.ProductAttribute.Name }).ToList();
             List<clsPVAVMap> result = new List<clsPVAVMap>();
             foreach (var i in query)
             {
                 clsPVAVMap tmp = new clsPVAVMap()
                 {
-                    ProductAttributeMappingId = i.Id,
+                    ProductVariantAttributeId = i.Id,
                     AttributeName = i.Name,
                     ProductAttributeId = i.ProductAttributeId,
-                    ProductId = i.ProductId
+                    ProductVariantId = i.ProductVariantId
                 };
                 result.Add(tmp);
             }

@@ -478,8 +478,9 @@ namespace QuaneRex.DAL
 
         /// <summary>
         /// Sets the flag of the product variant (the tier-price import passes a variant id, as tier
-        /// prices belong to variants there). When no variant has this Id, productA is null and
-        /// setting the flag throws before anything is saved.
+        /// prices belong to variants there) and of its product, and gives the variant's tier prices
+        /// the product's id, which the product screens and the tier-price export read. When no
+        /// variant has this Id, productA is null and setting the flag throws before anything is saved.
         /// </summary>
         public void UpdateHasTierPrices(bool HasTierPrices, int OriginalProductVariantID)
         {
@@ -487,6 +488,8 @@ namespace QuaneRex.DAL
             var productA = en.ProductVariants.Where(o => o.Id == OriginalProductVariantID).SingleOrDefault();
 
             productA.HasTierPrices = HasTierPrices;
+            en.Products.Where(o => o.Id == productA.ProductId).Single().HasTierPrices = HasTierPrices;
+            en.TierPrices.Where(o => o.ProductVariantId == OriginalProductVariantID).ToList().ForEach(o => o.ProductId = productA.ProductId);
 
             //Save it
             en.SaveChanges();

@@ -28,10 +28,6 @@ namespace QuaneRexDAL.Tests
                 Assert.Equal(new[] { "Blue", "Red" }, values.Select(v => v.Name).OrderBy(n => n).ToArray());
                 Assert.Equal(1.5m, values.Single(v => v.Name == "Red").PriceAdjustment);
 
-                // Navigation properties in the query; the SKU matches whatever its case.
-                var map = new svcAttributes().Get_PVAVMapBySKU(sku.ToUpper()).Single();
-                Assert.Equal(attrName, map.AttributeName);
-
                 svc.DeleteProductAttributeValuesByProductAttributeMappingId(mapId);
                 svc.DeleteProduct_ProductAttribute_MappingById(mapId);
                 Assert.Empty(new svcAttributes().Get_PVAVMapByProductId(pid));

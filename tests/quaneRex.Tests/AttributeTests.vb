@@ -255,7 +255,6 @@ Public Class AttributeTests
     Public Sub CombinationStockIsInsertedThenUpdated()
         Dim p = NewProduct()
         Dim a = NewAttribute()
-        en.Product_ProductAttribute_Mapping.AddObject(New Product_ProductAttribute_Mapping With {.ProductId = p.Id, .ProductAttributeId = a.Id, .AttributeControlTypeId = 1})
         Dim v As New ProductVariant With {.ProductId = p.Id, .Sku = tag, .Name = tag & "V", .CreatedOnUtc = DateTime.UtcNow, .UpdatedOnUtc = DateTime.UtcNow}
         en.ProductVariants.AddObject(v)
         en.SaveChanges()

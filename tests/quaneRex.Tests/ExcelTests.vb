@@ -86,12 +86,13 @@ Public Class ExcelTests
     End Function
 
     <Fact>
-    Public Sub ProductSheetCreatesProductsWithMappingsAndASecondRunUpdates()
+    Public Sub ProductSheetCreatesProductsWithMappingsAndPricesAndASecondRunUpdates()
         Dim cat = New svcCategory.Nop_Category().InsertCategory(New Category With {.Name = tag & "cat", .Published = True, .CreatedOnUtc = Now, .UpdatedOnUtc = Now})
         Dim sm As New svcManufacturer
         Dim mans = sm.InsertManufacturer(New Manufacturer With {.Name = tag & "m1", .CreatedOnUtc = Now, .UpdatedOnUtc = Now}) & ";" &
                    sm.InsertManufacturer(New Manufacturer With {.Name = tag & "m2", .CreatedOnUtc = Now, .UpdatedOnUtc = Now})
         ImportProducts(Book("Products", ProductCols, Row(tag & "a", 10, cat, mans), Row(tag & "b", 20, cat, mans)))
+        Assert.Equal(10D, New nopEntities().Products.Single(Function(p) p.Sku = tag & "a").Price)
         ImportProducts(Book("Products", ProductCols, Row(tag & "a", 15, cat, mans), Row(tag & "b", 25, cat, mans)))
         Using en As New nopEntities
             For Each sku In {tag & "a", tag & "b"}
@@ -104,6 +105,7 @@ Public Class ExcelTests
                 Assert.Equal(2, en.Product_Manufacturer_Mapping.Count(Function(m) m.ProductId = pid))
             Next
             Assert.Equal(15D, en.ProductVariants.Single(Function(x) x.Sku = tag & "a").Price)
+            Assert.Equal(15D, en.Products.Single(Function(x) x.Sku = tag & "a").Price)
         End Using
     End Sub
 
@@ -184,6 +186,9 @@ Public Class ExcelTests
         Using en As New nopEntities
             Assert.Equal(8D, en.TierPrices.Single(Function(t) t.ProductVariantId = vid AndAlso t.Quantity = 5).Price)
             Assert.True(en.ProductVariants.Single(Function(v) v.Id = vid).HasTierPrices)
+            Dim pid = en.ProductVariants.Single(Function(v) v.Id = vid).ProductId
+            Assert.Equal(pid, en.TierPrices.Single(Function(t) t.ProductVariantId = vid).ProductId)
+            Assert.True(en.Products.Single(Function(p) p.Id = pid).HasTierPrices)
         End Using
     End Sub
 
