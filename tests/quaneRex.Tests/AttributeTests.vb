@@ -173,7 +173,7 @@ Public Class AttributeTests
     End Sub
 
     <Fact>
-    Public Sub EditedValueNameIsSavedAndPushedToProducts()
+    Public Sub EditedValueNameIsSavedPushedToProductsAndCopiedByRebuildAll()
         Dim p = NewProduct()
         Dim a = NewAttribute()
         Dim f = AddGroup(a, "S")
@@ -183,17 +183,7 @@ Public Class AttributeTests
         TypeCell(g, Line(g, Function(r) CStr(r.Cells(3).Value) = tag & "S"), g.Templates(0), "name", tag & "X")
         Assert.Equal(tag & "X", New nopEntities().QuaneRexAttrDetails.Single(Function(d) d.Name.StartsWith(tag)).Name)
         Assert.Equal({tag & "X"}, Values(p, a))
-    End Sub
-
-    <Fact>
-    Public Sub RebuildAllAfterAValueEditCopiesTheNewName()
-        Dim p = NewProduct()
-        Dim a = NewAttribute()
-        Dim f = AddGroup(a, "S")
-        Drop(f, a)
-        f.chkApplyChildChangestoProducts.Checked = True
-        Dim g = f.gvProducts2
-        TypeCell(g, Line(g, Function(r) CStr(r.Cells(3).Value) = tag & "S"), g.Templates(0), "name", tag & "X")
+        ' Rebuild All in the same screen copies the name the database now holds
         Answer(Sub() Click(f.btnLoadExisting), DialogResult.OK)
         Assert.Equal({tag & "X"}, New nopEntities().QuaneRexAttrDetails.Where(Function(d) d.Name.StartsWith(tag)).Select(Function(d) d.Name).ToArray())
     End Sub
