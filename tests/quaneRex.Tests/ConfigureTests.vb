@@ -66,6 +66,27 @@ Public Class ConfigureTests
     End Sub
 
     <Fact>
+    Public Sub TestedDatabaseSettingsAreSavedAndShownAgain()
+        Dim s = quaneRex.My.MySettings.Default
+        Dim db = s.DatabaseName
+        Try
+            Dim f As New noP_frmConfig
+            f.Show()
+            f.txtDBName.Text = tag
+            f.txtnopCVersion.Text = "2.70"
+            Click(f.btnTest)
+            f.Close()
+            Assert.Equal(tag, New quaneRex.My.MySettings().DatabaseName)
+            Dim again As New noP_frmConfig
+            again.Show()
+            Assert.Equal(tag, again.txtDBName.Text)
+        Finally
+            s.DatabaseName = db
+            s.Save()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub EditedLanguageTextIsSaved()
         quaneRex.My.MyProject.Forms.getall.LoadARow("1", tag, "System.Windows.Forms.Label", "lblX", "before")
         Dim f As New frmLanguage
