@@ -279,7 +279,10 @@ namespace Telerik.WinControls.UI
 
         public RadBrowseEditor()
         {
-            browse = new Button { Text = "...", Dock = DockStyle.Right, Width = 28 };
+            // The real editor's button is an element, not a child control with a caption, so the
+            // program's caption lookup must not see one: the "..." is drawn, not the Text.
+            browse = new Button { Dock = DockStyle.Right, Width = 28 };
+            browse.Paint += (s, e) => TextRenderer.DrawText(e.Graphics, "...", browse.Font, browse.ClientRectangle, browse.ForeColor, TextFormatFlags.HorizontalCenter | TextFormatFlags.VerticalCenter);
             box = new TextBox { Dock = DockStyle.Fill };
             Controls.Add(box);
             Controls.Add(browse);
