@@ -65,6 +65,54 @@ Public Class ConfigureTests
         Assert.Equal("new", New nopEntities().Settings.Single(Function(x) x.Id = st.Id).Value)
     End Sub
 
+    ''' <summary>Opens every screen of the main window's menu, each page of it shown, in the trial
+    ''' and (with its product number in the licence file, still unlicensed) the full edition, and
+    ''' lists every control that shows a "Language Error" instead of its caption.</summary>
+    <Fact>
+    Public Sub EveryScreenTheMenuOpensShowsItsCaptions()
+        Dim menu = {"lblProductQuickEntry", "lblProductBulkEdit", "lblProductCrossSells", "lblImportRelatedProducts", "lblExcelOpManufacturers",
+            "lblProductsDragandDropImages", "lblproductCategoryMapping", "lblproductmanufactmapping", "lblProductStoreMapping", "lblProductsEditVariants",
+            "lblProductsAttrStock", "lblProductsEditRelatedproducts", "lblCatmaintain", "lblCatImportCategoriesExcel", "lblCategoryStoreMap",
+            "lblManufacturersMaintain", "lblManMapToStore", "lblManufacturerImport", "lblStoreMaintainStores", "lblStoreProducttoStoreMap",
+            "lblStoreCatToStore", "lblStoreManToStore", "lblImport", "lblExcelImportCategories", "lblExcelImportMultiLang", "lblExcelImportTierPrices",
+            "lblConfigSetDatabase", "lblConfignopcommerceGlobals", "lblquanerexLicense", "lblExcelExport", "lblUtilRunSQL", "configLangEdit", "ConfigBrandPrefs"}
+        Dim lic = IO.Path.Combine(Application.StartupPath, "QuaneRex.lic")
+        Dim h As New RijnDaelEncrypter.HashCaller
+        Dim errors As New List(Of String)
+        Dim scan = Sub(screen As Control)
+                       For Each c In ClsLanguages.GetControls(screen).Append(screen)
+                           If c.Text.Contains("Language Error") Then errors.Add(screen.Name & "." & c.Name)
+                       Next
+                   End Sub
+        Try
+            For Each licence In {Nothing, h.strEncrypt("ProductNo") & "|" & h.strEncrypt("NOPFU-ENXXX-XXXXX-XXXXX-XXXXX")}
+                If licence IsNot Nothing Then IO.File.WriteAllText(lic, licence & vbCrLf)
+                Answer(Sub()
+                           Dim mdi As New frmMDI
+                           mdi.Show()
+                           scan(mdi)
+                           For Each name In menu
+                               Click(mdi.Controls.Find(name, True)(0))
+                               Dim screen = mdi.SplitContainer1.Panel2.Controls(0)
+                               For Each pages In ClsLanguages.GetControls(screen).OfType(Of Telerik.WinControls.UI.RadPageView)()
+                                   For Each pg In pages.Pages
+                                       pages.SelectedPage = pg
+                                       Application.DoEvents()
+                                   Next
+                               Next
+                               scan(screen)
+                           Next
+                           mdi.Dispose()
+                       End Sub)
+            Next
+        Finally
+            IO.File.Delete(lic)
+            quaneRex.My.MyProject.Forms.frmMDI.isLicensed = False
+            quaneRex.My.MyProject.Forms.frmMDI.Version = Nothing
+        End Try
+        Assert.Empty(errors)
+    End Sub
+
     <Fact>
     Public Sub TestedDatabaseSettingsAreSavedAndShownAgain()
         Dim s = quaneRex.My.MySettings.Default
