@@ -102,6 +102,9 @@ Public Class ConfigureTests
                                Next
                                scan(screen)
                            Next
+                           ' Load Controls opens as a window of its own
+                           Click(mdi.confLoadControls)
+                           scan(quaneRex.My.MyProject.Forms.getall)
                            mdi.Dispose()
                        End Sub)
             Next
