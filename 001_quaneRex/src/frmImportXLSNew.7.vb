@@ -49,6 +49,10 @@ Partial Public Class frmImportXLSNew
             arrProducts.Deleted = tmpProductDeleted
             SetProductVariantValues(arrProducts)
             Try
+                ' As for its variant, the product's tier-price and discount flags stay as stored.
+                Dim stored As DAL.Product = objProduct1.GetProductDataByProductID(retProductID).Single
+                arrProducts.HasTierPrices = stored.HasTierPrices
+                arrProducts.HasDiscountsApplied = stored.HasDiscountsApplied
                 objProduct1.UpdateProductQueryByID(arrProducts, retProductID)
 
             Catch ex As Exception

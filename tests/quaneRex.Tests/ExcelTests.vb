@@ -183,6 +183,8 @@ Public Class ExcelTests
             f.chkTiers.Checked = False
             Run(f, Book("QuaneRexTierPrices", "ProcessThis,ProductVariantId,Quantity,Price", {"True", vid, 5, price}), f.btnLoad)
         Next
+        ' Loading the product's sheet again keeps its flag
+        ImportProducts(Book("Products", ProductCols, Row(tag & "tp", 3, "", "")))
         Using en As New nopEntities
             Assert.Equal(8D, en.TierPrices.Single(Function(t) t.ProductVariantId = vid AndAlso t.Quantity = 5).Price)
             Assert.True(en.ProductVariants.Single(Function(v) v.Id = vid).HasTierPrices)
