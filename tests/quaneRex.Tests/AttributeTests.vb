@@ -27,7 +27,7 @@ Friend Module Ui
 
     ''' <summary>Raises a control's event through its On... method, as the user's action does.</summary>
     Sub Raise(c As Control, name As String, e As EventArgs)
-        GetType(Control).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {e})
+        c.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {e})
         Application.DoEvents()
     End Sub
 

@@ -149,7 +149,7 @@ Public Class CatalogTests
         Dim f As New frmMaintManufacturers
         f.Show()
         f.tvMan.SelectedNode = f.tvMan.Nodes(id.ToString)
-        GetType(TreeView).GetMethod("OnNodeMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.tvMan, {New TreeNodeMouseClickEventArgs(f.tvMan.SelectedNode, MouseButtons.Left, 1, 0, 0)})
+        Raise(f.tvMan, "OnNodeMouseClick", New TreeNodeMouseClickEventArgs(f.tvMan.SelectedNode, MouseButtons.Left, 1, 0, 0))
         f.NameTextBox.Text = tag & "Renamed"
         Click(f.btnSave)
         Assert.Equal(tag & "Renamed (ID=" & id & ") ", f.tvMan.Nodes(id.ToString).Text)
