@@ -31,9 +31,8 @@ Namespace WinFckEditor
                 If WebBrowser2.Document IsNot Nothing Then
 
                     Dim DocText = WebBrowser2.Document.InvokeScript("GetXHTML")
-                    ' TryCast yields Nothing when the script returns something other than a
-                    ' string.
-                    RetVal = TryCast(DocText, String)
+                    ' A script result that is not a string (or none) reads as an empty string.
+                    RetVal = If(TryCast(DocText, String), "")
                 End If
                 Return RetVal
 
