@@ -89,7 +89,7 @@ Public Class clsProduct
         End If
 
 
-        If LoadPicture1 = True Then
+        If LoadPicture1 = True AndAlso listProducts IsNot Nothing Then
             For Each tmp1 As Product In listProducts
                 Try
                     ' The result is a list, and every picture with bytes overwrites Picture1. When
@@ -99,14 +99,17 @@ Public Class clsProduct
                     For Each tmpPic As Picture In arrTmp
                         If Not tmpPic.PictureBinary Is Nothing Then
                             If tmpPic.PictureBinary.Length > 0 Then
-                                Dim mBytes As New MemoryStream(tmpPic.PictureBinary)
-                                Dim oBitmapSource As New Bitmap(mBytes)
-                                ' The preview is scaled to fit within 53 wide by 300 high with its
-                                ' aspect ratio kept; the trace for a 200x100 source is at
-                                ' GetResizedImage.
-                                Dim oBitmapDest2 = GetResizedImage(oBitmapSource, 53, 300)
+                                Using mBytes As New MemoryStream(tmpPic.PictureBinary)
+                                    Using oBitmapSource As New Bitmap(mBytes)
+                                        ' The preview is scaled to fit within 53 wide by 300 high with its
+                                        ' aspect ratio kept; the trace for a 200x100 source is at
+                                        ' GetResizedImage.
+                                        Using oBitmapDest2 As Bitmap = GetResizedImage(oBitmapSource, 53, 300)
 
-                                tmp1.Picture1 = ConvertToByteArray(oBitmapDest2)
+                                            tmp1.Picture1 = ConvertToByteArray(oBitmapDest2)
+                                        End Using
+                                    End Using
+                                End Using
                             End If
 
                         End If
