@@ -74,7 +74,7 @@ Public Class frmBrand
         myTheme.DeserializeTheme()
         ' Sets the theme for the whole application, not just this form, so the choice is previewed
         ' at once.
-        Telerik.WinControls.ThemeResolutionService.ApplicationThemeName = determineThemeName(Me.ddTheme.SelectedText)
+        Telerik.WinControls.ThemeResolutionService.ApplicationThemeName = determineThemeName(Me.ddTheme.Text)
     End Sub
     ''' <summary>
     ''' Only "Metro" is renamed, to "TelerikMetro"; other listed names pass through unchanged. Any
