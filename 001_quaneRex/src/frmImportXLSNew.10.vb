@@ -253,6 +253,7 @@ Partial Public Class frmImportXLSNew
                 ' The message is two localized parts around the sheet name, followed by the
                 ' driver's error text. Returning here leaves the grid showing its previous data.
                 MessageBox.Show(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid26", "") + sheetname + ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid27", "") + ex.Message, ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid14", ""), MessageBoxButtons.OK)
+                excelConnection.Close()
                 Return
             End Try
 
