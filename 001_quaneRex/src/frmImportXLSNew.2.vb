@@ -58,13 +58,16 @@ Partial Public Class frmImportXLSNew
             format = "xls"
         End Try
 
-        cn = GetConnection(fpath, format, True)
         Try
+            cn = GetConnection(fpath, format, True)
             cm = New ExcelCommand("Products", cn)
             reader = cm.ExecuteReader()
             While reader.Read()
-                If reader.Item("skdjk").ToString = "true" Then
-                End If
+                Try
+                    If reader.Item("skdjk").ToString = "true" Then
+                    End If
+                Catch
+                End Try
                 If reader.Item("ProcessThis").ToString = "True" Then
                 End If
             End While
@@ -78,9 +81,11 @@ Partial Public Class frmImportXLSNew
             MessageBox.Show(ex.Message)
         Finally
             ' The Finally block closes the connection whether the read succeeds or throws.
-            cn.Close()
-            cn.Dispose()
-            cn = Nothing
+            If cn IsNot Nothing Then
+                cn.Close()
+                cn.Dispose()
+                cn = Nothing
+            End If
         End Try
     End Sub
 
