@@ -57,6 +57,7 @@ Partial Public Class frmImportXLSNew
         Catch ex As Exception
             MessageBox.Show(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid7", "") + ex.Message _
                             , ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid14", ""), MessageBoxButtons.OK)
+            oExcelConn.Close()
             Exit Sub
         End Try
 
@@ -131,6 +132,7 @@ Partial Public Class frmImportXLSNew
 
         Dim setTextCallbackInvoke As SetTextCallback
 
+        Try
         Do While dr.Read
 
             ' Every row read is counted here, including skipped rows and the row whose blank
@@ -158,7 +160,7 @@ Partial Public Class frmImportXLSNew
                 tmpSename = LoadTmpFields(dr, "SeName", "replNulls")
                 tmpAllowCustomerReviews = LoadTmpFields(dr, "AllowCustomerReviews", "DefaultToTrue")
                 tmpPublished = LoadTmpFields(dr, "ProductPublished", "DefaultToTrue")
-                tmpProductDeleted = LoadTmpFields(dr, "ProductDeleted", "DefaultToTrue")
+                tmpProductDeleted = LoadTmpFields(dr, "ProductDeleted", "DefaultToFalse")
 
                 tmpSKU = LoadTmpFields(dr, "Sku", "replNulls")
                 'The following is used to determine of the product should just be added
@@ -256,7 +258,7 @@ Partial Public Class frmImportXLSNew
                 tmpHeight = LoadTmpFields(dr, "Height", "DefaultTo0")
                 tmpPictureId = LoadTmpFields(dr, "PictureId", "DefaultTo0")
                 tmpVariantPublished = LoadTmpFields(dr, "VariantPublished", "DefaultToTrue")
-                tmpVariantDeleted = LoadTmpFields(dr, "VariantDeleted", "DefaultToTrue")
+                tmpVariantDeleted = LoadTmpFields(dr, "VariantDeleted", "DefaultToFalse")
                 tmpDisplayOrder = LoadTmpFields(dr, "DisplayOrder", "DefaultTo1")
 
                 'Normally the following should have setup date as "Long DateType" format as MM/DD/YY
@@ -312,8 +314,8 @@ Partial Public Class frmImportXLSNew
                 ' blnBadRecord works in reverse: True means the row passed every check, and False
                 ' means at least one error was logged for it.
                 If blnBadRecord = False Then
-                    ' The import stops when the running error count equals intMaxErrors.
-                    If intTotExcept = intMaxErrors Then
+                    ' The import stops when the running error count reaches intMaxErrors.
+                    If intTotExcept >= intMaxErrors Then
                         AddToListview(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv7", "") + intMaxErrors.ToString + ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv8", ""))
                         objStreamWriter.WriteLine(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv7", "") + intMaxErrors.ToString + ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv8", ""))
                         Exit Do
@@ -413,6 +415,11 @@ Partial Public Class frmImportXLSNew
             End If
 
         Loop
+        Catch exLoop As Exception
+            objStreamWriter.Close()
+            oExcelConn.Close()
+            Throw
+        End Try
         'Close Excel Connection
         oExcelConn.Close()
 
