@@ -62,8 +62,9 @@ Partial Public Class frmImportXLSNew
             End If
 
         Else 'if SKU already exist we need to update product 
-            ' The found product's Id is not used here; UpdateProduct gets retProductId as the
-            ' caller passed it.
+            ' The product found by SKU is the one updated; UpdateProduct then sets retProductId
+            ' to the Id of the product named tmpName.
+            retProductId = tmpProduct(0).Id
             UpdateProduct(retProductId)
         End If
 
