@@ -71,9 +71,10 @@ Partial Public Class frmImportXLSNew
         ' If the delete above failed, its error is ignored and AppendText adds to the old file
         ' instead of starting a new one.
         objStreamWriter = File.AppendText(tmpResultsFile1)
+        Try
 
-        ' Only the header lines go to the results file. Per-row outcomes appear only in the list
-        ' view.
+        ' The header lines and any row whose save throws go to the results file. Other per-row
+        ' outcomes appear only in the list view.
         If chkAttr1.Checked Then
             Call AddToListviewAttr1(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv34", ""))
             'Write a line of text
@@ -117,8 +118,8 @@ Partial Public Class frmImportXLSNew
                     Else
                         Try
                             ' A positive id counts as added, and zero or less is listed as not
-                            ' added. An exception here is swallowed, so that row leaves no line in
-                            ' the list.
+                            ' added. An exception here is listed as not added, with its message,
+                            ' in the list and the results file.
                             Dim intPID As Integer = objAttr.LoadAttributes(attrname, Description)
                             If intPID > 0 Then
                                 Call AddToListviewAttr1(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv35", "") & attrname & ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv37", ""))
@@ -127,18 +128,22 @@ Partial Public Class frmImportXLSNew
                             End If
 
                         Catch ex As Exception
-
+                            Dim strErr As String = ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv38", "") & attrname & " : " & ex.Message
+                            Call AddToListviewAttr1(strErr)
+                            objStreamWriter.WriteLine(strErr)
                         End Try
                     End If
                 End If
             End If
         Loop
-        drProducts.Close()
+        Finally
+            drProducts.Close()
+            ' Closing flushes the written lines to disk. Resetting the field marks that no run holds
+            ' the file open.
+            objStreamWriter.Close()
+            objStreamWriter = Nothing
+        End Try
         Call AddToListviewAttr1(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv39", ""))
-        ' Closing flushes the header lines to disk. Resetting the field marks that no run holds
-        ' the file open.
-        objStreamWriter.Close()
-        objStreamWriter = Nothing
     End Sub
 
     ''' <summary>
@@ -276,7 +281,9 @@ Partial Public Class frmImportXLSNew
                             End If
 
                         Catch ex As Exception
-
+                            Dim strErr As String = ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv87", "") & Attrname & ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv86", "") & ProductName & " : " & ex.Message
+                            Call AddToListviewAttr2(strErr)
+                            objStreamWriter.WriteLine(strErr)
                         End Try
                     End If
                 End If
