@@ -68,6 +68,7 @@ Partial Public Class frmImportXLSNew
         ' AppendText creates the file when it is missing, which it normally is after the delete
         ' above. This is the same file that btnProductViewResults opens.
         objStreamWriter = System.IO.File.AppendText(strTempFile)
+        Try
 
 
         If chkspec1load.Checked Then
@@ -117,7 +118,7 @@ Partial Public Class frmImportXLSNew
                             AddToListviewspec1(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv41", "") & Name)
                         End If
                     Catch ex As Exception
-
+                        AddToListviewspec1(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv41", "") & Name & " - " & ex.Message)
                     End Try
                 End If
 
@@ -126,10 +127,12 @@ Partial Public Class frmImportXLSNew
         Loop
         dr.Close()
         AddToListviewspec1(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv39", ""))
+        Finally
         ' Closing flushes the text and releases the file, so it can be opened for viewing or
         ' deleted by the next run.
         objStreamWriter.Close()
         objStreamWriter = Nothing
+        End Try
     End Sub
 
     Public Sub ClearListViewspec2(ByVal txt As String)
@@ -254,7 +257,7 @@ Partial Public Class frmImportXLSNew
                             AddToListviewspec2(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv41", "") & strName & ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv86", "") & SpecificationName)
                         End If
                     Catch ex As Exception
-
+                        AddToListviewspec2(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv41", "") & strName & ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv86", "") & SpecificationName & " - " & ex.Message)
                     End Try
                 End If
 
@@ -385,7 +388,7 @@ Partial Public Class frmImportXLSNew
                             AddToListviewspec3(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv41", "") & SpecificationName & ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv86", "") & ProductName)
                         End If
                     Catch ex As Exception
-
+                        AddToListviewspec3(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv41", "") & SpecificationName & ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv86", "") & ProductName & " - " & ex.Message)
                     End Try
                 End If
 
