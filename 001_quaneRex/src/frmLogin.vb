@@ -139,11 +139,11 @@ Public Class frmLogin
     End Sub
 
     Sub Fadeout()
-        Dim tran As Integer = 1
-        While tran <= 100
+        Dim tran As Integer = 100
+        While tran >= 1
             Me.Opacity = tran / 100
             Me.Refresh()
-            tran += 1
+            tran -= 1
         End While
     End Sub
     Sub LoadCustomerSettings()
