@@ -31,7 +31,18 @@ Partial Public Class frmMDI
         child.FormBorderStyle = FormBorderStyle.None
         ' Clearing before adding keeps exactly one child screen in the panel; opening any menu
         ' entry takes the previously shown screen out of the panel.
+        Dim oldControls(SplitContainer1.Panel2.Controls.Count - 1) As Control
+        SplitContainer1.Panel2.Controls.CopyTo(oldControls, 0)
         SplitContainer1.Panel2.Controls.Clear()
+        For Each old As Control In oldControls
+            ' Default instances keep their state across clicks, and the imports that run on a worker
+            ' thread may still be writing to their screen, so only the other screens are released.
+            If old IsNot child AndAlso Not TypeOf old Is frmImportXLSNew AndAlso Not TypeOf old Is frmUtilSQL _
+                    AndAlso Not TypeOf old Is noP_frmImportManufacturers AndAlso Not TypeOf old Is noP_frmImportLanguages _
+                    AndAlso Not TypeOf old Is noP_frmImportCategories AndAlso Not TypeOf old Is noP_frmImportTierPrices Then
+                old.Dispose()
+            End If
+        Next
         SplitContainer1.Panel2.Controls.Add(child)
         ' Show comes last, after the form is parented, docked and added to the panel, so it first
         ' appears already fitted to the panel rather than as a free window.
