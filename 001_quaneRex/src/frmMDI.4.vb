@@ -8,7 +8,7 @@ Partial Class frmMDI
         theme.DeserializeTheme()
         ' The display text is mapped to a theme name, so an unmapped entry sets the application
         ' theme name to an empty string.
-        Telerik.WinControls.ThemeResolutionService.ApplicationThemeName = determineThemeName(Me.ddTheme.SelectedText)
+        Telerik.WinControls.ThemeResolutionService.ApplicationThemeName = determineThemeName(Me.ddTheme.Text)
 
         ' Saves the raw display text, not the mapped name, so choosing Metro stores "Metro" rather
         ' than "TelerikMetro".
