@@ -263,8 +263,8 @@ Public Class frmMDI
         Dim nopcversion As String = lm.ReadLicenseForKey("nopCVersion")
         startPage = Mid(regno, 1, 5)
         ' startPage sends the edition prefix so the service can return edition-specific news.
-        strPlan = we.GetNotifications("QuaneRex", nopcversion, "MENU", startPage, True)
         Try
+            strPlan = we.GetNotifications("QuaneRex", nopcversion, "MENU", startPage, True)
             ' The text is wrapped in <html> so the RadLabel renders the returned markup as
             ' formatted text.
             txtNotify.Text = "<html>" & strPlan & "</html>"
@@ -381,11 +381,20 @@ Public Class frmMDI
         child.FormBorderStyle = FormBorderStyle.None
 
 
-        ' Clear detaches the previous child without disposing it, so only one child is ever hosted
-        ' in Panel2.
+        ' Clear detaches the previous child, which is then disposed unless it is shown again, is a
+        ' default instance reused across clicks or runs an import thread, so only one child is ever
+        ' hosted in Panel2.
+        Dim oldChildren(Me.SplitContainer1.Panel2.Controls.Count - 1) As Control
+        Me.SplitContainer1.Panel2.Controls.CopyTo(oldChildren, 0)
         Me.SplitContainer1.Panel2.Controls.Clear()
         Me.SplitContainer1.Panel2.Controls.Add(child)
         child.Show()
+        For Each oldChild As Control In oldChildren
+            If TypeOf oldChild Is Form AndAlso oldChild IsNot child AndAlso Not TypeOf oldChild Is frmImportXLSNew _
+                    AndAlso Not TypeOf oldChild Is frmUtilSQL AndAlso Not TypeOf oldChild Is noP_frmImportManufacturers _
+                    AndAlso Not TypeOf oldChild Is noP_frmImportLanguages AndAlso Not TypeOf oldChild Is noP_frmImportCategories _
+                    AndAlso Not TypeOf oldChild Is noP_frmImportTierPrices Then oldChild.Dispose()
+        Next
         Return child
     End Function
 
