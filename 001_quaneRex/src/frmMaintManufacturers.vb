@@ -130,6 +130,11 @@ Public Class frmMaintManufacturers
 
     Public Sub RenderImage()
         Me.tmpSkuPictureBox.Visible = False
+        If tmpSkuPictureBox.Image IsNot Nothing Then
+            Dim oldImage As System.Drawing.Image = tmpSkuPictureBox.Image
+            tmpSkuPictureBox.Image = Nothing
+            oldImage.Dispose()
+        End If
         Dim PictureIdType As String = PictureIdTextBox.Text
         With tmpSkuPictureBox
             .Size = New System.Drawing.Size(108, 81)
@@ -141,17 +146,21 @@ Public Class frmMaintManufacturers
                 f = svcProduct.GetAllPictureDataByID(PictureIdType)
                 .Visible = False
                 For Each c In f
-                    ' In folder mode the image is read from the file named from the picture id,
-                    ' and PictureBinary is read only in the Catch.
+                    ' In folder mode the image is read from the file named from the picture id;
+                    ' PictureBinary is read only in the Catch, when that file fails and bytes are
+                    ' stored.
                     If gblMediaStoreInDb = False Then
                         Dim FinalIDStr As String = c.Id
                         Dim FinalIDStr2IterativeIID As String = SetImageNameForVariant(FinalIDStr)
                         Dim bmp As Bitmap = Nothing
                         Try
-                            bmp = New Bitmap(myImageDir & FinalIDStr2IterativeIID)
+                            Using src As New Bitmap(myImageDir & FinalIDStr2IterativeIID)
+                                bmp = New Bitmap(src)
+                            End Using
                         Catch ex As Exception
                         End Try
                         Try
+                            If bmp Is Nothing AndAlso c.PictureBinary IsNot Nothing AndAlso c.PictureBinary.Length > 0 Then Throw New System.IO.FileNotFoundException(FinalIDStr2IterativeIID)
                             .Image = bmp
                             bmp = Nothing
                             .Visible = True
@@ -186,8 +195,8 @@ Public Class frmMaintManufacturers
             Dim files() As String = e.Data.GetData(DataFormats.FileDrop)
             For i As Integer = 1 To files.Length
                 Dim fs As System.IO.FileStream
-                fs = New System.IO.FileStream(files(i - 1), IO.FileMode.Open)
-                Dim buff(CInt(fs.Length)) As Byte
+                fs = New System.IO.FileStream(files(i - 1), IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite)
+                Dim buff(CInt(fs.Length) - 1) As Byte
                 fs.Read(buff, 0, fs.Length)
                 fs.Close()
                 Dim newId As Integer = 0
@@ -208,6 +217,7 @@ Public Class frmMaintManufacturers
                             fs2.Flush()
                             fs2.Close()
                         Catch ex As Exception
+                            Throw
                         End Try
                     Else
                         Dim ssm As New Picture
@@ -222,6 +232,7 @@ Public Class frmMaintManufacturers
                     Dim PictureID As Integer = 0
                     RenderImage()
                 Catch ex As Exception
+                    lblConfirm.Text = "Error - Message is " & ex.Message
                 End Try
             Next
         End If
@@ -289,7 +300,7 @@ Public Class frmMaintManufacturers
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         Dim doInsert As Boolean = False
         Dim validateError As Boolean = False
-        ' Both checks always run, so one click can show both messages before the save is skipped.
+        ' All checks always run, so one click can show several messages before the save is skipped.
         If IsNumeric(DisplayOrderTextBox.Text) = False Then
             MsgBox(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "Manufacturers", "lblm1", ""))
             validateError = True
@@ -297,6 +308,11 @@ Public Class frmMaintManufacturers
 
         If Len(NameTextBox.Text) = 0 Then
             MsgBox(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "Manufacturers", "lblm2", ""))
+            validateError = True
+        End If
+
+        If IsNumeric(PageSizeTextBox.Text) = False Then
+            MsgBox("Page size must be a number.")
             validateError = True
         End If
 
@@ -313,8 +329,7 @@ Public Class frmMaintManufacturers
                     .MetaKeywords = MetaKeywordsTextBox.Text
                     .MetaTitle = MetaTitleTextBox.Text
                     .AllowCustomersToSelectPageSize = AllowCustomersToSelectPageSizeCheckBox.Checked
-                    ' DisplayOrder has been checked as numeric above, but PageSize is not checked
-                    ' before it is assigned.
+                    ' DisplayOrder and PageSize have been checked as numeric above.
                     .DisplayOrder = DisplayOrderTextBox.Text
                     .PageSize = PageSizeTextBox.Text
                     .PageSizeOptions = PageSizeOptionsTextBox.Text
@@ -324,11 +339,11 @@ Public Class frmMaintManufacturers
                     .PictureId = PictureIdTextBox.Text
                     .UpdatedOnUtc = Date.Now
                 End With
-                ' The URL record is written here, before the manufacturer update and outside its
-                ' Try, keyed by the existing id and the current name.
-                Dim c As String = svcUrlRec.InsertOrUpdateUrlRecord(lblPID.Text, 0, "Manufacturer", NameTextBox.Text)
+                ' The URL record is written after the manufacturer update, inside its Try, keyed
+                ' by the existing id and the current name.
                 Try
                     svcMan.UpdateManufacturer(t)
+                    Dim c As String = svcUrlRec.InsertOrUpdateUrlRecord(lblPID.Text, 0, "Manufacturer", NameTextBox.Text)
                     lblConfirm.Text = "Changes Were Saved Sucessfully"
                     SetTreeview()
                 Catch ex As Exception
@@ -373,10 +388,9 @@ Public Class frmMaintManufacturers
     Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
         If IsNumeric(lblPID.Text) = True Then
             Try
-                ' The node removed is the tree's current selection, which is expected to be the
-                ' manufacturer in lblPID.
+                ' The node removed is the one whose Name is the manufacturer id in lblPID.
                 svcMan.DeleteByManufacturerID(lblPID.Text)
-                tvMan.SelectedNode.Remove()
+                tvMan.Nodes.RemoveByKey(lblPID.Text)
                 ClearFields()
             Catch ex As Exception
                 lblConfirm.Text = "Error - Message is " & ex.Message
