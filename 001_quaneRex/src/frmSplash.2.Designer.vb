@@ -15,6 +15,7 @@ Partial Class frmSplash
     End Sub
 
     'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
 
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  
@@ -54,5 +55,7 @@ Partial Class frmSplash
         Me.ResumeLayout(False)
 
     End Sub
+    Friend WithEvents lblSplash As System.Windows.Forms.Label
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
 
 End Class
