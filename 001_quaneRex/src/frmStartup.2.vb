@@ -6,6 +6,8 @@ Imports RijnDaelEncrypter
 
 Public Class frmStartup
 
+    Private slpFade As frmSplash
+
     Private Sub frmStartup_Load(sender As Object, e As EventArgs) Handles Me.Load
 
         Dim slpInterface As frmSplash
@@ -20,6 +22,7 @@ Public Class frmStartup
                 FrmProductSelector_vb.Show()
             Case Else
                 slpInterface = New frmSplash
+                slpFade = slpInterface
                 slpInterface.StartPosition = FormStartPosition.CenterScreen
                 slpInterface.FormBorderStyle = Windows.Forms.FormBorderStyle.FixedToolWindow
                 slpInterface.Show()
@@ -70,6 +73,7 @@ Public Class frmStartup
                 If InStr(My.Settings.Username.Trim, "=", CompareMethod.Text) = 0 Then myuser = My.Settings.Username.Trim Else myuser = My.Settings.Username.Trim
                 If InStr(My.Settings.Password.Trim, "=", CompareMethod.Text) = 0 Then mypass = My.Settings.Password.Trim Else mypass = My.Settings.Password.Trim
                 If InStr(My.Settings.WinAuth.Trim, "=", CompareMethod.Text) = 0 Then myAuth = My.Settings.WinAuth.Trim Else myAuth = My.Settings.WinAuth.Trim
+                If My.Settings.AuthType.Trim = "SQL" Then stConnType = "SQL"
 
                 ' Only the SQL branch puts a user id and password into the string. The other uses
                 ' Integrated Security.
@@ -81,6 +85,18 @@ Public Class frmStartup
 
                 cn.ConnectionString = mystring
                 Try
+                    Dim csb As New SqlConnectionStringBuilder()
+                    csb.DataSource = sqlinstance
+                    csb.InitialCatalog = mydb
+                    If stConnType = "SQL" Then
+                        csb.UserID = myuser
+                        csb.Password = mypass
+                    Else
+                        csb.IntegratedSecurity = True
+                    End If
+                    Using testCn As New SqlConnection(csb.ConnectionString)
+                        testCn.Open()
+                    End Using
                     slpInterface.lblSplash.Text = "Database Connection Successful"
                     slpInterface.lblSplash.Refresh()
                     DoDelay(500)
@@ -97,7 +113,7 @@ Public Class frmStartup
 
 
                 Catch ex As Exception
-                    ' Reached when an exception escapes the status update or the fade-out. The
+                    ' Reached when the connection test, the status update or the fade-out throws. The
                     ' user is sent to configuration.
                     slpInterface.lblSplash.Location = New System.Drawing.Point(91, 44)
                     slpInterface.lblSplash.Text = "Database Connection not successful, taking you to configure the database parameters"
@@ -137,11 +153,12 @@ Public Class frmStartup
     Sub Fadeout()
         Dim i As Integer
 
-        ' Opacity goes 0.01, 0.02 … 1.00 over 100 steps, with a repaint on each step because no
+        ' Opacity goes 1.00, 0.99 … 0.01 over 100 steps, with a repaint on each step because no
         ' messages are pumped.
-        For i = 1 To 100
-            frmSplash.Opacity = i / 100
-            frmSplash.Refresh()
+        Dim target As frmSplash = If(slpFade, My.Forms.frmSplash)
+        For i = 100 To 1 Step -1
+            target.Opacity = i / 100
+            target.Refresh()
         Next i
 
     End Sub
