@@ -42,9 +42,9 @@ Public Class frmUtilSQL
         Try
             ' Fill opens and closes the connection itself.
             myadapter.Fill(myds1, "myds1")
-            ' Binds the grid only when the text contains "select" anywhere, in any letter case;
-            ' other commands still run through Fill but show no rows.
-            If (InStr(txtsql.Text, "select", CompareMethod.Text) > 0) Then
+            ' Binds the grid only when the text contains "select" anywhere, in any letter case, and
+            ' the command returned rows; other commands still run through Fill but show no rows.
+            If (InStr(txtsql.Text, "select", CompareMethod.Text) > 0) AndAlso myds1.Tables.Count > 0 Then
                 RadGridView1.AutoGenerateColumns = True
                 RadGridView1.DataSource = myds1.Tables(0)
             End If
