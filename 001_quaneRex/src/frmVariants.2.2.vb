@@ -134,6 +134,7 @@ Partial Public Class frmVariants
 
         If col Is Nothing Then
             ClearDatagrid()
+            Exit Sub
         End If
         If col.Count = 0 Then
             ClearDatagrid()
