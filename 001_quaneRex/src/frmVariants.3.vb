@@ -437,7 +437,7 @@ Partial Public Class frmVariants
                     If (result = DialogResult.OK) Then
                         tmpClickedOnOK = True
                     Else
-                        Exit Sub
+                        Exit For
                     End If
                 End If
                 Dim tmpAttrHeaderId As Integer = 0
