@@ -111,6 +111,7 @@ Partial Public Class frmVariants
         ' Index 0 is the placeholder, so nothing is saved and the "select a control type" label is
         ' shown instead.
         If ddControlType.SelectedIndex <> 0 Then
+            Me.lblSelectCT.Visible = False
 
             Dim tblAttributes = svcAttributes.Get_PVAVMapByProductAttributeId(CInt(Me.lblProductAttributeId.Text))
 
@@ -158,7 +159,7 @@ Partial Public Class frmVariants
                             ' Arguments follow the service's order: product, attribute, prompt,
                             ' required, control type code, display order, min length, max length,
                             ' extensions, max file size, default value.
-                            svcAttributes.UpdateProduct_ProductAttribute_Mapping(pm.ProductId, pm.ProductAttributeId, txtTextPrompt.Text, chkIsRequired.Checked, ddAt, CInt(txtDisplayOrder.Text), intValMinLength, intValMaxLength, strAllowedFileExt, intValFileMaxSize, strDefaultValue)
+                            svcAttributes.UpdateProduct_ProductAttribute_Mapping(pm.ProductId, pm.ProductAttributeId, txtTextPrompt.Text, chkIsRequired.Checked, ddAt, int_DisplayOrder, intValMinLength, intValMaxLength, strAllowedFileExt, intValFileMaxSize, strDefaultValue)
                             Me.lblConfirmManageElements.Text = "Your Settings Were Saved Successfully"
                             Me.lblConfirmManageElements.Visible = True
                             Me.lblSelectCT.Visible = False
