@@ -201,7 +201,7 @@ Partial Public Class frmVariants
 
         If (p Is Nothing) Then
             ClearDatagrid()
-
+            Exit Sub
         End If
         ' An empty result clears the grid; otherwise the list is bound and the columns are
         ' reshaped.
