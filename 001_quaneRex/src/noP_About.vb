@@ -1,6 +1,7 @@
 Public NotInheritable Class noP_About
 
     Private lm As New clsLicMgr
+    Private LoadedLogo As Bitmap
 
     Private Sub noP_About_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim ProdNameLong As String
@@ -44,8 +45,10 @@ Public NotInheritable Class noP_About
         Try
             ' BaseDirectory ends with a path separator, so LogoName is read as a file name in the
             ' program folder. A missing or unreadable file makes Bitmap throw.
-            Dim CurrentImage As New Bitmap(ImageFilePath & LogoName)
-            PictureBox1.Image = CurrentImage
+            Using CurrentImage As New Bitmap(ImageFilePath & LogoName)
+                LoadedLogo = New Bitmap(CurrentImage)
+            End Using
+            PictureBox1.Image = LoadedLogo
         Catch ex As Exception
             ' The designer logo then stays in place; only a message is shown and the form still
             ' opens.
@@ -53,6 +56,10 @@ Public NotInheritable Class noP_About
         End Try
 
 
+    End Sub
+
+    Private Sub noP_About_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        If LoadedLogo IsNot Nothing Then LoadedLogo.Dispose()
     End Sub
 
     Private Sub RadButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadButton1.Click
