@@ -44,6 +44,7 @@ Public Class noP_MaintProductCategoryMapping
         For Each cat As QuaneRex.DAL.Category In cats
             Dim ptn As New TreeNode
             ptn.NodeFont = New System.Drawing.Font("Arial", 8, FontStyle.Regular)
+            ptn.Tag = cat
             ptn.Text = String.Empty
             ptn.Text = cat.Name
             ptn.Name = cat.Id
@@ -71,6 +72,7 @@ Public Class noP_MaintProductCategoryMapping
         For Each cat As QuaneRex.DAL.Category In dt
             Dim ptn As New TreeNode
             ptn.NodeFont = New System.Drawing.Font("Arial", 8, FontStyle.Regular)
+            ptn.Tag = cat
             ptn.Text = String.Empty
             ptn.Text = cat.Name
             ptn.Name = cat.Id
@@ -109,6 +111,13 @@ Public Class noP_MaintProductCategoryMapping
 
     End Sub
 
+
+    ''' <summary>
+    ''' Category nodes carry their Category in Tag. Product nodes under a category have none.
+    ''' </summary>
+    Private Function IsProductNode(ByVal node As TreeNode) As Boolean
+        Return node.Parent IsNot Nothing AndAlso node.Tag Is Nothing
+    End Function
 
     Sub GetProductTree()
         tvProducts.Nodes.Clear()
@@ -213,6 +222,7 @@ Public Class noP_MaintProductCategoryMapping
                 ' The dragged node only starts the gesture. What gets mapped or unmapped comes
                 ' from SelectedNodes of the other tree.
                 If ndDest.TreeView.Name = "tvcat1" Then
+                    If IsProductNode(ndDest) Then ndDest = ndDest.Parent
                     Dim cnt As Integer = 0
                     For Each node As TreeNode In tvProducts.SelectedNodes
                         Dim _ProductID As Integer = node.Name
@@ -251,8 +261,8 @@ Public Class noP_MaintProductCategoryMapping
                         End Try
 
                         ' A node's Name is read as a product Id and its parent's Name as the
-                        ' category Id. Top-level nodes have no parent and are skipped.
-                        If node.Parent IsNot Nothing Then
+                        ' category Id. Category nodes, top-level or not, are skipped.
+                        If IsProductNode(node) Then
                             parentCategory = node.Parent.Name
                             Try
                                 BAL_Category_Mappings.DeleteByProductIDCategoryID(_ProductID, parentCategory)
@@ -267,14 +277,14 @@ Public Class noP_MaintProductCategoryMapping
 
                     Next
 
-                    ' parentCategory is still 0 only when no selected node had a parent. In that
+                    ' parentCategory is still 0 only when no selected node was a mapped product. In that
                     ' case nothing is removed from the tree.
                     If Not parentCategory = 0 Then
                         ' The selection is copied first so that removing nodes does not change the
                         ' collection while it is being enumerated.
                         Dim mylist As New List(Of TreeNode)
                         For Each node2 As TreeNode In tvcat1.SelectedNodes
-                            mylist.Add(node2)
+                            If IsProductNode(node2) Then mylist.Add(node2)
                         Next
 
                         For Each noder2 As TreeNode In mylist
