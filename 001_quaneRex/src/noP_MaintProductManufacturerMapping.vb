@@ -196,7 +196,7 @@ Public Class noP_MaintProductManufacturerMapping
                             tn.Expand()
 
                         Catch ex As Exception
-
+                            MsgBox(ex.Message)
                         End Try
 
                     Next
@@ -204,7 +204,9 @@ Public Class noP_MaintProductManufacturerMapping
                     'First, delete all products mapped to this manufacture
                     Dim ProductID As Integer
                     Dim ManufacturerID As Integer
+                    Dim failedNodes As New List(Of TreeNode)
                     For Each SelNode As TreeNode In tvcat1.SelectedNodes
+                        If SelNode.Parent Is Nothing Then Continue For
                         ProductID = CInt(SelNode.Name)
                         ' Each selected node is read as a product whose parent is its
                         ' manufacturer, so node Name is the product id and parent Name is the
@@ -213,7 +215,8 @@ Public Class noP_MaintProductManufacturerMapping
                         Try
                             svcProduct.DeleteAllProductManufacturerByProductIDandManufacturerID(ProductID, ManufacturerID)
                         Catch ex As Exception
-
+                            failedNodes.Add(SelNode)
+                            MsgBox(ex.Message)
                         End Try
                     Next
                     'Second, remove nodes from target based on selected nodes
@@ -221,7 +224,7 @@ Public Class noP_MaintProductManufacturerMapping
                     ' The selection is copied into a separate list so the removal loop does not
                     ' iterate the selection collection itself.
                     For Each node As TreeNode In tvcat1.SelectedNodes
-                        nodelist.Add(node)
+                        If node.Parent IsNot Nothing AndAlso Not failedNodes.Contains(node) Then nodelist.Add(node)
                     Next
 
                     For Each node As TreeNode In nodelist
