@@ -14,10 +14,10 @@ Partial Public Class noP_MaintProductsNew
         fck2.Name = "fck2"
         fck2.TabIndex = 1009
         fck2.Size = New System.Drawing.Size(560, 250)
-        fck2.BringToFront()
         If pnlProducts.Controls("fck2") Is Nothing Then
             tabVariant.Pages("tabDetail").Controls.Add(fck2)
         End If
+        fck2.BringToFront()
     End Sub
     Public Sub resizeForm()
         Dim working As Rectangle = Screen.PrimaryScreen.WorkingArea
@@ -161,7 +161,7 @@ Partial Public Class noP_MaintProductsNew
         ' same strings loaded in PopulateSearchCriteria.
         listProduct = clsProduct.GetProductSelectedEF(cmbSearchBy.SelectedItem, c, chkDeletedOnly.Checked)
         If listProduct Is Nothing Then
-            ClearDatagrid()
+            ClearDatagrid() : Exit Sub
         End If
         If listProduct.Count = 0 Then
             ClearDatagrid() : Exit Sub
@@ -184,6 +184,7 @@ Partial Public Class noP_MaintProductsNew
     Private Sub gvProducts_CurrentRowChanged(sender As Object, e As CurrentRowChangedEventArgs) Handles gvProducts.CurrentRowChanged
         Dim row As GridViewRowInfo
         row = e.CurrentRow
+        If row Is Nothing Then Exit Sub
         Dim s As String
         Dim z As String
         ' Only product rows have an id cell. Variant rows are recognised below by their Price
