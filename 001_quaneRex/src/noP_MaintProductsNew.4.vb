@@ -126,8 +126,8 @@ Partial Public Class noP_MaintProductsNew
         ' Downloads created here carry only a URL, with an empty binary.
         _download = {}
 
-        ' Any failure in this block is swallowed, and the download ID keeps the value read from
-        ' the label.
+        ' Any failure in this block is shown in a message, and the download ID keeps the value read
+        ' from the label.
         Try
             ' A zero ID with a non-blank URL creates a new download record and keeps the ID it
             ' returns. A zero ID with a blank URL leaves the variant without a download.
@@ -150,7 +150,7 @@ Partial Public Class noP_MaintProductsNew
             End If
             svcProduct.UpdateDownloadURLsByID(_useDownloadUrl, _downloadPath, _downloadID)
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
         ' The sample download follows the same rules as the main download, with its own flag, URL
         ' and ID.
@@ -177,7 +177,7 @@ Partial Public Class noP_MaintProductsNew
                 svcProduct.UpdateDownloadURLsByID(_useSampleDownloadUrl, _sampleDownloadURL, _sampleDownloadID)
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
 
         Dim _displayStocklevels = CType(_inventoryTab.Controls("chkDisplayStockLevels"), CheckBox).Checked
@@ -412,7 +412,7 @@ Partial Public Class noP_MaintProductsNew
         End If
 
         'Decide Update or Insert
-        If _variantID = "" Or _variantID = 0 Then
+        If _variantID = "" OrElse _variantID = 0 Then
             _variantID = -1
         End If
 
@@ -441,10 +441,14 @@ Partial Public Class noP_MaintProductsNew
                     MessageBox.Show(ex.Message)
                 End Try
             Else
-                'Do Insert of Localized Fields here: Name and Description
-                svcLanguage.InsertLocaleProperty(Me.ddLanguage.SelectedValue, Me.hdnProductVariantID.Text, "ProductVariant", "Name", Me.NameTextBox.Text)
-                svcLanguage.InsertLocaleProperty(Me.ddLanguage.SelectedValue, Me.hdnProductVariantID.Text, "ProductVariant", "Description", fck2.HtmlContent)
-                Me.lblConfirmPV.Text = "Language Added Successfully"
+                If Val(Me.hdnProductVariantID.Text) > 0 Then
+                    'Do Insert of Localized Fields here: Name and Description
+                    svcLanguage.InsertLocaleProperty(Me.ddLanguage.SelectedValue, Me.hdnProductVariantID.Text, "ProductVariant", "Name", Me.NameTextBox.Text)
+                    svcLanguage.InsertLocaleProperty(Me.ddLanguage.SelectedValue, Me.hdnProductVariantID.Text, "ProductVariant", "Description", fck2.HtmlContent)
+                    Me.lblConfirmPV.Text = "Language Added Successfully"
+                Else
+                    MessageBox.Show("Save the variant in the default language before adding another language.")
+                End If
 
             End If
 
