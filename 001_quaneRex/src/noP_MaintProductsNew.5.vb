@@ -29,10 +29,12 @@ Partial Public Class noP_MaintProductsNew
                         If System.IO.File.Exists(myImageDir + myImage) Then
                             Try
                                 ' A Bitmap loaded from a path keeps the file locked while the
-                                ' PictureBox holds it. Setting myBMP to Nothing does not release
-                                ' it, so a later File.Delete on the same file can fail.
+                                ' PictureBox holds it, so the previous image is disposed here and
+                                ' the delete handler disposes the shown one first.
                                 Dim myBMP As New Bitmap(myImageDir & myImage)
+                                Dim oldImg As System.Drawing.Image = Me.PictureBoxProduct.Image
                                 Me.PictureBoxProduct.Image = myBMP
+                                If oldImg IsNot Nothing Then oldImg.Dispose()
                                 myBMP = Nothing
                                 PictureBoxProduct.Visible = True
                                 lblRCToDelete.Visible = True
@@ -106,6 +108,9 @@ Partial Public Class noP_MaintProductsNew
                     myImage = strPictureID
                     myImage = SetImageName(strPictureID)
 
+                    Dim shownImg As System.Drawing.Image = PictureBoxProduct.Image
+                    PictureBoxProduct.Image = Nothing
+                    If shownImg IsNot Nothing Then shownImg.Dispose()
                     Try
                         ' Errors are swallowed, so a file that is locked or missing leaves no
                         ' trace. File.Delete does not throw when the file is simply absent.
@@ -135,11 +140,10 @@ Partial Public Class noP_MaintProductsNew
             Dim filePaths As String() = CType(e.Data.GetData(DataFormats.FileDrop), String())
             ' The loop counts from 1, so the array index is filePathCntr - 1.
             For filePathCntr = 1 To filePaths.Length
-                Dim prodFile As New IO.FileStream((filePaths(filePathCntr - 1)), IO.FileMode.Open)
-                ' VB arrays are declared by upper bound, so this buffer holds Length + 1 bytes.
-                ' The extra trailing zero byte is written to the file or the database along with
-                ' the image.
-                Dim prodPicBinary(prodFile.Length) As Byte
+                Dim prodFile As New IO.FileStream((filePaths(filePathCntr - 1)), IO.FileMode.Open, IO.FileAccess.Read)
+                ' VB arrays are declared by upper bound, so the bound is Length - 1 to hold
+                ' exactly Length bytes.
+                Dim prodPicBinary(prodFile.Length - 1) As Byte
                 prodFile.Read(prodPicBinary, 0, prodFile.Length)
                 prodFile.Close()
 
@@ -156,14 +160,15 @@ Partial Public Class noP_MaintProductsNew
                             oPic.PictureBinary = emptyPicBinary
                             oPic.MimeType = "image/jpeg"
                             oPic.IsNew = False
-                            ' If this insert throws, the inner Catch swallows it, imageID stays 0,
-                            ' and the mapping below is still written with PictureId 0.
+                            ' If this insert or the write throws, the inner Catch passes it on,
+                            ' so the mapping below is not written.
                             imageID = svcProduct.InsertPicture(oPic)
                             Dim fs2 As New System.IO.FileStream(myImageDir & SetImageName(CStr(imageID)), System.IO.FileMode.Create, System.IO.FileAccess.Write)
                             fs2.Write(prodPicBinary, 0, prodPicBinary.Length)
                             fs2.Flush()
                             fs2.Close()
                         Catch ex As Exception
+                            Throw
                         End Try
                     Else
                         Dim oPic As New QuaneRex.DAL.Picture()
@@ -188,6 +193,7 @@ Partial Public Class noP_MaintProductsNew
                     ' the preview ends on the last file.
                     ProductPictureIDTextbox.Text = CStr(imageID)
                 Catch ex As Exception
+                    MessageBox.Show(If(ex.InnerException IsNot Nothing, ex.InnerException.Message, ex.Message))
                 End Try
             Next
         End If
@@ -210,9 +216,9 @@ Partial Public Class noP_MaintProductsNew
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
             Dim filePaths As String() = CType(e.Data.GetData(DataFormats.FileDrop), String())
             For filePathCntr = 1 To filePaths.Length
-                ' As with product images, the buffer below is Length + 1 bytes.
-                Dim variantFile As New IO.FileStream((filePaths(filePathCntr - 1)), IO.FileMode.Open)
-                Dim variantPicBinary(variantFile.Length) As Byte
+                ' As with product images, the buffer below is Length bytes.
+                Dim variantFile As New IO.FileStream((filePaths(filePathCntr - 1)), IO.FileMode.Open, IO.FileAccess.Read)
+                Dim variantPicBinary(variantFile.Length - 1) As Byte
                 variantFile.Read(variantPicBinary, 0, variantFile.Length)
                 variantFile.Close()
                 Dim imageID As Integer
@@ -233,6 +239,7 @@ Partial Public Class noP_MaintProductsNew
                             fs2.Flush()
                             fs2.Close()
                         Catch ex As Exception
+                            Throw
                         End Try
 
                     Else
@@ -249,7 +256,7 @@ Partial Public Class noP_MaintProductsNew
                     svcProduct.UpdateVariantImage(imageID, CInt(uniqueVariantID))
 
                 Catch ex As Exception
-
+                    MessageBox.Show(If(ex.InnerException IsNot Nothing, ex.InnerException.Message, ex.Message))
                 End Try
             Next
             ' Rebinding happens once, after all files are processed, not per file.
@@ -434,8 +441,9 @@ Partial Public Class noP_MaintProductsNew
         Dim fileStr As String
         fileStr = pageName.Controls("txtDownloadFile").Text
 
-        ' Everything before the Try below runs unguarded. An empty path or a missing or locked
-        ' file throws out of the handler.
+        ' Everything before the Try below runs unguarded. An empty path returns at once, and a
+        ' missing or locked file throws out of the handler.
+        If Trim(fileStr) = "" Then Exit Sub
         Dim fInfo As IO.FileInfo = My.Computer.FileSystem.GetFileInfo(fileStr)
         Dim RecId As Integer = 0
         Dim mimeType = GetMIMEType(fileStr)
@@ -443,12 +451,13 @@ Partial Public Class noP_MaintProductsNew
         ' instead.
         If mimeType = Nothing Then mimeType = "unknown"
         ' The name is the part before the first dot, while Extension is from the last dot. For
-        ' example, "manual.v2.pdf" gives "manual" and ".pdf". With no dot, InStr returns 0 and Mid
-        ' gets length -1, which throws.
-        Dim filename As String = Mid(fInfo.Name, 1, InStr(fInfo.Name, ".", CompareMethod.Text) - 1)
+        ' example, "manual.v2.pdf" gives "manual" and ".pdf". With no dot, the whole name is
+        ' used.
+        Dim dotPos As Integer = InStr(fInfo.Name, ".", CompareMethod.Text)
+        Dim filename As String = If(dotPos > 0, Mid(fInfo.Name, 1, dotPos - 1), fInfo.Name)
 
         Dim productDlFile As New IO.FileStream(fileStr, IO.FileMode.Open)
-        Dim productDlBinary(productDlFile.Length) As Byte
+        Dim productDlBinary(productDlFile.Length - 1) As Byte
         productDlFile.Read(productDlBinary, 0, productDlFile.Length)
         productDlFile.Close()
         Try
@@ -470,7 +479,7 @@ Partial Public Class noP_MaintProductsNew
 
             End If
         Catch ex As Exception
-
+            MessageBox.Show(If(ex.InnerException IsNot Nothing, ex.InnerException.Message, ex.Message))
         End Try
     End Sub
     Private Sub btnUploadSample_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnUploadSample.Click
@@ -478,16 +487,18 @@ Partial Public Class noP_MaintProductsNew
         pageName = Me.tabVariant.Pages("tabDownload")
         Dim fileStr As String
         fileStr = pageName.Controls("txtSampleDownloadFile").Text
+        If Trim(fileStr) = "" Then Exit Sub
 
         Dim fInfo As IO.FileInfo = My.Computer.FileSystem.GetFileInfo(fileStr)
         Dim RecId As Integer = 0
         Dim mimeType = GetMIMEType(fileStr)
         If mimeType = Nothing Then mimeType = "unknown"
         ' The same first-dot rule as the main download applies here.
-        Dim filename As String = Mid(fInfo.Name, 1, InStr(fInfo.Name, ".", CompareMethod.Text) - 1)
+        Dim dotPos As Integer = InStr(fInfo.Name, ".", CompareMethod.Text)
+        Dim filename As String = If(dotPos > 0, Mid(fInfo.Name, 1, dotPos - 1), fInfo.Name)
 
         Dim productDlFile As New IO.FileStream(fileStr, IO.FileMode.Open)
-        Dim productDlBinary(productDlFile.Length) As Byte
+        Dim productDlBinary(productDlFile.Length - 1) As Byte
         productDlFile.Read(productDlBinary, 0, productDlFile.Length)
         productDlFile.Close()
         Try
@@ -509,7 +520,7 @@ Partial Public Class noP_MaintProductsNew
 
             End If
         Catch ex As Exception
-
+            MessageBox.Show(If(ex.InnerException IsNot Nothing, ex.InnerException.Message, ex.Message))
         End Try
     End Sub
     Private Sub btnRemoveDownload_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnRemoveDownload.Click
@@ -561,10 +572,14 @@ Partial Public Class noP_MaintProductsNew
             Dim kMime = hkCR.OpenSubKey("MIME\Database\Content Type\" & aMime)
             ' Subkeys without an Extension value give Nothing, which never equals a non-empty
             ' extension.
-            If LCase(kMime.GetValue("Extension")) = ext Then
+            Dim kExt As String = LCase(kMime.GetValue("Extension"))
+            kMime.Close()
+            If kExt = ext Then
+                kMimeDB.Close()
                 Return aMime
             End If
         Next
+        kMimeDB.Close()
     End Function
 
 
