@@ -59,10 +59,10 @@ Partial Public Class noP_MaintProductsNew
         fck1.Name = "fck1"
         fck1.TabIndex = 110
         fck1.Size = New System.Drawing.Size(560, 250)
-        fck1.BringToFront()
         ' The editor is added to the panel only once, so repeat calls just reset its position,
         ' size and tab order.
         If pnlProducts.Controls.Item("fck1") Is Nothing Then pnlProducts.Controls.Add(fck1)
+        fck1.BringToFront()
     End Sub
 
     Dim clsconn As New QuaneRex.clsConnStrings
