@@ -288,6 +288,7 @@ Partial Public Class noP_MaintProductsNew
                     MetaKeywordsTextBox.Text = prodRow.MetaKeywords
                     MetaDescriptionTextBox.Text = prodRow.MetaDescription
                 Next
+                SENameTextBox.Text = svcProduct.GetSlugByEntID_EntName_Language(CInt(productID), 0, "Product")
                 ' The variant is looked up by the variant ID, not by the product ID.
                 Dim VariantData As List(Of ProductVariant) = svcProduct.GetAllVariantsByProductVariantID(productvariantID)
                 For Each varRow As ProductVariant In VariantData
