@@ -117,7 +117,7 @@ Partial Public Class noP_MaintProductsQuickEntry
 
         ' A row without an id cell skips loading and leaves the panel and hdnProductID as they
         ' were.
-        If Not (e.CurrentRow.Cells("id") Is Nothing) Then
+        If e.CurrentRow IsNot Nothing AndAlso Not (e.CurrentRow.Cells("id") Is Nothing) Then
             prodid = e.CurrentRow.Cells("id").Value
             hdnProductID.Text = prodid
             Me.pnlProducts.Dock = DockStyle.Fill
