@@ -268,9 +268,13 @@ Partial Public Class noP_MaintProductsQuickEntry
             NotifyAdminForQuantityBelowTextBox.Text = lProductX.NotifyAdminForQuantityBelow
             OrderMinimumQuantityTextBox.Text = lProductX.OrderMinimumQuantity
             OrderMaximumQuantityTextBox.Text = lProductX.OrderMaximumQuantity
-            ' The low-stock index is assigned a second time, directly from the stored ID, after
-            ' the guarded assignment above.
-            cmbLowStockActivityID.SelectedIndex = lProductX.LowStockActivityId
+            ' The low-stock index is assigned a second time from the stored ID, with the same
+            ' fallback as the guarded assignment above.
+            Try
+                cmbLowStockActivityID.SelectedIndex = lProductX.LowStockActivityId
+            Catch ex As Exception
+                cmbLowStockActivityID.SelectedIndex = 0
+            End Try
             ' The raw activation type ID is also shown as text, alongside the
             ' cmbDownloadActivationType selection.
             DownloadActivationTypeTextBox.Text = lProductX.DownloadActivationTypeId
