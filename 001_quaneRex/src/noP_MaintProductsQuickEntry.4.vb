@@ -76,12 +76,11 @@ Partial Public Class noP_MaintProductsQuickEntry
         UpdatedOnDateTextBox = tmpUpdatedOnDateTimePicker
 
         Dim IsDownloadDelivered As Boolean = chkIsService.Checked
-        ' These conversions have no fallback, so the rental length, rental period, and gift-card
-        ' override boxes must hold convertible values. An empty gift-card override box makes CDec
-        ' throw.
+        ' The rental length and rental period conversions have no fallback, so those boxes must
+        ' hold convertible values. A blank or non-numeric gift-card override box saves 0.
         Dim RentalPriceLength As Integer = Convert.ToInt32(txtRentalPeriodLength.Value)
         Dim RentalPricePeriodID As Integer = CInt(cmbRentalPeriodType.SelectedValue)
-        Dim tmpOverrideGiftCardAmount As Decimal = CDec(txtOverrideGiftCardAmt.Text)
+        Dim tmpOverrideGiftCardAmount As Decimal = If(IsNumeric(txtOverrideGiftCardAmt.Text), CDec(txtOverrideGiftCardAmt.Text), 0D)
 
         Dim tmpSpecialPrice As Nullable(Of Decimal) = Nothing
         ' A special price that cannot be converted is swallowed, and the value stays Nothing,
@@ -105,7 +104,7 @@ Partial Public Class noP_MaintProductsQuickEntry
         ' A missing or unparseable creation date becomes the current time, so a new product always
         ' gets a creation stamp.
         If Not IsDate(CreatedOnDateTextBox) Then
-            CreatedOnDateTextBox = CStr(Now)
+            CreatedOnDateTextBox = CStr(Date.UtcNow)
         End If
 
         strSKU = SKUTextBox.Text
@@ -218,8 +217,8 @@ Partial Public Class noP_MaintProductsQuickEntry
 
         ' tmpDate2 is assigned to UpdatedOnUtc after the string stamp, so the entity ends up with
         ' this value.
-        tmpDate = Date.Now
-        tmpDate2 = Date.Now
+        tmpDate = Date.UtcNow
+        tmpDate2 = Date.UtcNow
 
         ' Blank or non-numeric entries get fixed defaults before saving. Example: an empty stock
         ' box saves 10000. Empty order minimum and maximum boxes both save 1, so a customer can
@@ -328,8 +327,8 @@ Partial Public Class noP_MaintProductsQuickEntry
 
 
         tmpProductID = (hdnProductID.Text)
-        ' The parent product box must hold integer text, because CInt has no fallback here.
-        Dim ParentGroupedProductID As Integer = CInt(txtParentProductid.Text)
+        ' A blank or non-numeric parent product box saves 0.
+        Dim ParentGroupedProductID As Integer = If(IsNumeric(txtParentProductid.Text), CInt(txtParentProductid.Text), 0)
         Dim VisibleIndividually As Boolean = chkShowIndividually.Checked
 
         ' Only the first two product-type entries are mapped, to 5 and 10. Any other selection
@@ -341,11 +340,11 @@ Partial Public Class noP_MaintProductsQuickEntry
             intProductType = 10
         End If
 
-        ' The base-price amounts go through CDec without a default, so both boxes must hold
-        ' numbers. The unit IDs come from the drop-downs' bound values.
+        ' Blank or non-numeric base-price amounts save 0. The unit IDs come from the drop-downs'
+        ' bound values.
         tmpBasepriceEnabled = chkIsBasePriceEnabled.Checked
-        tmpBasepriceAmount = CDec(txtBasePrice.Text)
-        tmpBasepriceBaseAmount = CDec(txtBasePriceBaseAmount.Text)
+        tmpBasepriceAmount = If(IsNumeric(txtBasePrice.Text), CDec(txtBasePrice.Text), 0D)
+        tmpBasepriceBaseAmount = If(IsNumeric(txtBasePriceBaseAmount.Text), CDec(txtBasePriceBaseAmount.Text), 0D)
         tmpBasepriceUnitId = CInt(ddBasePriceUnit.SelectedValue)
         tmpBasepriceBaseUnitId = CInt(ddBasePriceBaseUnit.SelectedValue)
         ' The template ID is kept as text and converted with CInt when assigned to the entity.
@@ -568,7 +567,7 @@ Partial Public Class noP_MaintProductsQuickEntry
                     End If
                     txtSEOName.Text = UpdatedSEOName
                 End If
-            Else
+            ElseIf IsNumeric(hdnProductID.Text) Then
 
                 ' The translation rows are looked up for the selected language and the hidden
                 ' product ID, which must already hold a saved product's number. If none exist, all
