@@ -184,7 +184,7 @@ Partial Public Class noP_MaintProductsQuickEntry
 
             ' Only these extensions are imported; other files stay in the watched folder
             ' untouched.
-            If LCase(myExt) = ".jpg" Or myExt = ".jpeg" Or myExt = ".png" Then
+            If LCase(myExt) = ".jpg" Or LCase(myExt) = ".jpeg" Or LCase(myExt) = ".png" Then
 
                 Dim tmpProductPictureID As String
                 tmpProductPictureID = ProductPictureIDTextbox.Text
@@ -195,8 +195,8 @@ Partial Public Class noP_MaintProductsQuickEntry
                 Dim fsPicture As FileStream
                 fsPicture = Nothing
                 ' Opening is tried up to three times with 2-second waits, since the file may still
-                ' be locked by whatever is writing it. A third failure propagates out of the
-                ' handler.
+                ' be locked by whatever is writing it. A third failure shows a message, leaves the
+                ' file in place and ends the handler.
                 Try
                     fsPicture = New FileStream(e.FullPath, FileMode.Open, FileAccess.Read)
                 Catch ex As Exception
@@ -207,7 +207,13 @@ Partial Public Class noP_MaintProductsQuickEntry
 
                     Catch exx As Exception
                         Threading.Thread.Sleep(2000)
-                        fsPicture = New FileStream(e.FullPath, FileMode.Open, FileAccess.Read)
+                        Try
+                            fsPicture = New FileStream(e.FullPath, FileMode.Open, FileAccess.Read)
+                        Catch exxx As Exception
+                            btnPrint.Enabled = True
+                            MessageBox.Show("Could not open image " & e.Name)
+                            Exit Sub
+                        End Try
                     End Try
 
                 End Try
@@ -243,7 +249,7 @@ Partial Public Class noP_MaintProductsQuickEntry
                             FS.Close()
 
                         Catch ex As Exception
-
+                            Throw
                         End Try
                     Else
                         Dim p As New DAL.Picture
@@ -261,7 +267,7 @@ Partial Public Class noP_MaintProductsQuickEntry
                     svcProduct.InsertProductPicture(pp)
 
                 Catch ex As Exception
-
+                    MessageBox.Show("Could not import image " & e.Name)
                 End Try
 
                 Try
@@ -554,9 +560,11 @@ Partial Public Class noP_MaintProductsQuickEntry
                         'since this is a check box..regardless of any changes made, only one instance of the category will be created so update by overwriting
                         BAL_Category_Mappings.InsertProductCategoryMap(CInt(hdnProductID.Text), ActualCatID, False, 1)
                     Catch ex As Exception
-
+                        e.NewValue = CheckState.Unchecked
                     End Try
 
+                Else
+                    e.NewValue = CheckState.Unchecked
                 End If
             ElseIf e.NewValue = CheckState.Unchecked And e.CurrentValue = CheckState.Checked Then
                 'Delete by ProductID and CatID
