@@ -185,8 +185,8 @@ Partial Public Class noP_MaintProductsQuickEntry
 
     ''' <summary>
     ''' Uploads the file named in txtDownloadFile as a stored download. The file is opened and read
-    ''' before the Try block, so only the insert and the label updates are inside the handler's
-    ''' catch.
+    ''' inside the Try block, so a bad path is reported by the handler's catch as well as a failed
+    ''' insert.
     ''' </summary>
     Private Sub btnUpload_Click(sender As Object, e As EventArgs) Handles btnUpload.Click
 
@@ -197,35 +197,35 @@ Partial Public Class noP_MaintProductsQuickEntry
         Dim fi As System.IO.FileInfo
         Dim fname As String
 
-        picName = pic.Controls("txtDownloadFile").Text()
-        fi = My.Computer.FileSystem.GetFileInfo(picName)
-        Dim download_id As Integer
-
-        download_id = 0
-
-        ' If no MIME type is returned, the stored content type falls back to "unknown".
-        fname = GetMIMEType(picName)
-
-        If fname = Nothing Then
-            fname = "unknown"
-        End If
-
-        Dim fn As String
-        ' Takes the name up to the first dot, while FileInfo.Extension starts at the last dot. For
-        ' "manual.v2.pdf", InStr returns 7, so Filename is "manual" and Extension is ".pdf".
-        fn = Mid(fi.Name, 1, InStr(fi.Name, ".", CompareMethod.Text) - 1)
-
-        Dim fs As New System.IO.FileStream(picName, System.IO.FileMode.Open)
-
-        ' The buffer holds exactly fs.Length bytes, because VB array bounds are inclusive. Read is
-        ' asked for the whole file in a single call.
-        Dim image As Byte() = New Byte(fs.Length - 1) {}
-
-        fs.Read(image, 0, fs.Length)
-        fs.Close()
-
-
         Try
+            picName = pic.Controls("txtDownloadFile").Text()
+            fi = My.Computer.FileSystem.GetFileInfo(picName)
+            Dim download_id As Integer
+
+            download_id = 0
+
+            ' If no MIME type is returned, the stored content type falls back to "unknown".
+            fname = GetMIMEType(picName)
+
+            If fname = Nothing Then
+                fname = "unknown"
+            End If
+
+            Dim fn As String
+            ' Takes the name up to the first dot, while FileInfo.Extension starts at the last dot. For
+            ' "manual.v2.pdf", InStr returns 7, so Filename is "manual" and Extension is ".pdf".
+            fn = Mid(fi.Name, 1, If(InStr(fi.Name, ".", CompareMethod.Text) > 0, InStr(fi.Name, ".", CompareMethod.Text) - 1, Len(fi.Name)))
+
+            Dim fs As New System.IO.FileStream(picName, System.IO.FileMode.Open, System.IO.FileAccess.Read)
+
+            ' The buffer holds exactly fs.Length bytes, because VB array bounds are inclusive. Read is
+            ' asked for the whole file in a single call.
+            Dim image As Byte() = New Byte(fs.Length - 1) {}
+
+            fs.Read(image, 0, fs.Length)
+            fs.Close()
+
+
             Dim newDownload As New Download()
             newDownload.UseDownloadUrl = False
             newDownload.DownloadUrl = ""
@@ -245,7 +245,7 @@ Partial Public Class noP_MaintProductsQuickEntry
             End If
 
         Catch ex As Exception
-
+            System.Windows.Forms.MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -262,30 +262,30 @@ Partial Public Class noP_MaintProductsQuickEntry
         Dim fi As System.IO.FileInfo
         Dim fname As String
 
-        picName = pic.Controls("txtSampleDownloadFile").Text()
-        fi = My.Computer.FileSystem.GetFileInfo(picName)
-        Dim download_id As Integer
-
-        download_id = 0
-
-        fname = GetMIMEType(picName)
-
-        If fname = Nothing Then
-            fname = "unknown"
-        End If
-
-        Dim fn As String
-        fn = Mid(fi.Name, 1, InStr(fi.Name, ".", CompareMethod.Text) - 1)
-
-        Dim fs As New System.IO.FileStream(picName, System.IO.FileMode.Open)
-
-        Dim image As Byte() = New Byte(fs.Length - 1) {}
-
-        fs.Read(image, 0, fs.Length)
-        fs.Close()
-
-
         Try
+            picName = pic.Controls("txtSampleDownloadFile").Text()
+            fi = My.Computer.FileSystem.GetFileInfo(picName)
+            Dim download_id As Integer
+
+            download_id = 0
+
+            fname = GetMIMEType(picName)
+
+            If fname = Nothing Then
+                fname = "unknown"
+            End If
+
+            Dim fn As String
+            fn = Mid(fi.Name, 1, If(InStr(fi.Name, ".", CompareMethod.Text) > 0, InStr(fi.Name, ".", CompareMethod.Text) - 1, Len(fi.Name)))
+
+            Dim fs As New System.IO.FileStream(picName, System.IO.FileMode.Open, System.IO.FileAccess.Read)
+
+            Dim image As Byte() = New Byte(fs.Length - 1) {}
+
+            fs.Read(image, 0, fs.Length)
+            fs.Close()
+
+
             Dim newDownload As New Download()
             newDownload.UseDownloadUrl = False
             newDownload.DownloadUrl = ""
@@ -302,7 +302,7 @@ Partial Public Class noP_MaintProductsQuickEntry
             End If
 
         Catch ex As Exception
-
+            System.Windows.Forms.MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -323,7 +323,7 @@ Partial Public Class noP_MaintProductsQuickEntry
             pic.Controls("lblDownloadFile").Text = ""
             pic.Controls("lblhdnDownloadID").Text = "0"
         Catch ex As Exception
-
+            System.Windows.Forms.MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -342,7 +342,7 @@ Partial Public Class noP_MaintProductsQuickEntry
             pic.Controls("lblSampleDownloadFile").Text = ""
             pic.Controls("lblhdnSampleDownloadID").Text = "0"
         Catch ex As Exception
-
+            System.Windows.Forms.MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -368,8 +368,8 @@ Partial Public Class noP_MaintProductsQuickEntry
 
     ''' <summary>
     ''' Index 0 of ddLanguage is treated as the default language: the editor is set up again and
-    ''' shows gblFullDescription. Any other index fetches the product's FullDescription for the
-    ''' selected language id.
+    ''' shows gblFullDescription. Any other index, once a product id is set, fetches the product's
+    ''' FullDescription for the selected language id.
     ''' </summary>
     Private Sub RefreshLongDesc()
         Dim lp As List(Of LocalizedProperty)
@@ -379,7 +379,7 @@ Partial Public Class noP_MaintProductsQuickEntry
         If ddLanguage.SelectedIndex = 0 Then
             Call initProductEditor()
             Me.fck1.HtmlContent = Me.gblFullDescription
-        Else
+        ElseIf hdnProductID.Text <> "" Then
             lp = svcLanguage.GetLocalizedPropertiesForProductIDandLanguageIDandLocale(ddLanguage.SelectedValue, CInt(tmpProductID), "Product", "FullDescription")
             ' Each match overwrites the editor, so the last one wins. An empty list leaves the
             ' editor showing whatever it showed before.
