@@ -333,7 +333,7 @@ Public Class noP_MaintRelatedProducts
             End If
 
             ' The insert runs before any tree change. If it throws, both trees stay as they were
-            ' and no message is shown.
+            ' and the error message is shown.
             Try
                 Dim item As New RelatedProduct
                 item.ProductId1 = product1
@@ -349,6 +349,7 @@ Public Class noP_MaintRelatedProducts
                 DestinationNode.Expand()
                 SourceNode = DetermineIfProductMapped(SourceNode, product2)
             Catch ex As Exception
+                MessageBox.Show(ex.Message)
             End Try
         ElseIf DestinationNode.TreeView.Name = "tvProducts" Then
 
@@ -370,17 +371,19 @@ Public Class noP_MaintRelatedProducts
 
                 ' Any existing top-level copies of product2 are dropped so the inserted clone does
                 ' not duplicate it.
-                For Each newonNode As TreeNode In tvProducts.Nodes
-                    If newonNode.Name = product2 Then
-                        newonNode.Remove()
+                Dim insertAt As Integer = DestinationNode.Index
+                For i As Integer = tvProducts.Nodes.Count - 1 To 0 Step -1
+                    If tvProducts.Nodes(i).Name = product2 Then
+                        tvProducts.Nodes.RemoveAt(i)
+                        If i < insertAt Then insertAt -= 1
                     End If
                 Next
 
                 ' The clone goes in at the position of the node it was dropped on.
-                DestinationNode = tvProducts.Nodes.Insert(DestinationNode.Index, SourceNode.Clone())
+                DestinationNode = tvProducts.Nodes.Insert(insertAt, SourceNode.Clone())
 
             Catch ex As Exception
-
+                MessageBox.Show(ex.Message)
             End Try
 
         End If
