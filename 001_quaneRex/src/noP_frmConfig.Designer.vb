@@ -122,6 +122,7 @@ Partial Class noP_frmConfig
         '
         'tabSQLDatabase
         '
+        Me.tabSQLDatabase.AutoScroll = True
         Me.tabSQLDatabase.BackColor = System.Drawing.Color.White
         Me.tabSQLDatabase.BackgroundImageLayout = System.Windows.Forms.ImageLayout.None
         Me.tabSQLDatabase.Controls.Add(Me.RadListControl1)
