@@ -98,10 +98,10 @@ Public Class noP_frmConfig
             tmpversion = dr.Item("Value")
          Next
 
-         ' The check uses the trimmed version typed by the user, not the value read from the
-         ' Setting row. The query above must still succeed, so a database without a Setting table
+         ' The check uses the trimmed version read from the Setting row, not the version typed by
+         ' the user. The query above must still succeed, so a database without a Setting table
          ' ends in the Catch.
-         tmpversion = Trim(txtnopCVersion.Text)
+         tmpversion = Trim(tmpversion)
          If Not tmpversion = "2.70" Then
             lblerr.Text = "Error!  You can only connect to a nopCommerce database version 2.70 using this QuaneRex version.   If you need to maintain a nopCommerce database that is not version 2.70 please get the appropriate version of QuaneRex at http://www.vendor.example."
             btnSet.Enabled = False
