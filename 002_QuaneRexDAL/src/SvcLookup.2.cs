@@ -76,7 +76,7 @@ namespace QuaneRex.DAL
 
         public List<ManufacturerTemplate> GetManufacturerTemplateAll()
         {
-            en.Refresh(RefreshMode.ClientWins, en.Manufacturers);
+            en.Refresh(RefreshMode.ClientWins, en.ManufacturerTemplates);
             var query = from o in en.ManufacturerTemplates
                         select o;
             return query.ToList();
@@ -112,8 +112,8 @@ namespace QuaneRex.DAL
                 edit.PictureId = _manufacturer.PictureId;
                 edit.PriceRanges = _manufacturer.PriceRanges;
                 edit.Published = _manufacturer.Published;
-                // Date only, in local time, with midnight as the time of day.
-                edit.UpdatedOnUtc = System.DateTime.Today;
+                // Current date and time, in UTC.
+                edit.UpdatedOnUtc = System.DateTime.UtcNow;
                 // Saves once per manufacturer, so an error part-way keeps the earlier rows.
                 en.SaveChanges();
             }
