@@ -3,6 +3,7 @@
  * state. Both swallow every exception, so a failure leaves the context as it was and the caller is
  * never told. The others join the DbSet-style calls of the services to the context's ObjectSets.
  */
+using System.Linq;
 using System.Reflection;
 using System.Data.Entity;
 using System.Data.Entity.Infrastructure;
@@ -41,7 +42,12 @@ namespace QuaneRex.DAL
                 ObjectContext objectContext = ((IObjectContextAdapter)context).ObjectContext;
                 // StoreWins tells the object context to overwrite its in-memory values with the
                 // values from the database.
-                objectContext.Refresh(RefreshMode.StoreWins, context);
+                objectContext.Refresh(RefreshMode.StoreWins,
+                    objectContext.ObjectStateManager
+                        .GetObjectStateEntries(EntityState.Modified | EntityState.Unchanged)
+                        .Where(e => e.Entity != null)
+                        .Select(e => e.Entity)
+                        .ToList());
             }
             catch
             {
