@@ -607,10 +607,12 @@ namespace QuaneRex.DAL
 
                 foreach (var a2 in attributes2Map)
                 {
+                    bool found = false;
                     foreach (var a1 in attributes1Map)
                     {
                         if (a2.Id == a1.Id)
                         {
+                            found = true;
                             // Values are parsed again from the raw XML for this mapping id,
                             // collecting every Value element under nodes carrying that ID.
                             var a2Values = ParseValues(attributes2, a2.Id);
@@ -651,6 +653,8 @@ namespace QuaneRex.DAL
                             }
                         }
                     }
+                    if (!found)
+                        equal = false;
                 }
             }
 
