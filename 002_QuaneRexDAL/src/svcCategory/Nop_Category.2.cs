@@ -175,18 +175,20 @@ namespace QuaneRex.DAL.svcCategory
             }
 		}
         /// <summary>
-        /// SingleOrDefault throws when more than one child has this parent, and only one child is
-        /// ever removed.
+        /// Removes every category whose parent id matches the one supplied.
         /// </summary>
         public void DeleteByParentCategoryID(int catid)
 		{   
 			//create category to Delete
-            Category cat = (from o in en.Categories
+            List<Category> cats = (from o in en.Categories
                           where o.ParentCategoryId == catid
-                          select o ).SingleOrDefault();
-            if (cat != null)
+                          select o ).ToList();
+            if (cats.Count > 0)
             {
-                en.DeleteObject(cat);
+                foreach (Category cat in cats)
+                {
+                    en.DeleteObject(cat);
+                }
                 en.SaveChanges();
             }
 		}
