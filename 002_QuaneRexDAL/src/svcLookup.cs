@@ -181,8 +181,8 @@ namespace QuaneRex.DAL
                 ModelToUpdate.PictureId = f.PictureId;
                 ModelToUpdate.PriceRanges = f.PriceRanges;
                 ModelToUpdate.Published = f.Published;
-                // DateTime.Today gives the current local date with the time set to midnight.
-                ModelToUpdate.UpdatedOnUtc = DateTime.Today;
+                // DateTime.UtcNow gives the current date and time in UTC.
+                ModelToUpdate.UpdatedOnUtc = DateTime.UtcNow;
 
 
 
