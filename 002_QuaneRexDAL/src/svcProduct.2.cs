@@ -41,7 +41,7 @@ namespace QuaneRex.DAL
                   where prev100.Contains(z.Id) && z.Deleted == chkDeleted && z.Sku.Contains(tmpCriteria)
                   orderby z.Name
                   let c = new { Name = z.Name, Id = z.Id, Sku = z.Sku, Price = z.Price }
-                  select c).Distinct().ToList();
+                  select c).Distinct().OrderBy(c => c.Name).ToList();
 
                 foreach (var p in temporal)
                 {
@@ -58,7 +58,7 @@ namespace QuaneRex.DAL
                  (from z in en.Products
                   where prev100.Contains(z.Id) && z.Deleted == chkDeleted && z.Sku.Contains(tmpCriteria)
                   orderby z.Name
-                  select z).Distinct().ToList();
+                  select z).Distinct().OrderBy(z => z.Name).ToList();
 
             }
             return results;
@@ -87,7 +87,7 @@ namespace QuaneRex.DAL
                 var temporal = (from r in en.Products
                              where r.Deleted == chkDeleted && r.Price == number
                              orderby r.Name
-                             select new { Name = r.Name, Id = r.Id, Sku = r.Sku, Price = r.Price }).Distinct().ToList();
+                             select new { Name = r.Name, Id = r.Id, Sku = r.Sku, Price = r.Price }).Distinct().OrderBy(r => r.Name).ToList();
 
                 foreach (var p in temporal)
                 {
@@ -101,7 +101,7 @@ namespace QuaneRex.DAL
                 results = (from r in en.Products
                            where r.Deleted == chkDeleted && r.Price == number
                            orderby r.Name
-                           select r).Distinct().ToList();
+                           select r).Distinct().OrderBy(r => r.Name).ToList();
             }
 
             return results;
@@ -133,7 +133,7 @@ namespace QuaneRex.DAL
                 var temporal = (from r in en.Products
                              where prev100.Contains(r.Id) && r.Deleted == chkDeleted && r.Price == number
                              orderby r.Name
-                                select new { Name = r.Name, Id = r.Id, Sku = r.Sku, Price = r.Price }).Distinct().ToList();
+                                select new { Name = r.Name, Id = r.Id, Sku = r.Sku, Price = r.Price }).Distinct().OrderBy(r => r.Name).ToList();
 
                 foreach (var p in temporal)
                 {
@@ -147,7 +147,7 @@ namespace QuaneRex.DAL
                 results = (from r in en.Products
                            where prev100.Contains(r.Id) && r.Deleted == chkDeleted && r.Price == number
                            orderby r.Name
-                            select r).Distinct().ToList();
+                            select r).Distinct().OrderBy(r => r.Name).ToList();
             }
 
             return results;
