@@ -41,6 +41,11 @@ namespace QuaneRex.DAL
             // SingleOrDefault throws when more than one record shares this entity id, name and
             // language, so that trio is treated as unique.
             url = en.UrlRecords.Where(z => z.EntityName == EntName && z.LanguageId == Lang && z.EntityId == EntId).SingleOrDefault();
+            if (url == null)
+            {
+                url = new UrlRecord { EntityId = EntId, LanguageId = Lang };
+                en.UrlRecords.Add(url);
+            }
 
             url.EntityName = EntName;
             // Setting IsActive to true turns the record back on if it had been switched off.
@@ -77,7 +82,8 @@ namespace QuaneRex.DAL
             // The match is on the primary key, so at most one record is found.
             url = en.UrlRecords.Where(z=>z.Id == UID).SingleOrDefault();
 
-            en.UrlRecords.Remove(url);
+            if (url != null)
+                en.UrlRecords.Remove(url);
             en.SaveChanges();
         }
 
