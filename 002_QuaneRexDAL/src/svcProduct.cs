@@ -40,7 +40,7 @@ public partial class svcProduct
                 // The anonymous projection keeps the SQL to Name, Id, Sku and Price, and Distinct
                 // drops rows whose four values all coincide. For example, the criterion "bolt"
                 // matches both "Hex Bolt" and "Bolt M6".
-                var tmp = en.Products.AsNoTracking().Where(z => z.Deleted == chkDeleted && z.Name.Contains(tmpCriteria)).OrderBy(z => z.Name).Select(z => new { z = z, c = new {  z.Name, z.Id, z.Sku, z.Price } }).Select(x => x.c).Distinct().ToList(); 
+                var tmp = en.Products.AsNoTracking().Where(z => z.Deleted == chkDeleted && z.Name.Contains(tmpCriteria)).Select(z => new { z = z, c = new {  z.Name, z.Id, z.Sku, z.Price } }).Select(x => x.c).Distinct().OrderBy(x => x.Name).ToList(); 
                 
                 result = new System.Collections.Generic.List<Product>();
                 foreach (var i in tmp)
@@ -114,7 +114,7 @@ var tmp = en.Products.AsNoTracking().Where(z => z.Name.Equals(tmpCriteria)).Orde
             if (blnGetComplete == false)
             {
                 // Unlike the search without the window, this query does not call AsNoTracking.
-                var tmp = en.Products.Where(z => query50.Contains(z.Id) && z.Deleted == chkDeleted && z.Name.Contains(tmpCriteria)).OrderBy(z => z.Name).Select(z => new { z = z, c = new {  z.Name, z.Id, z.Sku, z.Price } }).Select(x => x.c).Distinct().ToList(); 
+                var tmp = en.Products.Where(z => query50.Contains(z.Id) && z.Deleted == chkDeleted && z.Name.Contains(tmpCriteria)).Select(z => new { z = z, c = new {  z.Name, z.Id, z.Sku, z.Price } }).Select(x => x.c).Distinct().OrderBy(x => x.Name).ToList(); 
             
                 foreach (var i in tmp)
                 {
@@ -126,7 +126,7 @@ var tmp = en.Products.AsNoTracking().Where(z => z.Name.Equals(tmpCriteria)).Orde
                     result.Add(tmpProduct1);
                 }
             } else {
-                result = en.Products.Where(z => query50.Contains(z.Id) && z.Deleted == chkDeleted && z.Name.Contains(tmpCriteria)).OrderBy(z => z.Name).Distinct().ToList(); 
+                result = en.Products.Where(z => query50.Contains(z.Id) && z.Deleted == chkDeleted && z.Name.Contains(tmpCriteria)).Distinct().OrderBy(z => z.Name).ToList(); 
             }
                     
                     return result; 
@@ -168,7 +168,7 @@ var tmp = en.Products.AsNoTracking().Where(z => z.Name.Equals(tmpCriteria)).Orde
             
             if (blnGetComplete == false)
             {
-                var tmp = en.Products.Where(z => z.Deleted == chkDeleted && z.Sku.Contains(tmpCriteria)).OrderBy(z => z.Name).Select(z => new { z = z, c = new {  z.Name, z.Id, z.Sku, z.Price } }).Select(x => x.c).Distinct().ToList(); 
+                var tmp = en.Products.Where(z => z.Deleted == chkDeleted && z.Sku.Contains(tmpCriteria)).Select(z => new { z = z, c = new {  z.Name, z.Id, z.Sku, z.Price } }).Select(x => x.c).Distinct().OrderBy(x => x.Name).ToList(); 
             
                 foreach (var i in tmp)
                 {
@@ -181,7 +181,7 @@ var tmp = en.Products.AsNoTracking().Where(z => z.Name.Equals(tmpCriteria)).Orde
                 }
             } else {
                 // The full-entity branch applies the same filter and order, with no AsNoTracking.
-                result = en.Products.Where(z => z.Deleted == chkDeleted && z.Sku.Contains(tmpCriteria)).OrderBy(z => z.Name).Distinct().ToList(); 
+                result = en.Products.Where(z => z.Deleted == chkDeleted && z.Sku.Contains(tmpCriteria)).Distinct().OrderBy(z => z.Name).ToList(); 
             }
             
             return result; 
