@@ -514,7 +514,7 @@ Partial Public Class noP_MaintProductsQuickEntry
 
     ''' <summary>
     ''' Each chosen file is read into memory and stored according to gblMediaStoreInDb, then mapped
-    ''' to the current product with display order 1. A failure on one file is swallowed and the loop
+    ''' to the current product with display order 1. A failure on one file is shown and the loop
     ''' moves on to the next.
     ''' </summary>
     Private Sub btnImgBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnImgBrowse.Click
@@ -536,8 +536,8 @@ Partial Public Class noP_MaintProductsQuickEntry
             myProductId = hdnProductID.Text
 
             For Each filePath As String In dlg.FileNames
-                Dim fs As FileStream = New FileStream(filePath, FileMode.Open)
-                Dim b(fs.Length) As Byte
+                Dim fs As FileStream = New FileStream(filePath, FileMode.Open, FileAccess.Read)
+                Dim b(fs.Length - 1) As Byte
                 fs.Read(b, 0, fs.Length)
                 fs.Close()
 
@@ -548,8 +548,8 @@ Partial Public Class noP_MaintProductsQuickEntry
 
                         ' In folder mode an empty Picture row is inserted only to get a new ID.
                         ' The bytes are then written under that ID's name, always with the .jpeg
-                        ' ending whatever the source format. The inner Try means a failed file
-                        ' write does not stop the mapping insert below.
+                        ' ending whatever the source format. A failed insert or file write skips
+                        ' the mapping insert below.
                         Dim bin0(-1) As Byte
                         Try
                             Dim pic As New Picture
@@ -566,7 +566,7 @@ Partial Public Class noP_MaintProductsQuickEntry
                             fsx.Flush()
                             fsx.Close()
                         Catch ex As Exception
-
+                            Throw
                         End Try
                     Else
 
@@ -596,7 +596,7 @@ Partial Public Class noP_MaintProductsQuickEntry
                     ProductPictureIDTextbox.Text = rtn
 
                 Catch ex As Exception
-
+                    MessageBox.Show(ex.Message)
                 End Try
 
             Next
@@ -622,8 +622,8 @@ Partial Public Class noP_MaintProductsQuickEntry
 
             ' The loop counts from 1, so each path is read at iCount - 1.
             For iCount = 1 To filePaths.Length
-                Dim fs As FileStream = New FileStream(filePaths(iCount - 1), FileMode.Open)
-                Dim b(fs.Length) As Byte
+                Dim fs As FileStream = New FileStream(filePaths(iCount - 1), FileMode.Open, FileAccess.Read)
+                Dim b(fs.Length - 1) As Byte
                 fs.Read(b, 0, fs.Length)
                 fs.Close()
 
@@ -648,7 +648,7 @@ Partial Public Class noP_MaintProductsQuickEntry
                             fsx.Flush()
                             fsx.Close()
                         Catch ex As Exception
-
+                            Throw
                         End Try
                     Else
 
@@ -674,7 +674,7 @@ Partial Public Class noP_MaintProductsQuickEntry
                     ProductPictureIDTextbox.Text = rtn
 
                 Catch ex As Exception
-
+                    MessageBox.Show(ex.Message)
                 End Try
 
             Next
@@ -830,7 +830,9 @@ Partial Public Class noP_MaintProductsQuickEntry
                 root.OpenSubKey("MIME\Database\Content Type\" _
                     & mimeKey)
 
-            If LCase(rkThisMime.GetValue("Extension")) = myExtension Then _
+            Dim rkExt As String = LCase(rkThisMime.GetValue("Extension"))
+            rkThisMime.Close()
+            If rkExt = myExtension Then _
                 Return mimeKey
 
         Next
