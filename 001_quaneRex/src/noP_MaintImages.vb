@@ -237,7 +237,7 @@ Public Class noP_MaintImages
             ' i runs from 1 to Length and indexes i - 1, so every dropped file is visited.
             For i = 1 To fileNames.Length Step 1
 
-                Dim fStream As New System.IO.FileStream(fileNames(i - 1), System.IO.FileMode.Open)
+                Dim fStream As New System.IO.FileStream(fileNames(i - 1), System.IO.FileMode.Open, System.IO.FileAccess.Read)
                 Dim b() As Byte
                 ReDim b(fStream.Length - 1)
                 Dim newpictureid As Integer
@@ -472,7 +472,7 @@ Public Class noP_MaintImages
 
             For i = 1 To fileNames.Length Step 1
 
-                Dim fStream As New System.IO.FileStream(fileNames(i - 1), System.IO.FileMode.Open)
+                Dim fStream As New System.IO.FileStream(fileNames(i - 1), System.IO.FileMode.Open, System.IO.FileAccess.Read)
                 Dim b() As Byte
                 ReDim b(fStream.Length - 1)
                 Dim newpictureid As Integer
