@@ -287,7 +287,7 @@ Partial Public Class frmImportXLSNew
             newPV.AvailableEndDateTimeUtc = DateAdd(DateInterval.Year, 100, Now())
             newPV.AvailableStartDateTimeUtc = CDate("1/1/1900")
             newPV.CallForPrice = tmpCallForPrice
-            newPV.CreatedOnUtc = Now()
+            newPV.CreatedOnUtc = Date.UtcNow
             newPV.CustomerEntersPrice = tmpCustomerEntersPrice
             newPV.DisableWishlistButton = tmpDisableWishlistButton
             newPV.RecurringCycleLength = tmpCycleLength

@@ -86,14 +86,14 @@ Partial Public Class frmImportXLSNew
     Private tmpWidth As Double
     Private tmpHeight As Double
     ''' <summary>
-    ''' Now is read once, in local time, when the form is created. It is not refreshed for each row
-    ''' read.
+    ''' The current UTC time is read once, when the form is created. It is not refreshed for each
+    ''' row read.
     ''' </summary>
-    Private tmpCreatedOn As Date = Now
+    Private tmpCreatedOn As Date = Date.UtcNow
     ''' <summary>
-    ''' Same single reading as tmpCreatedOn, so both start with the same local time.
+    ''' Same single reading as tmpCreatedOn, so both start with the same UTC time.
     ''' </summary>
-    Private tmpUpdatedOn As Date = Now
+    Private tmpUpdatedOn As Date = Date.UtcNow
     Private tmpIsGiftcard As Boolean
     Private tmpDownloadActivationType As Integer
     Private tmpHasUserAgreement As Boolean

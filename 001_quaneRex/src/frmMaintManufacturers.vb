@@ -337,7 +337,7 @@ Public Class frmMaintManufacturers
                     .PriceRanges = PriceRangesTextBox.Text
                     .Published = PublishedCheckBox.Checked
                     .PictureId = PictureIdTextBox.Text
-                    .UpdatedOnUtc = Date.Now
+                    .UpdatedOnUtc = Date.UtcNow
                 End With
                 ' The URL record is written after the manufacturer update, inside its Try, keyed
                 ' by the existing id and the current name.
@@ -365,8 +365,8 @@ Public Class frmMaintManufacturers
                     .PriceRanges = PriceRangesTextBox.Text
                     .Published = PublishedCheckBox.Checked
                     .PictureId = PictureIdTextBox.Text
-                    .CreatedOnUtc = Date.Now
-                    .UpdatedOnUtc = Date.Now
+                    .CreatedOnUtc = Date.UtcNow
+                    .UpdatedOnUtc = Date.UtcNow
                 End With
                 doInsert = True
                 Try

@@ -683,7 +683,7 @@ Public Class noP_Categories
 
                 c.PictureId = PictureIdTextBox.Text
 
-                c.UpdatedOnUtc = Date.Now
+                c.UpdatedOnUtc = Date.UtcNow
 
                 ' The discount flag is recomputed from the database, not taken from the form.
                 c.HasDiscountsApplied = dal_categories.DetermineIfCategoryHasDiscountsApplied(lblPID.Text)
@@ -721,8 +721,8 @@ Public Class noP_Categories
 
                 c.PictureId = PictureIdTextBox.Text
 
-                c.CreatedOnUtc = Date.Now
-                c.UpdatedOnUtc = Date.Now
+                c.CreatedOnUtc = Date.UtcNow
+                c.UpdatedOnUtc = Date.UtcNow
                 Dim blnInsert As Boolean = True
                 c.HasDiscountsApplied = False
 

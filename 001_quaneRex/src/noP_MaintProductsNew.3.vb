@@ -49,14 +49,14 @@ Partial Public Class noP_MaintProductsNew
         Dim iDeleted As Boolean = DeletedCheckBox1.Checked
 
 
-        ' An unparseable created date is replaced by the current time. With Option Strict Off, Now
-        ' is turned into text using the current culture.
+        ' An unparseable created date is replaced by the current UTC time. With Option Strict Off,
+        ' it is turned into text using the current culture.
         If Not IsDate(iCreatedOn) Then
-            iCreatedOn = Now
+            iCreatedOn = Date.UtcNow
         End If
 
         ' The updated time is always the moment of saving; the picker's value is never used.
-        iUpdatedOn = Now
+        iUpdatedOn = Date.UtcNow
 
         'Call function to Insert or Update Product(s)
         If action = "InsertUpdate" Then

@@ -424,7 +424,7 @@ Partial Public Class noP_MaintProductsNew
 
                 Try
 
-                    _productVariant.CreatedOnUtc = DateAndTime.Now
+                    _productVariant.CreatedOnUtc = Date.UtcNow
 
                     ' The new ID returned by the insert goes into the hidden field, so the next
                     ' save takes the update path and localized rows attach to this variant.

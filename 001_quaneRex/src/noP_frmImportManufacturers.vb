@@ -321,7 +321,7 @@ Public Class noP_frmImportManufacturers
                             origData.PageSizeOptions = PageSizeOptions
                             origData.PriceRanges = PriceRanges
                             origData.Published = Convert.ToBoolean(Published)
-                            origData.UpdatedOnUtc = Convert.ToDateTime(Now)
+                            origData.UpdatedOnUtc = Date.UtcNow
                             ' The slug is written after the manufacturer is saved. If
                             ' InsertOrUpdateUrlRecord throws, the manufacturer change stays in
                             ' place and the row is logged as failed.
@@ -354,8 +354,8 @@ Public Class noP_frmImportManufacturers
                             origData.PriceRanges = PriceRanges
                             origData.Published = Convert.ToBoolean(Published)
 
-                            origData.CreatedOnUtc = Convert.ToDateTime(Now)
-                            origData.UpdatedOnUtc = Convert.ToDateTime(Now)
+                            origData.CreatedOnUtc = Date.UtcNow
+                            origData.UpdatedOnUtc = Date.UtcNow
                             ' The Id returned by the insert is needed for the slug record, so the
                             ' insert must come first.
                             Dim newId As Integer = svcMan.InsertManufacturer(origData)
