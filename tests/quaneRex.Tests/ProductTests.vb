@@ -61,8 +61,10 @@ Public Class ProductTests
                 f.listCat.SetItemChecked(Enumerable.Range(0, f.listCat.Items.Count).First(Function(i) f.listCat.Items(i).ToString.EndsWith("(Id=" & catId & ")")), True)
                 Assert.Single(New QuaneRex.BAL.Category_Mappings().GetDataByProductIDCatID(pid, catId))
 
-                DropFile(f.txtAddproductImage, NewImage())
+                Dim image As String = NewImage()
+                DropFile(f.txtAddproductImage, image)
                 Assert.Equal(1, f.lcPic.Items.Count)
+                Assert.Equal(IO.File.ReadAllBytes(image), New svcProduct().GetAllProductPictureDataByProductID(pid).Single.PictureBinary)
             End Using
 
             Using f As New noP_MaintProductsQuickEntry()
@@ -73,6 +75,9 @@ Public Class ProductTests
                 Assert.Equal(name, f.NameTextBox1.Text)
                 Assert.Equal(1, f.lcPic.Items.Count)
                 f.PriceTextBox.Text = "20"
+                f.txtOverrideGiftCardAmt.Text = ""
+                f.txtParentProductid.Text = ""
+                f.txtBasePrice.Text = ""
                 f.btnProductSubmit.PerformClick()
                 Dim saved As Product = New svcProduct().GetProductDataByProductID(pid).Single
                 Assert.Equal(20D, saved.Price)
