@@ -250,6 +250,11 @@ Public Class noP_Categories
     ''' </summary>
     Sub RenderImage()
         tmpSkuPictureBox.Visible = False
+        If tmpSkuPictureBox.Image IsNot Nothing Then
+            Dim oldImage As System.Drawing.Image = tmpSkuPictureBox.Image
+            tmpSkuPictureBox.Image = Nothing
+            oldImage.Dispose()
+        End If
         Dim pid As String = PictureIdTextBox.Text
         With tmpSkuPictureBox
             .Size = New Size(108, 81)
@@ -275,12 +280,16 @@ Public Class noP_Categories
 
                     Dim aimg As Bitmap = Nothing
 
-                    ' A missing or unreadable file is ignored here and leaves aimg as Nothing.
+                    ' A missing or unreadable file leaves aimg as Nothing, and the stored bytes
+                    ' are shown instead when there are any.
                     Try
-                        aimg = New Bitmap(myImageDir & tmpPictureFile)
+                        Using src As New Bitmap(myImageDir & tmpPictureFile)
+                            aimg = New Bitmap(src)
+                        End Using
                     Catch ex As Exception
                     End Try
                     Try
+                        If aimg Is Nothing AndAlso d.PictureBinary IsNot Nothing AndAlso d.PictureBinary.Length > 0 Then Throw New System.IO.FileNotFoundException(tmpPictureFile)
                         tmpSkuPictureBox.Image = aimg
                         aimg = Nothing
                         tmpSkuPictureBox.Visible = True
@@ -438,7 +447,9 @@ Public Class noP_Categories
                 Catch ex As Exception
                 End Try
 
-                tvCat.SelectedNode.Remove()
+                For Each n As TreeNode In tvCat.Nodes.Find(lblPID.Text, True)
+                    n.Remove()
+                Next
                 ClearFields()
             ElseIf ClickedNodeText = "Rename" Then
                 tvCat.SelectedNode.BeginEdit()
@@ -499,8 +510,8 @@ Public Class noP_Categories
         If (e.Data.GetDataPresent(DataFormats.FileDrop)) Then
             Dim myFiles() As String = e.Data.GetData(DataFormats.FileDrop)
             For i As Integer = 1 To myFiles.Length
-                Dim sr_Stream As New System.IO.FileStream(myFiles(i - 1), System.IO.FileMode.Open)
-                Dim imageByteArray(sr_Stream.Length) As Byte
+                Dim sr_Stream As New System.IO.FileStream(myFiles(i - 1), System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.ReadWrite)
+                Dim imageByteArray(sr_Stream.Length - 1) As Byte
                 sr_Stream.Read(imageByteArray, 0, sr_Stream.Length)
                 sr_Stream.Close()
                 Dim NewPictureID As Integer = 0
@@ -518,8 +529,8 @@ Public Class noP_Categories
                             p.PictureBinary = myArr
                             p.MimeType = "image/jpeg"
                             p.IsNew = False
-                            ' If the insert or the file write fails, the error is swallowed and
-                            ' NewPictureID stays 0, so no picture is shown.
+                            ' If the insert or the file write fails, the error goes to the outer
+                            ' Catch, which shows it.
                             NewPictureID = svcProduct.InsertPicture(p)
                             Dim writeStream As New System.IO.FileStream(myImageDir & SetImageNameForVariant(NewPictureID), System.IO.FileMode.Create, System.IO.FileAccess.Write)
                             writeStream.Write(imageByteArray, 0, imageByteArray.Length)
@@ -528,6 +539,7 @@ Public Class noP_Categories
 
 
                         Catch ex As Exception
+                            Throw
                         End Try
                     Else
 
@@ -547,7 +559,7 @@ Public Class noP_Categories
                     Dim k As Integer = 0
                     RenderImage()
                 Catch ex As Exception
-
+                    lblConfirm.Text = "Error - Message is " & ex.Message
                 End Try
 
             Next
@@ -647,6 +659,11 @@ Public Class noP_Categories
             validationErrorOccurred = True
         End If
 
+        If IsNumeric(PageSizeTextBox.Text) = False Then
+            MsgBox("Page size must be a number.")
+            validationErrorOccurred = True
+        End If
+
         If (validationErrorOccurred = False) Then
 
             ' A numeric lblPID means an existing category is updated. After ClearFields it is
@@ -658,9 +675,7 @@ Public Class noP_Categories
                 Dim newSEName As String
                 Dim validtiygbl As Boolean = False
                 Dim urlRecordService As New BAL.UrlRecord
-                ' This runs outside the Try below, so an exception here ends the save before the
-                ' category is updated.
-                newSEName = urlRecordService.InsertOrUpdateUrlRecord(lblPID.Text, 0, "Category", NameTextBox.Text)
+                ' The URL record is written after the update, inside its Try.
 
                 c.Name = NameTextBox.Text
                 c.Description = DescriptionTextBox.Text
@@ -690,6 +705,7 @@ Public Class noP_Categories
 
                 Try
                     BAL_Categories.UpdateCategory(c)
+                    newSEName = urlRecordService.InsertOrUpdateUrlRecord(lblPID.Text, 0, "Category", NameTextBox.Text)
                     lblConfirm.Text = "Changes Were Saved Sucessfully"
 
                     SetTreeview()
