@@ -248,7 +248,7 @@ Public Class frmMaintStores
                 svcStore.DeleteStore(lblPID.Text)
 
                 ' Only the tree node is removed; the tree is not reloaded from the service.
-                tvstore.SelectedNode.Remove()
+                tvstore.Nodes.RemoveByKey(lblPID.Text)
 
                 ClearFields()
             Catch ex As Exception
