@@ -143,6 +143,7 @@ Public Class noP_MaintProductsCrossSell
                     DetermineIfProductMapped(SourceNode)
                 End If
             Catch ex As Exception
+                MessageBox.Show(ex.Message)
             End Try
         ElseIf SourceNode.TreeView Is tvMap And SourceNode.Level > 0 Then
             ' Only children of tvMap are cross sells; a main product dropped here is ignored.
@@ -154,6 +155,7 @@ Public Class noP_MaintProductsCrossSell
                     DetermineIfProductMapped(node)
                 Next
             Catch ex As Exception
+                MessageBox.Show(ex.Message)
             End Try
         End If
     End Sub
