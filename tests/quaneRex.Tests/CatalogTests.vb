@@ -117,6 +117,7 @@ Public Class CatalogTests
             Assert.Equal(2, ids.Count)
             Assert.Equal(CStr(ids.Max()), f.PictureIdTextBox.Text)
             For Each p In en.Pictures.Where(Function(x) x.Id > before).ToList()
+                Assert.Equal(File.ReadAllBytes(files(0)), p.PictureBinary)
                 en.DeleteObject(p)
             Next
             en.SaveChanges()
@@ -126,6 +127,7 @@ Public Class CatalogTests
 
     <Fact>
     Public Sub ManufacturerSaveWritesUrlRecordAndDeleteRemovesIt()
+        Dim keep = NewManufacturer()
         Dim f As New frmMaintManufacturers
         f.Show()
         Assert.Contains(f, FormsCollection.Forms.Cast(Of Object))
@@ -135,10 +137,15 @@ Public Class CatalogTests
         Using en As New nopEntities
             Assert.Equal(tag.ToLower() & "maker", en.UrlRecords.Single(Function(u) u.EntityName = "Manufacturer" AndAlso u.EntityId = id).Slug)
         End Using
+        ' A right click loads the manufacturer without selecting its node.
+        f.tvMan.SelectedNode = f.tvMan.Nodes(keep.ToString)
+        Raise(f.tvMan, "OnNodeMouseClick", New TreeNodeMouseClickEventArgs(f.tvMan.Nodes(id.ToString), MouseButtons.Right, 1, 0, 0))
         Click(f.btnDelete)
         Using en As New nopEntities
             Assert.Empty(en.Manufacturers.Where(Function(m) m.Id = id))
         End Using
+        Assert.Null(f.tvMan.Nodes(id.ToString))
+        Assert.NotNull(f.tvMan.Nodes(keep.ToString))
         f.Close()
         Assert.DoesNotContain(f, FormsCollection.Forms.Cast(Of Object))
     End Sub
@@ -249,6 +256,11 @@ Public Class CatalogTests
         Drag(mapped, Find(f.tvProducts, p.Id))
         Assert.Empty(New BAL.Category_Mappings().GetDataByProductIDCatID(p.Id, cat))
         Assert.Empty(Find(f.tvcat1, cat).Nodes.Cast(Of TreeNode))
+        ' A product dropped on a mapped product is mapped to that product's category.
+        Drag(Find(f.tvProducts, p.Id), Find(f.tvcat1, cat))
+        Drag(Find(f.tvProducts, p.Id), Find(f.tvcat1, cat).Nodes(0))
+        Assert.Equal(2, New BAL.Category_Mappings().GetDataByProductIDCatID(p.Id, cat).Count)
+        Assert.Empty(New BAL.Category_Mappings().GetDataByProductIDCatID(p.Id, p.Id))
         f.Close()
     End Sub
 
