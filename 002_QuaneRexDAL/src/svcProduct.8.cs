@@ -77,7 +77,7 @@ namespace QuaneRex.DAL
             var results = from z in en.Products where z.Deleted == chkDeleted && z.Name.Contains(tmpCriteria) orderby z.Name select new { z.Name, z.Id };
             // Distinct is applied to the Name and Id pair. Because Id is unique per product, it
             // only removes duplicate rows, not products that share a name.
-            var results2 = results.Distinct().Select(h => new { h.Name, h.Id });
+            var results2 = results.Distinct().OrderBy(h => h.Name).Select(h => new { h.Name, h.Id });
 
             List<Product> results3 = new List<Product>();
             foreach(var r2 in results2)
@@ -104,7 +104,7 @@ namespace QuaneRex.DAL
             var query50 = (from o in en.Products orderby o.Id select o.Id).Take(50).ToList();
 
             var results = from z in en.Products where query50.Contains(z.Id) && z.Deleted == chkDeleted && z.Name.Contains(tmpCriteria) orderby z.Name select new { z.Name, z.Id };
-            var results2 = results.Distinct().Select(h => new { h.Name, h.Id });
+            var results2 = results.Distinct().OrderBy(h => h.Name).Select(h => new { h.Name, h.Id });
 
             List<Product> results3 = new List<Product>();
             foreach (var r2 in results2)
