@@ -372,8 +372,8 @@ namespace QuaneRex.DAL
             // unparsable strings compare as equal.
             bool retVal = true;
 
-            // The ID counts are compared first. That way, an ID present on only one side makes the
-            // result false even when the nested loops below never see it.
+            // The ID counts are compared first; an ID with no partner on the other side makes the
+            // result false in the loops below.
             if (ParseProductVariantAttributeIds(attributes1).Count == ParseProductVariantAttributeIds(attributes2).Count)
             {
                 // The attribute list from attributes2 drives the outer loop. Each value lookup
@@ -387,10 +387,12 @@ namespace QuaneRex.DAL
 
                 foreach (var a1 in attributes1Local)
                 {
+                    bool found = false;
                     foreach (var a2 in attributes2Local)
                     {
                         if (a1.Id == a2.Id)
                         {
+                            found = true;
                             // Values are read per side by the matched ID. The comparison only
                             // checks that each value in attributes2 appears in attributes1 and
                             // that the two counts agree. So "A,A,B" against "A,B,B" passes.
@@ -432,6 +434,8 @@ namespace QuaneRex.DAL
                             }
                         }
                     }
+                    if (!found)
+                        retVal = false;
                 }
             }
             else
