@@ -48,6 +48,26 @@ namespace QuaneRexDAL.Tests
         }
 
         [Fact]
+        public void Name_and_sku_searches_list_matches_by_name()
+        {
+            string mark = Store.Mark();
+            var svc = new svcProduct();
+            int pb = svc.InsertProductQuery(Store.NewProduct(mark + "-1", mark + " B"));
+            int pa = svc.InsertProductQuery(Store.NewProduct(mark + "-2", mark + " A"));
+            try
+            {
+                var byName = new[] { mark + " A", mark + " B" };
+                Assert.Equal(byName, new svcProduct().GetDataOrderBySku(false, mark, false).Select(p => p.Name));
+                Assert.Equal(byName, new svcProduct().GetDataOrderBySku(false, mark, true).Select(p => p.Name));
+                Assert.Equal(byName, new svcProduct().GetDataOrderByProductNameContains(false, mark, false).Select(p => p.Name));
+            }
+            finally
+            {
+                Store.Remove(en => en.Products.Where(p => p.Id == pa || p.Id == pb));
+            }
+        }
+
+        [Fact]
         public void Export_rows_carry_the_category_store_and_manufacturer_lists()
         {
             string sku = Store.Mark();
