@@ -222,7 +222,7 @@ Partial Public Class frmImportXLSNew
     Public Sub PreviewXLS_And_BindToGrid(rg As Telerik.WinControls.UI.RadGridView, sheetname As String)
         Dim ok As Boolean
         Dim strfile, strExt As String
-        Dim excelConnection As VM.xPort.ExcelClient.ExcelConnection
+        Dim excelConnection As VM.xPort.ExcelClient.ExcelConnection = Nothing
         Dim excelCommand As VM.xPort.ExcelClient.ExcelCommand
         Dim excelAdapter As VM.xPort.ExcelClient.ExcelDataAdapter
         ok = CheckIfFilePresent()
@@ -242,18 +242,17 @@ Partial Public Class frmImportXLSNew
                 strExt = "xls"
 
             End Try
-            excelConnection = GetConnection(strfile, strExt, True)
-
-            excelCommand = New VM.xPort.ExcelClient.ExcelCommand(sheetname, excelConnection)
-            excelAdapter = New VM.xPort.ExcelClient.ExcelDataAdapter(excelCommand)
             Dim table As New System.Data.DataTable()
             Try
+                excelConnection = GetConnection(strfile, strExt, True)
+                excelCommand = New VM.xPort.ExcelClient.ExcelCommand(sheetname, excelConnection)
+                excelAdapter = New VM.xPort.ExcelClient.ExcelDataAdapter(excelCommand)
                 excelAdapter.Fill(table)
             Catch ex As Exception
                 ' The message is two localized parts around the sheet name, followed by the
                 ' driver's error text. Returning here leaves the grid showing its previous data.
                 MessageBox.Show(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid26", "") + sheetname + ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid27", "") + ex.Message, ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid14", ""), MessageBoxButtons.OK)
-                excelConnection.Close()
+                If excelConnection IsNot Nothing Then excelConnection.Close()
                 Return
             End Try
 

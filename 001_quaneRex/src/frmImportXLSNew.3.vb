@@ -19,7 +19,7 @@ Partial Public Class frmImportXLSNew
         intTotUpdates = 0
         Dim blnBadRecord As Boolean
         Dim dr As ExcelDataReader
-        Dim oExcelConn As ExcelConnection
+        Dim oExcelConn As ExcelConnection = Nothing
         Dim objcmd As ExcelCommand
         Dim strResultsFile As String
         Dim xl As clsCommon
@@ -37,7 +37,6 @@ Partial Public Class frmImportXLSNew
         Catch ex As Exception
             ext = "xls"
         End Try
-        oExcelConn = GetConnection(infile, ext, True)
 
 
         ClearListView("")
@@ -50,14 +49,15 @@ Partial Public Class frmImportXLSNew
         blnLocallyLicensed = True
 
         'Get total records for license check...
-        objcmd = New VM.xPort.ExcelClient.ExcelCommand("Products", oExcelConn)
         Try
             ' If the sheet cannot be opened, the method exits before the results file is touched.
+            oExcelConn = GetConnection(infile, ext, True)
+            objcmd = New VM.xPort.ExcelClient.ExcelCommand("Products", oExcelConn)
             dr = objcmd.ExecuteReader
         Catch ex As Exception
             MessageBox.Show(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid7", "") + ex.Message _
                             , ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid14", ""), MessageBoxButtons.OK)
-            oExcelConn.Close()
+            If oExcelConn IsNot Nothing Then oExcelConn.Close()
             Exit Sub
         End Try
 

@@ -24,22 +24,24 @@ Partial Public Class frmImportXLSNew
         Catch ex As Exception
             xlsextension = "xls"
         End Try
-        Dim mExcelConn As ExcelConnection
-        mExcelConn = GetConnection(strFileName, xlsextension, True)
+        Dim mExcelConn As ExcelConnection = Nothing
         Call ClearListViewAttr1("")
         Dim done As Boolean = True
         Dim sku As String = ""
         Dim PName As String = ""
         Dim clsCommon As New clsCommon
         ' The workbook must contain a sheet with exactly this name.
-        Dim GetProductProperties As New ExcelCommand("ProductAttributes", mExcelConn)
+        Dim GetProductProperties As ExcelCommand
         Dim drProducts As ExcelDataReader
         Try
+            mExcelConn = GetConnection(strFileName, xlsextension, True)
+            GetProductProperties = New ExcelCommand("ProductAttributes", mExcelConn)
             drProducts = GetProductProperties.ExecuteReader
         Catch ex As Exception
             ' A failed read returns before the results file is touched, so the previous run's file
             ' stays as it was.
             MessageBox.Show(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid13", "") & ex.Message, ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid14", ""), MessageBoxButtons.OK)
+            If mExcelConn IsNot Nothing Then mExcelConn.Close()
             Return
         End Try
         ' This first pass only counts the rows. An empty sheet leaves the count at 0.
@@ -193,20 +195,22 @@ Partial Public Class frmImportXLSNew
         Catch ex As Exception
             xlsextension = "xls"
         End Try
-        Dim mExcelConn As ExcelConnection
-        mExcelConn = GetConnection(strFileName, xlsextension, True)
+        Dim mExcelConn As ExcelConnection = Nothing
         Call ClearListViewAttr2("")
         Dim done As Boolean = True
         Dim sku As String = ""
         Dim PName As String = ""
         Dim clsCommon As New clsCommon
         ' The workbook must contain a sheet with exactly this name.
-        Dim GetProductProperties As New ExcelCommand("ProductVariantToAttributeMap", mExcelConn)
+        Dim GetProductProperties As ExcelCommand
         Dim drProducts As ExcelDataReader
         Try
+            mExcelConn = GetConnection(strFileName, xlsextension, True)
+            GetProductProperties = New ExcelCommand("ProductVariantToAttributeMap", mExcelConn)
             drProducts = GetProductProperties.ExecuteReader
         Catch ex As Exception
             MessageBox.Show(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid15", "") & ex.Message, ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid14", ""), MessageBoxButtons.OK)
+            If mExcelConn IsNot Nothing Then mExcelConn.Close()
             Return
         End Try
         Dim intTotRecords As Integer = 0
@@ -231,6 +235,7 @@ Partial Public Class frmImportXLSNew
 
         End Try
         objStreamWriter = File.AppendText(tmpResultsFile1)
+        Try
 
         If chkAttr2.Checked Then
             Call AddToListviewAttr2(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv5", ""))
@@ -289,10 +294,12 @@ Partial Public Class frmImportXLSNew
                 End If
             End If
         Loop
-        drProducts.Close()
+        Finally
+            drProducts.Close()
+            objStreamWriter.Close()
+            objStreamWriter = Nothing
+        End Try
         Call AddToListviewAttr2(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv39", ""))
-        objStreamWriter.Close()
-        objStreamWriter = Nothing
     End Sub
 #End Region
 
@@ -343,20 +350,22 @@ Partial Public Class frmImportXLSNew
         Catch ex As Exception
             xlsextension = "xls"
         End Try
-        Dim mExcelConn As ExcelConnection
-        mExcelConn = GetConnection(strFileName, xlsextension, True)
+        Dim mExcelConn As ExcelConnection = Nothing
         Call ClearListViewAttr3("")
         Dim done As Boolean = True
         Dim sku As String = ""
         Dim PName As String = ""
         Dim clsCommon As New clsCommon
         ' The sheet name must match exactly as spelled here, including "Varaint".
-        Dim GetProductProperties As New ExcelCommand("ProductVaraintAttributeDetails", mExcelConn)
+        Dim GetProductProperties As ExcelCommand
         Dim drProducts As ExcelDataReader
         Try
+            mExcelConn = GetConnection(strFileName, xlsextension, True)
+            GetProductProperties = New ExcelCommand("ProductVaraintAttributeDetails", mExcelConn)
             drProducts = GetProductProperties.ExecuteReader
         Catch ex As Exception
             MessageBox.Show(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid16", "") & ex.Message, ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid14", ""), MessageBoxButtons.OK)
+            If mExcelConn IsNot Nothing Then mExcelConn.Close()
             Return
         End Try
         Dim intTotRecords As Integer = 0
@@ -381,6 +390,7 @@ Partial Public Class frmImportXLSNew
 
         End Try
         objStreamWriter = File.AppendText(tmpResultsFile1)
+        Try
 
         If chkAttr3.Checked Then
             Call AddToListviewAttr3(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv5", ""))
@@ -439,10 +449,12 @@ Partial Public Class frmImportXLSNew
                 End If
             End If
         Loop
-        drProducts.Close()
+        Finally
+            drProducts.Close()
+            objStreamWriter.Close()
+            objStreamWriter = Nothing
+        End Try
         Call AddToListviewAttr3(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv39", ""))
-        objStreamWriter.Close()
-        objStreamWriter = Nothing
     End Sub
 #End Region
 

@@ -23,7 +23,7 @@ Partial Public Class frmImportXLSNew
         Catch ex As Exception
             strType = "xls"
         End Try
-        Dim cn As ExcelConnection = GetConnection(strFilePath, strType, True)
+        Dim cn As ExcelConnection = Nothing
         ClearListViewspec1("")
 
         Dim bolAddNewRecord As Boolean = True
@@ -31,13 +31,16 @@ Partial Public Class frmImportXLSNew
         Dim strMSGFailed As String = ""
 
         cls = New clsCommon
-        Dim cmdCYO As New ExcelCommand("Specifications", cn)
+        Dim cmdCYO As ExcelCommand
 
         Dim dr As ExcelDataReader
         Try
+            cn = GetConnection(strFilePath, strType, True)
+            cmdCYO = New ExcelCommand("Specifications", cn)
             dr = cmdCYO.ExecuteReader
         Catch ex As Exception
             MessageBox.Show(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid21", "") & ex.Message, ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid14", ""), MessageBoxButtons.OK)
+            If cn IsNot Nothing Then cn.Close()
             Exit Sub
         End Try
 
@@ -174,7 +177,7 @@ Partial Public Class frmImportXLSNew
         Catch ex As Exception
             strType = "xls"
         End Try
-        Dim cn As ExcelConnection = GetConnection(strFilePath, strType, True)
+        Dim cn As ExcelConnection = Nothing
         ClearListViewspec2("")
 
         Dim bolAddNewRecord As Boolean = True
@@ -182,13 +185,16 @@ Partial Public Class frmImportXLSNew
         Dim strMSGFailed As String = ""
 
         cls = New clsCommon
-        Dim cmdCYO As New ExcelCommand("SpecificationDetails", cn)
+        Dim cmdCYO As ExcelCommand
 
         Dim dr As ExcelDataReader
         Try
+            cn = GetConnection(strFilePath, strType, True)
+            cmdCYO = New ExcelCommand("SpecificationDetails", cn)
             dr = cmdCYO.ExecuteReader
         Catch ex As Exception
             MessageBox.Show(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid22", "") & ex.Message, ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid14", ""), MessageBoxButtons.OK)
+            If cn IsNot Nothing Then cn.Close()
             Exit Sub
         End Try
 
@@ -301,7 +307,7 @@ Partial Public Class frmImportXLSNew
         Catch ex As Exception
             strType = "xls"
         End Try
-        Dim cn As ExcelConnection = GetConnection(strFilePath, strType, True)
+        Dim cn As ExcelConnection = Nothing
         ClearListViewspec3("")
 
         Dim bolAddNewRecord As Boolean = True
@@ -309,13 +315,16 @@ Partial Public Class frmImportXLSNew
         Dim strMSGFailed As String = ""
 
         cls = New clsCommon
-        Dim cmdCYO As New ExcelCommand("ProductToSpecificationMap", cn)
+        Dim cmdCYO As ExcelCommand
 
         Dim dr As ExcelDataReader
         Try
+            cn = GetConnection(strFilePath, strType, True)
+            cmdCYO = New ExcelCommand("ProductToSpecificationMap", cn)
             dr = cmdCYO.ExecuteReader
         Catch ex As Exception
             MessageBox.Show(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid23", "") & ex.Message, ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid14", ""), MessageBoxButtons.OK)
+            If cn IsNot Nothing Then cn.Close()
             Exit Sub
         End Try
 

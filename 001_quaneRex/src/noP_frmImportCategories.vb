@@ -93,6 +93,7 @@ Public Class noP_frmImportCategories
 
         Catch ex As Exception
             MessageBox.Show(quaneRex.ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "ImportCat1", "") & sheetname & quaneRex.ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "ImportCat2", "") & ex.Message, quaneRex.ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid14", ""), MessageBoxButtons.OK)
+            cnn.Close()
             Exit Sub
         End Try
 
@@ -224,6 +225,7 @@ Public Class noP_frmImportCategories
 
         Catch ex As Exception
             MessageBox.Show(quaneRex.ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "ImportCat4", "") & ex.Message, quaneRex.ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid14", ""), MessageBoxButtons.OK)
+            cnn.Close()
             Exit Sub
         End Try
 

@@ -79,6 +79,7 @@ Partial Public Class noP_frmImportLanguages
                 excelAdapter.Fill(exceldt)
             Catch ex As Exception
                 MessageBox.Show(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "ImportCat1", "") + sheetname + ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "ImportCat2", "") + ex.Message, ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid14", ""), MessageBoxButtons.OK)
+                con.Close()
                 Return
             End Try
 
@@ -197,6 +198,7 @@ Partial Public Class noP_frmImportLanguages
                 excelAdapter.Fill(exceldt)
             Catch ex As Exception
                 MessageBox.Show(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "ImportLang1", "") + ex.Message, ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid14", ""), MessageBoxButtons.OK)
+                con.Close()
                 Return
             End Try
             ' Start and end lines are stamped with the local time, which brackets every result

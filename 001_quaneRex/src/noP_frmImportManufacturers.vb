@@ -90,6 +90,7 @@ Public Class noP_frmImportManufacturers
                 dataAdapter.Fill(dt)
             Catch ex As Exception
                 MessageBox.Show(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "ImportCat1", "") & sheetname & ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "ImportCat2", "") & ex.Message, ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid14", ""), MessageBoxButtons.OK)
+                connection.Close()
                 Exit Sub
             End Try
 
@@ -231,6 +232,7 @@ Public Class noP_frmImportManufacturers
                 dataAdapter.Fill(dt)
             Catch ex As Exception
                 MessageBox.Show(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "ImportLang2", "") & ex.Message, ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid14", ""), MessageBoxButtons.OK)
+                connection.Close()
                 Exit Sub
             End Try
 

@@ -81,6 +81,7 @@ Public Class noP_frmImportTierPrices
                 ' The message names the sheet, because a wrong sheet name is reported here as a
                 ' fill error.
                 MessageBox.Show(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "ImportCat1", "") & sheetname & ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "ImportCat2", "") & ex.Message, ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid14", ""), MessageBoxButtons.OK)
+                conn.Close()
                 Exit Sub
             End Try
             rg.DataSource = dt
@@ -214,6 +215,7 @@ Public Class noP_frmImportTierPrices
                 dp.Fill(dt)
             Catch ex As Exception
                 MessageBox.Show(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "ImportLang2", "") & ex.Message, ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid14", ""), MessageBoxButtons.OK)
+                conn.Close()
                 Exit Sub
             End Try
             '=============================
