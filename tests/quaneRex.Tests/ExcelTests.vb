@@ -91,9 +91,17 @@ Public Class ExcelTests
         Dim sm As New svcManufacturer
         Dim mans = sm.InsertManufacturer(New Manufacturer With {.Name = tag & "m1", .CreatedOnUtc = Now, .UpdatedOnUtc = Now}) & ";" &
                    sm.InsertManufacturer(New Manufacturer With {.Name = tag & "m2", .CreatedOnUtc = Now, .UpdatedOnUtc = Now})
-        ImportProducts(Book("Products", ProductCols, Row(tag & "a", 10, cat, mans), Row(tag & "b", 20, cat, mans)))
+        ' Blank Deleted cells leave the product and its variant live.
+        Dim blankDeleted = Row(tag & "b", 20, cat, mans)
+        blankDeleted(4) = "" : blankDeleted(5) = ""
+        ImportProducts(Book("Products", ProductCols, Row(tag & "a", 10, cat, mans), blankDeleted))
         Assert.Equal(10D, New nopEntities().Products.Single(Function(p) p.Sku = tag & "a").Price)
-        ImportProducts(Book("Products", ProductCols, Row(tag & "a", 15, cat, mans), Row(tag & "b", 25, cat, mans)))
+        Assert.False(New nopEntities().Products.Single(Function(p) p.Sku = tag & "b").Deleted)
+        Assert.False(New nopEntities().ProductVariants.Single(Function(p) p.Sku = tag & "b").Deleted)
+        ' A product that has the row's SKU but no variant is the one updated.
+        Dim skuOnly = NewProduct(tag & "p")
+        ImportProducts(Book("Products", ProductCols, Row(tag & "a", 15, cat, mans), Row(tag & "p", 7, "", "", tag & "pNew"), Row(tag & "b", 25, cat, mans)))
+        Assert.Equal(tag & "pNew", New nopEntities().Products.Single(Function(p) p.Id = skuOnly).Name)
         Using en As New nopEntities
             For Each sku In {tag & "a", tag & "b"}
                 Dim v = en.ProductVariants.Where(Function(x) x.Sku = sku).ToList()
