@@ -299,11 +299,8 @@ Partial Public Class frmMDI
         orderno = lm.ReadLicenseForKey("OrderNo")
         bcode = Mid(code, 1, 5)
 
-        ' This call sits outside the Try below, so an exception thrown here propagates to
-        ' frmMDI_Load.
-        str = we.GetNotifications("QuaneRex", str, "MENU", bcode, True)
-
         Try
+            str = we.GetNotifications("QuaneRex", str, "MENU", bcode, True)
             txtNotify.Text = "<html>" + str + "</html>"
         Catch ex As Exception
             txtNotify.Text = "Could not get news"
