@@ -62,7 +62,7 @@ Public Class frmStartup
                 frmSplash.lblSplash.Text = "Database connection needs configured, taking you to configure the database parameters"
                 frmSplash.lblSplash.Refresh()
                 DoDelay(1000)
-                Fadeout()
+                Fadeout(frmSplash)
                 frmSplash.Close()
                 ' need to configure the connection string to point to the databaqse
                 noP_frmConfig.Show()
@@ -131,7 +131,7 @@ Public Class frmStartup
                 frmSplash.lblSplash.Text = "Database Connection Successful"
                 frmSplash.lblSplash.Refresh()
                 DoDelay(500)
-                Fadeout()
+                Fadeout(frmSplash)
                 frmSplash.Close()
 
                 ' Failing to show the login screen only shows the message; the startup form stays
@@ -151,7 +151,7 @@ Public Class frmStartup
                 frmSplash.lblSplash.Text = "Database Connection not successful, taking you to configure the database parameters"
                 frmSplash.lblSplash.Refresh()
                 DoDelay(1000)
-                Fadeout()
+                Fadeout(frmSplash)
                 frmSplash.Close()
                 noP_frmConfig.StartPosition = FormStartPosition.CenterScreen
                 noP_frmConfig.Show()
@@ -191,18 +191,18 @@ Public Class frmStartup
     End Sub
 
     ''' <summary>
-    ''' Inside this method frmSplash is the form's default instance, not the local variable in
-    ''' ProcessLicenseFile; opacity rises from 0.01 to 1.00 in 100 repainted steps.
+    ''' Fades the splash shown by ProcessLicenseFile; opacity falls from 1.00 to 0.01 in 100
+    ''' repainted steps.
     ''' </summary>
-    Sub Fadeout()
+    Sub Fadeout(ByVal frmSplash As frmSplash)
         ' but first lets fade the login screen out
 
-        Dim i% = 1
+        Dim i% = 100
         Do
             frmSplash.Opacity = i / 100
             frmSplash.Refresh()
-            i = i + 1
-        Loop While i <= 100
+            i = i - 1
+        Loop While i >= 1
 
     End Sub
 
