@@ -91,9 +91,11 @@ Public Class ConfigureTests
                            Dim mdi As New frmMDI
                            mdi.Show()
                            scan(mdi)
+                           Dim shown As New List(Of Form)
                            For Each name In menu
                                Click(mdi.Controls.Find(name, True)(0))
                                Dim screen = mdi.SplitContainer1.Panel2.Controls(0)
+                               shown.Add(CType(screen, Form))
                                For Each pages In ClsLanguages.GetControls(screen).OfType(Of Telerik.WinControls.UI.RadPageView)()
                                    For Each pg In pages.Pages
                                        pages.SelectedPage = pg
@@ -102,6 +104,9 @@ Public Class ConfigureTests
                                Next
                                scan(screen)
                            Next
+                           ' A screen left is released, the Excel import's default instance is kept.
+                           If Not shown(0).IsDisposed Then errors.Add("Quick Entry kept")
+                           If shown(Array.IndexOf(menu, "lblImport")).IsDisposed Then errors.Add("Excel import released")
                            ' Load Controls opens as a window of its own
                            Click(mdi.confLoadControls)
                            scan(quaneRex.My.MyProject.Forms.getall)
@@ -131,6 +136,11 @@ Public Class ConfigureTests
             Dim again As New noP_frmConfig
             again.Show()
             Assert.Equal(tag, again.txtDBName.Text)
+            ' The store's own version is checked, whatever version is typed.
+            again.txtDBName.Text = db
+            again.txtnopCVersion.Text = "2.80"
+            Click(again.btnTest)
+            Assert.True(again.btnSet.Enabled, again.lblerr.Text)
         Finally
             s.DatabaseName = db
             s.Save()

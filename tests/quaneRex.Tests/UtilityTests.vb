@@ -131,6 +131,11 @@ Public Class UtilityTests
         Dim said = Answer(Sub() Click(f.btn), DialogResult.OK)
         Assert.Contains("SQL syntax", said)
         Assert.Equal(0, f.RadGridView1.Rows.Count)
+        ' A command with a select inside it that returns no rows is not reported as an error.
+        f.txtsql.Text = "update Product set Price = 11 where Sku = (select '" & tag & "')"
+        said = Answer(Sub() Click(f.btn), DialogResult.OK)
+        Assert.Contains("ran successfully", said)
+        Assert.Equal(11D, New nopEntities().Products.Single(Function(x) x.Sku = tag).Price)
         f.Close()
     End Sub
 End Class
