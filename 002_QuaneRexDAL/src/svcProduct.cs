@@ -3,7 +3,7 @@
  * filters on the Deleted flag and on a name or SKU criterion, and orders by Name. It then returns
  * either full Product entities or lightweight Product objects holding only Name, Id, Sku and
  * Price, depending on blnGetComplete. The NL variants first read the ids of the 100 lowest-id
- * products and search only among those. Two methods call mybutt.ClearCache(en) before querying.
+ * products and search only among those. Two methods call ObjectContextExtensions.ClearCache(en) before querying.
  */
 #pragma warning disable 1591
 
@@ -90,7 +90,7 @@ var tmp = en.Products.AsNoTracking().Where(z => z.Deleted == chkDeleted && z.Nam
         /// </summary>
         public System.Collections.Generic.List<Product> GetDataOrderByProductNameEquals(string tmpCriteria) { 
 
-            mybutt.ClearCache(en);
+            ObjectContextExtensions.ClearCache(en);
 
 var tmp = en.Products.AsNoTracking().Where(z => z.Name.Equals(tmpCriteria)).OrderBy(z => z.Name).Distinct().ToList(); 
 
@@ -104,7 +104,7 @@ var tmp = en.Products.AsNoTracking().Where(z => z.Name.Equals(tmpCriteria)).Orde
         public System.Collections.Generic.List<Product> GetDataOrderByProductNameNLContains(bool chkDeleted, string tmpCriteria, bool blnGetComplete) { 
             System.Collections.Generic.List<Product> result = new System.Collections.Generic.List<Product>(); 
             
-            mybutt.ClearCache(en);
+            ObjectContextExtensions.ClearCache(en);
                 
                 // Ordering by Id ascending and then taking 100 means that with ids 1 to 150, only
                 // products 1 to 100 are searched. A matching product with id 120 never appears.

@@ -12,7 +12,7 @@ using System.Data.Entity.Core.Objects;
 
 namespace QuaneRex.DAL
 {
-    internal static class mybutt
+    internal static class ObjectContextExtensions
     {
         public static void ClearCache( this nopEntities context)
         {
