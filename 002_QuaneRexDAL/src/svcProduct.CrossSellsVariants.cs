@@ -126,7 +126,6 @@ namespace QuaneRex.DAL
         public List<string> GetAllVariantsSKUWithAttrs()
         {
             en.CommandTimeout = commandTimeout;
-            ProductVariant model = new ProductVariant();
 
 
             var results = (from z in en.ProductVariants join pvavMap in en.ProductVariant_ProductAttribute_Mapping 
@@ -147,18 +146,18 @@ namespace QuaneRex.DAL
         /// </summary>
         public bool DetermineIfProductVariantHasDiscountsApplied(int pvid)
         {
-            bool returnerator = false;
+            bool result = false;
             var results = (from z in en.ProductVariants where z.Discounts.Count > 0 && z.Id == pvid select z).ToList();
             if (results.Count > 0)
             {
-                returnerator = true;
+                result = true;
             }
             else
             {
-                returnerator = false;
+                result = false;
             }
             
-            return returnerator;
+            return result;
         }
 
         /// <summary>
@@ -168,27 +167,26 @@ namespace QuaneRex.DAL
         public bool DetermineIfProductVariantHasTierPrice(int pvid)
         {
 
-            bool returnerator = false;
+            bool result = false;
 
             var results = (from z in en.TierPrices where z.ProductVariantId == pvid select z).ToList();
 
             if (results.Count > 0)
             {
-                returnerator = true;
+                result = true;
             }
             else
             {
-                returnerator = false;
+                result = false;
             }
 
 
-            return returnerator;
+            return result;
         }
 
         public List<ProductVariant> GetAllVariantsByProductID(int productID)
         {
             en.CommandTimeout = commandTimeout;
-            ProductVariant model = new ProductVariant();
 
             var results = from z in en.ProductVariants where z.ProductId == productID select z;
 
@@ -198,7 +196,6 @@ namespace QuaneRex.DAL
         public List<ProductVariant> GetAllVariantsBySKU(string SKU)
         {
             en.CommandTimeout = commandTimeout;
-            ProductVariant model = new ProductVariant();
 
             var results = from z in en.ProductVariants where z.Sku == SKU select z;
 
@@ -212,7 +209,6 @@ namespace QuaneRex.DAL
         public List<ProductVariant> GetAllVariantsBySKUNL(string SKU)
         {
             en.CommandTimeout = commandTimeout;
-            ProductVariant model = new ProductVariant();
 
             var query50 = (from o in en.Products orderby o.Id select o.Id).Take(50).ToList();
 

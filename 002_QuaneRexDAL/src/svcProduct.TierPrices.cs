@@ -42,7 +42,7 @@ namespace QuaneRex.DAL
             // Chained from/DefaultIfEmpty clauses act as left joins: a product with no tier price
             // still yields one row, with Quantity and Price forced to 0, and tier prices of
             // deleted products are filtered out.
-            var q25 = from product in en.Products.DefaultIfEmpty()
+            var query = from product in en.Products.DefaultIfEmpty()
 					  from tp in en.TierPrices.Where(tp => tp.ProductId == product.Id && tp.Product.Deleted == false).DefaultIfEmpty()
 					  from cr in en.CustomerRoles.Where(custrole => custrole.Id == tp.CustomerRoleId).DefaultIfEmpty()
 
@@ -57,7 +57,7 @@ namespace QuaneRex.DAL
                                  CustomerRoleId = cr.Id,
                                  CustomerRoleName = cr.Name
                             };
-            var list = q25.ToList();
+            var list = query.ToList();
             return list;
         }
         public List<TierPrice> GetTierPricesByProductIdAndQuantity(int pid, int qty, int customerRoleId)

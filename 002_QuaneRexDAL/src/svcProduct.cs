@@ -137,7 +137,6 @@ var tmp = en.Products.AsNoTracking().Where(z => z.Name.Equals(tmpCriteria)).Orde
         /// objects.
         /// </summary>
         public System.Collections.Generic.List<Product> GetDataOrderByProductNameNLEquals(bool chkDeleted, string tmpCriteria) { 
-                var zentityObjectContext = ((System.Data.Entity.Infrastructure.IObjectContextAdapter)en).ObjectContext;
                 
                 // Builds the same 100-id window as GetDataOrderByProductNameNLContains, recomputed
                 // on each call without calling ClearCache first.
