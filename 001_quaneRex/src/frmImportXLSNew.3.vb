@@ -206,7 +206,7 @@ Partial Public Class frmImportXLSNew
                 tmpSampleDownloadID = LoadTmpFields(dr, "SampleDownloadId", "replZero")
                 tmpHasUserAgreement = LoadTmpFields(dr, "HasUserAgreement", "DefaultToFalse")
                 tmpUserAgreementText = LoadTmpFields(dr, "UserAgreementText", "replNulls")
-                tmpIsRecurriung = LoadTmpFields(dr, "IsRecurring", "DefaultToFalse")
+                tmpIsRecurring = LoadTmpFields(dr, "IsRecurring", "DefaultToFalse")
                 tmpCycleLength = LoadTmpFields(dr, "RecurringCycleLength", "DefaultTo1")
                 tmpCyclePeriod = LoadTmpFields(dr, "RecurringCyclePeriodId", "DefaultTo0")
                 tmpTotalCycles = LoadTmpFields(dr, "RecurringTotalCycles", "DefaultTo1")

@@ -195,7 +195,7 @@ Partial Public Class frmImportXLSNew
         p.IsDownload = tmpIsDownload
         p.IsFreeShipping = tmpIsFreeShipping
         p.IsGiftCard = tmpIsGiftcard
-        p.IsRecurring = tmpIsRecurriung
+        p.IsRecurring = tmpIsRecurring
         p.IsShipEnabled = tmpIsShipEnabled
         p.IsTaxExempt = tmpIsTaxExempt
         p.LowStockActivityId = tmpLowStockActivityID
@@ -308,7 +308,7 @@ Partial Public Class frmImportXLSNew
             newPV.IsDownload = tmpIsDownload
             newPV.IsFreeShipping = tmpIsFreeShipping
             newPV.IsGiftCard = tmpIsGiftcard
-            newPV.IsRecurring = tmpIsRecurriung
+            newPV.IsRecurring = tmpIsRecurring
             newPV.IsShipEnabled = tmpIsShipEnabled
             newPV.IsTaxExempt = tmpIsTaxExempt
             newPV.Length = tmpLength

@@ -135,7 +135,7 @@ Partial Public Class frmImportXLSNew
             rowx.IsDownload = tmpIsDownload
             rowx.IsFreeShipping = tmpIsFreeShipping
             rowx.IsGiftCard = tmpIsGiftcard
-            rowx.IsRecurring = tmpIsRecurriung
+            rowx.IsRecurring = tmpIsRecurring
             rowx.IsShipEnabled = tmpIsShipEnabled
             rowx.IsTaxExempt = tmpIsTaxExempt
             rowx.Length = CType(tmpLength, Decimal)

@@ -98,7 +98,7 @@ Partial Public Class frmImportXLSNew
     Private tmpDownloadActivationType As Integer
     Private tmpHasUserAgreement As Boolean
     Private tmpUserAgreementText As String
-    Private tmpIsRecurriung As Boolean
+    Private tmpIsRecurring As Boolean
     Private tmpCycleLength As Integer
     Private tmpCyclePeriod As Integer
     Private tmpTotalCycles As Integer
