@@ -5,7 +5,7 @@ Imports QuaneRex.DAL
 Imports Telerik.WinControls.UI
 Imports Telerik.WinControls
 Imports System.ComponentModel
-Imports TelerikData
+Imports Telerik.Data
 
 
 Partial Public Class frmMDI

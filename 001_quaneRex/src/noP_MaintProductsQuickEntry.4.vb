@@ -4,7 +4,7 @@ Imports Microsoft.VisualBasic
 Imports Microsoft.VisualBasic.PowerPacks.Printing.Compatibility.VB6
 Imports System.Data.SqlClient
 Imports System.Data.OleDb
-Imports TelerikData
+Imports Telerik.Data
 Imports Telerik.WinControls.UI.Docking
 Imports System.Security.Cryptography
 Imports QuaneRex.DAL
