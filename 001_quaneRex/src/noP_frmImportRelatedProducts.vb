@@ -79,7 +79,7 @@ Public Class noP_frmImportRelatedProducts
         MyDialog.CheckFileExists = True
         MyDialog.CheckPathExists = True
         If MyDialog.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
-            txtImport.Text = MyDialog.FileName().ToString()
+            txtImport.Text = MyDialog.FileName
         End If
     End Sub
 
@@ -185,7 +185,7 @@ Public Class noP_frmImportRelatedProducts
         lv.VirtualMode = False
         Dim ch As New ColumnHeader
         ch.Text = "Import Results"
-        ch.Width = "700"
+        ch.Width = 700
         lv.Columns.Add(ch)
     End Sub
 End Class
