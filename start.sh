@@ -5,8 +5,8 @@ set -euo pipefail
 cd "$(dirname "$0")"
 export MONO_IOMAP=all
 bash stubs/database/start-db.sh
-exe=001_quaneRex/src/bin/Release/net48/quaneRex.exe
-[ -f "$exe" ] || dotnet build 001_quaneRex/src/quaneRex.vbproj -c Release -nologo -v q
+exe=quaneRex/src/bin/Release/net48/quaneRex.exe
+[ -f "$exe" ] || dotnet build quaneRex/src/quaneRex.vbproj -c Release -nologo -v q
 dotnet build stubs/LicenceServer/LicenceServer.csproj -c Release -nologo -v q >/dev/null
 (mono stubs/LicenceServer/bin/Release/net48/LicenceServer.exe 8731 >/dev/null 2>&1 &)
 cd "$(dirname "$exe")"

@@ -1,5 +1,5 @@
 -- Stand-in data for the store's database: a small sample store for a first start.
--- Loaded by start-db.sh into a new database `nop` after 002_QuaneRexDAL/src/db/nop-schema.sql.
+-- Loaded by start-db.sh into a new database `nop` after QuaneRexDAL/src/db/nop-schema.sql.
 -- Administrator login: e-mail admin@example.com, password admin (hashed format 1: SHA1 of password + salt).
 INSERT INTO `Store` (`Id`, `Name`, `Url`, `SslEnabled`, `Hosts`, `DisplayOrder`, `CompanyName`)
 VALUES (1, 'Sample Store', 'http://localhost/', 0, 'localhost', 1, 'Sample Store');

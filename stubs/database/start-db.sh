@@ -36,8 +36,8 @@ SQL
 
 if [ -z "$(sql -N -e "SHOW DATABASES LIKE '$db'")" ]; then
   sql -e "CREATE DATABASE \`$db\` CHARACTER SET utf8mb4 COLLATE utf8mb4_general_ci"
-  if ! { sql "$db" < "$root/002_QuaneRexDAL/src/db/nop-schema.sql" &&
-         sql "$db" < "$root/001_quaneRex/src/QuaneRexAttributeTables.txt" &&
+  if ! { sql "$db" < "$root/QuaneRexDAL/src/db/nop-schema.sql" &&
+         sql "$db" < "$root/quaneRex/src/QuaneRexAttributeTables.txt" &&
          sql "$db" < "$here/sample-store.sql"; }; then
     sql -e "DROP DATABASE \`$db\`"
     echo "start-db: creating database $db failed" >&2
