@@ -92,7 +92,7 @@ Public Class noP_frmConfig
          ' Fill opens and closes the connection itself, so running this query is the connectivity
          ' test. Any connection or SQL error goes to the Catch, and btnSet keeps its previous
          ' state.
-         sqlDap.Fill(ds, "SackFace")
+         sqlDap.Fill(ds, "Setting")
          Dim dr As DataRow
          For Each dr In ds.Tables(0).Rows
             tmpversion = dr.Item("Value")
