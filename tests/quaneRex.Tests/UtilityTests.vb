@@ -135,7 +135,7 @@ Public Class UtilityTests
         f.txtsql.Text = "update Product set Price = 11 where Sku = (select '" & tag & "')"
         said = Answer(Sub() Click(f.btn), DialogResult.OK)
         Assert.Contains("ran successfully", said)
-        Assert.Equal(11D, New nopEntities().Products.Single(Function(x) x.Sku = tag).Price)
+        Assert.Equal(11D, Db().Products.Single(Function(x) x.Sku = tag).Price)
         f.Close()
     End Sub
 End Class
