@@ -190,15 +190,15 @@ Partial Public Class noP_frmImportLanguages
 
             Dim con As ExcelConnection = Nothing
 
-            con = Me.GetConnection(sFilePath, extension, True)
-            Dim excelComm As ExcelCommand = New ExcelCommand("Languages", con)
-            Dim excelAdapter As ExcelDataAdapter = New ExcelDataAdapter(excelComm)
             Dim exceldt As DataTable = New DataTable()
             Try
+                con = Me.GetConnection(sFilePath, extension, True)
+                Dim excelComm As ExcelCommand = New ExcelCommand("Languages", con)
+                Dim excelAdapter As ExcelDataAdapter = New ExcelDataAdapter(excelComm)
                 excelAdapter.Fill(exceldt)
             Catch ex As Exception
                 MessageBox.Show(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "ImportLang1", "") + ex.Message, ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid14", ""), MessageBoxButtons.OK)
-                con.Close()
+                If con IsNot Nothing Then con.Close()
                 Return
             End Try
             ' Start and end lines are stamped with the local time, which brackets every result

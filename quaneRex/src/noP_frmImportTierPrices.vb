@@ -207,15 +207,16 @@ Public Class noP_frmImportTierPrices
             Catch ex As Exception
                 ext = "xls"
             End Try
-            Dim conn = GetConnection(fn, ext, True)
-            Dim cmd As ExcelCommand = New ExcelCommand("QuaneRexTierPrices", conn)
-            Dim dp As ExcelDataAdapter = New ExcelDataAdapter(cmd)
+            Dim conn As ExcelConnection = Nothing
             Dim dt As DataTable = New DataTable
             Try
+                conn = GetConnection(fn, ext, True)
+                Dim cmd As ExcelCommand = New ExcelCommand("QuaneRexTierPrices", conn)
+                Dim dp As ExcelDataAdapter = New ExcelDataAdapter(cmd)
                 dp.Fill(dt)
             Catch ex As Exception
                 MessageBox.Show(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "ImportLang2", "") & ex.Message, ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid14", ""), MessageBoxButtons.OK)
-                conn.Close()
+                If conn IsNot Nothing Then conn.Close()
                 Exit Sub
             End Try
             '=============================
