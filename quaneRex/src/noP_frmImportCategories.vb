@@ -252,7 +252,7 @@ Public Class noP_frmImportCategories
 
         For Each dr As DataRow In dt.Rows
             ' Only rows whose ProcessThis cell reads "True" are imported.
-            If dr.Item("ProcessThis") = "True" Then
+            If dr.Item("ProcessThis").ToString = "True" Then
 
                 ' Columns 1 to 15 hold the path, one level per column, root first.
                 For i As Integer = 1 To 15

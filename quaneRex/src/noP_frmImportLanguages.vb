@@ -235,7 +235,7 @@ Partial Public Class noP_frmImportLanguages
         For Each dr In dt.Rows
             ' Only rows whose ProcessThis cell reads "True" are imported. Any other value,
             ' including an empty cell, skips the row without a log entry.
-            If dr("ProcessThis") = "True" Then
+            If dr("ProcessThis").ToString = "True" Then
                 Dim languageid As Integer = 0
                 Dim SKU As String = ""
                 Dim ProductName As String = ""

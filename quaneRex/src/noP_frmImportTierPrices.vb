@@ -246,7 +246,7 @@ Public Class noP_frmImportTierPrices
         For Each row As DataRow In dt.Rows
             ' Only rows whose ProcessThis cell reads True are handled, with or without a leading
             ' apostrophe. Every other row is skipped without a log line.
-            If row.Item("ProcessThis") = "True" Or row.Item("ProcessThis") = "'True" Then
+            If row.Item("ProcessThis").ToString = "True" Or row.Item("ProcessThis").ToString = "'True" Then
                 qtyOK = False
                 tbTierPriceOK = False
                 Dim tbProductVariantId As Integer = 0

@@ -217,6 +217,28 @@ Public Class ExcelTests
         End Using
     End Sub
 
+    ' The screens' worker methods run on the test's thread, so that a failure reaches the test and
+    ' does not end the process.
+    <Fact>
+    Public Sub LoadReportsAMissingWorkbookAndSkipsRowsWithAnEmptyProcessThisCell()
+        For Each s In {Tuple.Create(Of Form, String, String)(New noP_frmImportCategories, "ReadCats", "Categories"),
+                       Tuple.Create(Of Form, String, String)(New noP_frmImportLanguages, "ReadCats", "Languages"),
+                       Tuple.Create(Of Form, String, String)(New noP_frmImportManufacturers, "ReadManufacturers", ""),
+                       Tuple.Create(Of Form, String, String)(New noP_frmImportTierPrices, "ReadPrices", "QuaneRexTierPrices")}
+            s.Item1.Show()
+            Dim box = s.Item1.Controls.Find("txtImport", True)(0)
+            box.Text = Path.Combine(folder, "missing.xlsx")
+            Assert.Contains("missing.xlsx", Answer(Sub() CallByName(s.Item1, s.Item2, CallType.Method)))
+            If s.Item3 <> "" Then
+                box.Text = Book(s.Item3, "ProcessThis,Name", {DBNull.Value, tag & "skip"})
+                CallByName(s.Item1, s.Item2, CallType.Method)
+                Dim lv = CType(s.Item1.Controls.Find("ListView1", True)(0), ListView)
+                Assert.StartsWith("Import finished", lv.Items(lv.Items.Count - 1).Text)
+            End If
+            s.Item1.Close()
+        Next
+    End Sub
+
     <Fact>
     Public Sub RelatedProductPairsAreStoredOnce()
         Dim p1 = NewProduct(tag & "r1"), p2 = NewProduct(tag & "r2")
