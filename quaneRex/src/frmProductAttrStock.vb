@@ -749,6 +749,7 @@ Public Class frmProductAttrStock
             pvac.AllowOutOfStockOrders = True
             pvac.ERPItem = gvAttr.Rows(e.RowIndex).Cells("ERPItm").Value
             svcAttr.InsertToProductVariantAttributeCombination(pvac)
+            gvAttr.Rows(e.RowIndex).Cells("hdnPVAComboId").Value = pvac.Id
         Else
             svcAttr.UpdateProductVariantAttributeCombinationById(pvaId, allAttributes, True, gvAttr.Rows(e.RowIndex).Cells("Stock").Value, gvAttr.Rows(e.RowIndex).Cells("ERPItm").Value)
 

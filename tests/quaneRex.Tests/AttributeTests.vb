@@ -263,10 +263,14 @@ Public Class AttributeTests
         EditCell(f.gvAttr, 0, "Stock", "7")
         Dim c = New nopEntities().ProductVariantAttributeCombinations.Single(Function(x) x.ProductVariantId = v.Id)
         Assert.Equal(7, c.StockQuantity)
-        ' Stock reads the stored combination back into the row; the next edit updates it
-        Click(f.btnStock)
+        ' The row keeps the new combination's id, so the next edit of the row updates it
         EditCell(f.gvAttr, 0, "ERPItm", "E" & tag)
         c = New nopEntities().ProductVariantAttributeCombinations.Single(Function(x) x.ProductVariantId = v.Id)
         Assert.Equal({"7", "E" & tag}, {CStr(c.StockQuantity), c.ERPItem})
+        ' Stock reads the stored combination back into the row; the next edit updates it
+        Click(f.btnStock)
+        EditCell(f.gvAttr, 0, "Stock", "8")
+        c = New nopEntities().ProductVariantAttributeCombinations.Single(Function(x) x.ProductVariantId = v.Id)
+        Assert.Equal({"8", "E" & tag}, {CStr(c.StockQuantity), c.ERPItem})
     End Sub
 End Class
