@@ -179,6 +179,7 @@ Public Class frmProductAttrStock
         productlist = clsProduct.GetProductSelectedEF(cmbSearchBy.SelectedItem, searchcriteria, chkDeletedOnly.Checked)
         If productlist Is Nothing Then
             ClearDatagrid()
+            Exit Sub
         End If
         If productlist.Count = 0 Then
             ClearDatagrid()
