@@ -324,12 +324,13 @@ Partial Public Class noP_MaintProductsQuickEntry
                     Dim pavid As Integer
 
                     ' A value is inserted only when a mapping id is known. The row then receives
-                    ' the new value id and the attribute id, which moves its next edit onto the
-                    ' update path.
+                    ' the new value id, the attribute id and the mapping id, which moves its next
+                    ' edit onto the update path.
                     If prodAttribMap <> 0 Then
                         pavid = svcAttributes.InsertProductAttributeValue(pav)
                         e.Row.Cells("colAttrValueId").Value = pavid
                         e.Row.Cells("colAtId").Value = cmbattr
+                        e.Row.Cells("colPVMapId").Value = prodAttribMap
 
                     End If
 
