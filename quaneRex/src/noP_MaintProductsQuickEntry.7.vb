@@ -257,9 +257,9 @@ Partial Public Class noP_MaintProductsQuickEntry
 
                     Dim colValueVal As String
                     Dim prodAttribMap As Integer
-                    ' The new value's name comes from e.Value, which is the value of the cell
-                    ' whose edit just ended.
-                    colValueVal = e.Value
+                    ' The new value's name comes from the row's Value cell, whichever cell's
+                    ' edit just ended.
+                    colValueVal = colValue
                     prodAttribMap = 0
 
                     Dim listPA As List(Of DAL.Product_ProductAttribute_Mapping)

@@ -293,10 +293,17 @@ Public Class ProductTests
                 ' No values yet: line 0 is the new-row line.
                 EditCell(f.gvatt, 0, "cmbattr", att.Name)
                 EditCell(f.gvatt, 0, "colValue", "Blue")
+                Raise(View(f.gvatt), "OnKeyDown", New KeyEventArgs(Keys.Enter))
+                ' A value typed before its attribute is picked keeps its name, and the row's mapping
+                ' takes a later change of its Type.
+                EditCell(f.gvatt, 1, "colValue", "Green")
+                EditCell(f.gvatt, 1, "cmbattr", att.Name)
+                Dim db As New nopEntities
+                Dim m = db.Product_ProductAttribute_Mapping.Single(Function(x) x.ProductId = pid And x.ProductAttributeId = att.Id)
+                Assert.Equal({"Blue", "Green"}, db.ProductAttributeValues.Where(Function(v) v.ProductAttributeMappingId = m.Id).Select(Function(v) v.Name).OrderBy(Function(n) n).ToArray())
+                EditCell(f.gvatt, 1, "colType", "Textbox")
+                Assert.Equal(4, New nopEntities().Product_ProductAttribute_Mapping.Single(Function(x) x.Id = m.Id).AttributeControlTypeId)
             End Using
-            Dim db As New nopEntities
-            Dim m As Integer = db.Product_ProductAttribute_Mapping.Single(Function(x) x.ProductId = pid And x.ProductAttributeId = att.Id).Id
-            Assert.Equal("Blue", db.ProductAttributeValues.Single(Function(v) v.ProductAttributeMappingId = m).Name)
         Finally
             Call New svcProduct().DeleteProductByProductID(pid)
             en.ProductAttributes.DeleteObject(att)
