@@ -737,24 +737,24 @@ Public Class frmBulkEdit
 
     ''' <summary>
     ''' Ticking the box reruns the search with the picture flag set and then shows Picture1.
-    ''' Unticking only hides the column, without a new query. Both paths need the Picture1 column to
-    ''' exist.
+    ''' Unticking only hides the column, without a new query. Before a search has bound the grid
+    ''' there is no Picture1 column, and both paths leave it alone.
     ''' </summary>
     Private Sub chkLoadPicture_CheckedChanged(sender As Object, e As EventArgs) Handles chkLoadPicture.CheckedChanged
         If chkLoadPicture.Checked = True Then
             BindProductsToDataGridView()
 
-            gvProducts.Columns("Picture1").IsVisible = True
+            If gvProducts.Columns("Picture1") IsNot Nothing Then gvProducts.Columns("Picture1").IsVisible = True
         Else
 
-            gvProducts.Columns("Picture1").IsVisible = False
+            If gvProducts.Columns("Picture1") IsNot Nothing Then gvProducts.Columns("Picture1").IsVisible = False
         End If
         gvProducts.Refresh()
     End Sub
 
     ''' <summary>
-    ''' Choosing a layout reruns the search, because SetDataGrid only runs after a search with
-    ''' criteria. With blank criteria, the new layout is not applied until the next search.
+    ''' Choosing a layout reruns the search, because SetDataGrid only runs after a search that finds
+    ''' products. Otherwise the new layout is not applied until the next such search.
     ''' </summary>
     Private Sub ddGridLayout_SelectedIndexChanged(sender As Object, e As Telerik.WinControls.UI.Data.PositionChangedEventArgs) Handles ddGridLayout.SelectedIndexChanged
 
