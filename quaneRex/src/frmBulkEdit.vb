@@ -365,17 +365,17 @@ Public Class frmBulkEdit
             If tblProduct Is Nothing Then
                 ClearDatagrid()
             End If
-            ' With no results the grid is hidden, but its previous data source is not replaced,
-            ' and SetDataGrid still runs afterwards.
+            ' With no results the grid is hidden and its previous data source is not replaced.
+            ' The layout is reapplied after every search that finds products, so the columns
+            ' follow the selected layout.
             If tblProduct.Count = 0 Then
                 ClearDatagrid()
             Else
                 gvProducts.Visible = True
                 gvProducts.DataSource = srcProduct
+                SetDataGrid()
             End If
-            ' The layout is reapplied after every search with criteria, so the columns follow the
-            ' selected layout. The editing and feedback labels are then cleared.
-            SetDataGrid()
+            ' The editing and feedback labels are cleared.
             lblLayoutFeedback.Text = ""
             lblEditing.Text = ""
         End If

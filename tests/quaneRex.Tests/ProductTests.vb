@@ -238,6 +238,12 @@ Public Class ProductTests
         Try
             Using f As New frmBulkEdit()
                 f.Show()
+                ' Before any search has bound the grid: the picture box, then a search that finds nothing
+                f.chkLoadPicture.Checked = True
+                f.chkLoadPicture.Checked = False
+                f.txtSearchBy.Text = name & " none"
+                f.btnGetProducts.PerformClick()
+                Assert.False(f.gvProducts.Visible)
                 f.txtSearchBy.Text = name
                 f.btnGetProducts.PerformClick()
                 ' With several rows an edit waits until the user moves to another row.
