@@ -171,7 +171,7 @@ Partial Public Class noP_MaintProductsQuickEntry
                 ' template rows of a product with no specifications.
                 If saoid = 0 Then
                     'do the attribute has a name but no value, if so, then create it
-                    If saName.Trim <> "" And oName.Trim <> "" Then
+                    If saName.Trim <> "" And Trim(oName) <> "" Then
 
                         Dim spvid As Integer = 0
                         'if not, create the option value and return the new option value id

@@ -46,6 +46,10 @@ Public Class ProductTests
         Dim catId As Integer = NewCategory()
         Dim name As String = "Quick " & Guid.NewGuid().ToString("N").Substring(0, 8)
         Dim pid As Integer
+        Dim en As New nopEntities
+        Dim spec As New SpecificationAttribute With {.Name = name}
+        en.SpecificationAttributes.AddObject(spec)
+        en.SaveChanges()
         Try
             Using f As New noP_MaintProductsQuickEntry()
                 f.Show()
@@ -55,6 +59,16 @@ Public Class ProductTests
                 f.btnProductSubmit.PerformClick()
                 pid = CInt(f.hdnProductID.Text)
                 Assert.Equal(name.ToLower.Replace(" ", "-"), New svcProduct().GetSlugByEntID_EntName_Language(pid, 0, "Product"))
+
+                ' Specifications: a value cleared again is left out, a filled one is mapped.
+                Dim specValue = Function() f.gvspecs.Rows.First(Function(r) CStr(r.Cells("SpecificationAttributeId").Value) = CStr(spec.Id)).Cells("SpecificationAttributeOptionName")
+                specValue().Value = Nothing
+                Assert.Equal("OK", f.DoSave())
+                specValue().Value = "Red"
+                Assert.Equal("OK", f.DoSave())
+                Dim opt = New nopEntities().SpecificationAttributeOptions.Single(Function(o) o.SpecificationAttributeId = spec.Id)
+                Assert.Equal("Red", opt.Name)
+                Assert.Single(New nopEntities().Product_SpecificationAttribute_Mapping.Where(Function(m) m.ProductId = pid AndAlso m.SpecificationAttributeOptionId = opt.Id))
 
                 f.LoadGlobalCatTable()
                 f.pg.SelectedPage = f.pgCat
@@ -89,6 +103,11 @@ Public Class ProductTests
             End Using
         Finally
             Call New QuaneRex.BAL.Categories().DeleteByCategoryID(catId)
+            For Each o In en.SpecificationAttributeOptions.Where(Function(x) x.SpecificationAttributeId = spec.Id).ToList()
+                en.SpecificationAttributeOptions.DeleteObject(o)
+            Next
+            en.SpecificationAttributes.DeleteObject(spec)
+            en.SaveChanges()
         End Try
     End Sub
 
