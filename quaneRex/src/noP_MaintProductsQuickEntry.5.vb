@@ -68,8 +68,13 @@ Partial Public Class noP_MaintProductsQuickEntry
         End If
 
 
-        ' A binding is added only while the label has none, because adding a second Text binding
+        ' The bindings to an earlier list are removed first, so the labels follow this list; a
+        ' binding is added only while the label has none, because adding a second Text binding
         ' to the same control throws.
+        lblSpec.DataBindings.Clear()
+        lblspecId.DataBindings.Clear()
+        lblSpecValId.DataBindings.Clear()
+        lblSpecValName.DataBindings.Clear()
         If lblSpec.DataBindings.Count = 0 Then
             lblSpec.DataBindings.Add("Text", l, "SpecificationAttributeName", True)
         End If
