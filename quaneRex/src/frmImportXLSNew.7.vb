@@ -159,7 +159,7 @@ Partial Public Class frmImportXLSNew
             rowx.AllowedQuantities = CType(tmpAllowedQuantities, String)
             rowx.Price = CType(tmpPrice, Decimal)
             rowx.ProductCost = CType(tmpProductCost, Decimal)
-            rowx.ProductId = CType(rowx.ProductId, Integer)
+            rowx.ProductId = CType(row.ProductId, Integer)
             If IsNumeric(tmpProductVariantID) Then
                 rowx.Id = CType(tmpProductVariantID, Integer)
             End If
