@@ -84,6 +84,7 @@ Public Class clsCommon
                     sqlcmd.ExecuteNonQuery()
                 End If
             Catch ex As Exception
+                MessageBox.Show(ex.Message)
             End Try
         End If
     End Sub

@@ -242,6 +242,16 @@ Public Class AttributeTests
     End Sub
 
     <Fact>
+    Public Sub AttributeTableScriptThatCannotRunIsReported()
+        quaneRex.My.MySettings.Default.Password = "wrong"
+        Try
+            Assert.Contains("denied", Answer(Sub() Call New clsCommon().DetermineIfNoTables(True)))
+        Finally
+            UseTestStore()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub CombinationStockIsInsertedThenUpdated()
         Dim p = NewProduct()
         Dim a = NewAttribute()
