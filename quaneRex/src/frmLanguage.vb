@@ -51,6 +51,7 @@ Public Class frmLanguage
         Catch
             'no process
         End Try
+        cn.Close()
         ' Only the Text column stays editable, so CellValueChanged only ever saves ControlText.
         For Each dgc As Telerik.WinControls.UI.GridViewDataColumn In RadGridView1.Columns
             If dgc.Name = "ControlText" Then
@@ -79,5 +80,6 @@ Public Class frmLanguage
         ' The text is passed as a parameter, so quotes typed into it need no escaping.
         cmd.Parameters.AddWithValue("@ControlText", txt)
         cmd.ExecuteNonQuery()
+        cn.Close()
     End Sub
 End Class
