@@ -48,8 +48,8 @@ Public Class frmLanguage
             End If
 
 
-        Catch
-            'no process
+        Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
         cn.Close()
         ' Only the Text column stays editable, so CellValueChanged only ever saves ControlText.
