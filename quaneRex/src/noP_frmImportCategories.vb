@@ -83,17 +83,18 @@ Public Class noP_frmImportCategories
             fiext = "xls"
         End Try
 
-        Dim cnn As ExcelConnection = GetConnection(filepath, fiext, True)
-        Dim cmd As New ExcelCommand(sheetname, cnn)
-        Dim da As New ExcelDataAdapter(cmd)
+        Dim cnn As ExcelConnection = Nothing
         Dim dt As New DataTable()
 
         Try
+            cnn = GetConnection(filepath, fiext, True)
+            Dim cmd As New ExcelCommand(sheetname, cnn)
+            Dim da As New ExcelDataAdapter(cmd)
             da.Fill(dt)
 
         Catch ex As Exception
             MessageBox.Show(quaneRex.ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "ImportCat1", "") & sheetname & quaneRex.ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "ImportCat2", "") & ex.Message, quaneRex.ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid14", ""), MessageBoxButtons.OK)
-            cnn.Close()
+            If cnn IsNot Nothing Then cnn.Close()
             Exit Sub
         End Try
 

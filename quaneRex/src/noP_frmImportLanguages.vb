@@ -71,15 +71,15 @@ Partial Public Class noP_frmImportLanguages
 
             Dim con As ExcelConnection = Nothing
 
-            con = Me.GetConnection(sFilePath, extension, True)
-            Dim excelComm As ExcelCommand = New ExcelCommand(sheetname, con)
-            Dim excelAdapter As ExcelDataAdapter = New ExcelDataAdapter(excelComm)
             Dim exceldt As DataTable = New DataTable()
             Try
+                con = Me.GetConnection(sFilePath, extension, True)
+                Dim excelComm As ExcelCommand = New ExcelCommand(sheetname, con)
+                Dim excelAdapter As ExcelDataAdapter = New ExcelDataAdapter(excelComm)
                 excelAdapter.Fill(exceldt)
             Catch ex As Exception
                 MessageBox.Show(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "ImportCat1", "") + sheetname + ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "ImportCat2", "") + ex.Message, ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid14", ""), MessageBoxButtons.OK)
-                con.Close()
+                If con IsNot Nothing Then con.Close()
                 Return
             End Try
 

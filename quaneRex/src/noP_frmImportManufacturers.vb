@@ -82,15 +82,16 @@ Public Class noP_frmImportManufacturers
                 format = "xls"
             End Try
 
-            Dim connection As ExcelClient.ExcelConnection = GetConnection(excelFilePath, format, True)
-            Dim cmd As New ExcelClient.ExcelCommand(sheetname, connection)
-            Dim dataAdapter As New ExcelClient.ExcelDataAdapter(cmd)
+            Dim connection As ExcelClient.ExcelConnection = Nothing
             Dim dt As New DataTable()
             Try
+                connection = GetConnection(excelFilePath, format, True)
+                Dim cmd As New ExcelClient.ExcelCommand(sheetname, connection)
+                Dim dataAdapter As New ExcelClient.ExcelDataAdapter(cmd)
                 dataAdapter.Fill(dt)
             Catch ex As Exception
                 MessageBox.Show(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "ImportCat1", "") & sheetname & ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "ImportCat2", "") & ex.Message, ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid14", ""), MessageBoxButtons.OK)
-                connection.Close()
+                If connection IsNot Nothing Then connection.Close()
                 Exit Sub
             End Try
 

@@ -71,17 +71,18 @@ Public Class noP_frmImportTierPrices
             Catch ex As Exception
                 ext = "xls"
             End Try
-            Dim conn = GetConnection(fn, ext, True)
-            Dim cmd As ExcelCommand = New ExcelCommand(sheetname, conn)
-            Dim dp As ExcelDataAdapter = New ExcelDataAdapter(cmd)
+            Dim conn As ExcelConnection = Nothing
             Dim dt As DataTable = New DataTable
             Try
+                conn = GetConnection(fn, ext, True)
+                Dim cmd As ExcelCommand = New ExcelCommand(sheetname, conn)
+                Dim dp As ExcelDataAdapter = New ExcelDataAdapter(cmd)
                 dp.Fill(dt)
             Catch ex As Exception
                 ' The message names the sheet, because a wrong sheet name is reported here as a
                 ' fill error.
                 MessageBox.Show(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "ImportCat1", "") & sheetname & ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "ImportCat2", "") & ex.Message, ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid14", ""), MessageBoxButtons.OK)
-                conn.Close()
+                If conn IsNot Nothing Then conn.Close()
                 Exit Sub
             End Try
             rg.DataSource = dt

@@ -220,7 +220,7 @@ Public Class ExcelTests
     ' The screens' worker methods run on the test's thread, so that a failure reaches the test and
     ' does not end the process.
     <Fact>
-    Public Sub LoadReportsAMissingWorkbookAndSkipsRowsWithAnEmptyProcessThisCell()
+    Public Sub LoadAndPreviewReportAMissingWorkbookAndLoadSkipsRowsWithAnEmptyProcessThisCell()
         For Each s In {Tuple.Create(Of Form, String, String)(New noP_frmImportCategories, "ReadCats", "Categories"),
                        Tuple.Create(Of Form, String, String)(New noP_frmImportLanguages, "ReadCats", "Languages"),
                        Tuple.Create(Of Form, String, String)(New noP_frmImportManufacturers, "ReadManufacturers", ""),
@@ -229,6 +229,7 @@ Public Class ExcelTests
             Dim box = s.Item1.Controls.Find("txtImport", True)(0)
             box.Text = Path.Combine(folder, "missing.xlsx")
             Assert.Contains("missing.xlsx", Answer(Sub() CallByName(s.Item1, s.Item2, CallType.Method)))
+            Assert.Contains("missing.xlsx", Answer(Sub() Click(s.Item1.Controls.Find("btnPreview", True)(0))))
             If s.Item3 <> "" Then
                 box.Text = Book(s.Item3, "ProcessThis,Name", {DBNull.Value, tag & "skip"})
                 CallByName(s.Item1, s.Item2, CallType.Method)
