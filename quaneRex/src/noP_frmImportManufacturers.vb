@@ -277,10 +277,10 @@ Public Class noP_frmImportManufacturers
         Dim Published As String
 
         For Each r As DataRow In dt.Rows
-            ' A row is imported only when ProcessThis reads exactly "True" or "'True". The leading
-            ' apostrophe is Excel's text prefix. "true", "TRUE" and "Yes" are all skipped
-            ' silently.
-            If r("ProcessThis").ToString = "True" Or r("ProcessThis").ToString = "'True" Then
+            ' A row is imported only when ProcessThis reads exactly "True" or "'True" and its Name
+            ' is filled. The leading apostrophe is Excel's text prefix. "true", "TRUE" and "Yes"
+            ' are all skipped silently.
+            If (r("ProcessThis").ToString = "True" Or r("ProcessThis").ToString = "'True") And Not IsDBNull(r("Name")) Then
                 'construct new object manufacturer from import record
                 Name = r("Name")
                 ' Each cell passes through a clsCommon helper before it is converted below. The

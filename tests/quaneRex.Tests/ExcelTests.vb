@@ -220,22 +220,22 @@ Public Class ExcelTests
     ' The screens' worker methods run on the test's thread, so that a failure reaches the test and
     ' does not end the process.
     <Fact>
-    Public Sub LoadAndPreviewReportAMissingWorkbookAndLoadSkipsRowsWithAnEmptyProcessThisCell()
-        For Each s In {Tuple.Create(Of Form, String, String)(New noP_frmImportCategories, "ReadCats", "Categories"),
-                       Tuple.Create(Of Form, String, String)(New noP_frmImportLanguages, "ReadCats", "Languages"),
-                       Tuple.Create(Of Form, String, String)(New noP_frmImportManufacturers, "ReadManufacturers", ""),
-                       Tuple.Create(Of Form, String, String)(New noP_frmImportTierPrices, "ReadPrices", "QuaneRexTierPrices")}
+    Public Sub ImportsReportAMissingWorkbookAndSkipRowsWithAnEmptyKeyCell()
+        Dim empty = DBNull.Value
+        For Each s In {Tuple.Create(Of Form, String, String, String, Object()())(New noP_frmImportCategories, "ReadCats", "Categories", "ProcessThis,Level1", {New Object() {empty, tag & "skip"}}),
+                       Tuple.Create(Of Form, String, String, String, Object()())(New noP_frmImportLanguages, "ReadCats", "Languages", "ProcessThis,SKU", {New Object() {empty, tag & "skip"}}),
+                       Tuple.Create(Of Form, String, String, String, Object()())(New noP_frmImportManufacturers, "ReadManufacturers", "QuaneRexManufacturers", "ProcessThis,Name", {New Object() {"True", empty}}),
+                       Tuple.Create(Of Form, String, String, String, Object()())(New noP_frmImportTierPrices, "ReadPrices", "QuaneRexTierPrices", "ProcessThis,ProductVariantId,Quantity,Price",
+                                                                                  {New Object() {empty, 1, 5, 9}, New Object() {"True", empty, 5, 9}})}
             s.Item1.Show()
             Dim box = s.Item1.Controls.Find("txtImport", True)(0)
             box.Text = Path.Combine(folder, "missing.xlsx")
             Assert.Contains("missing.xlsx", Answer(Sub() CallByName(s.Item1, s.Item2, CallType.Method)))
             Assert.Contains("missing.xlsx", Answer(Sub() Click(s.Item1.Controls.Find("btnPreview", True)(0))))
-            If s.Item3 <> "" Then
-                box.Text = Book(s.Item3, "ProcessThis,Name", {DBNull.Value, tag & "skip"})
-                CallByName(s.Item1, s.Item2, CallType.Method)
-                Dim lv = CType(s.Item1.Controls.Find("ListView1", True)(0), ListView)
-                Assert.StartsWith("Import finished", lv.Items(lv.Items.Count - 1).Text)
-            End If
+            box.Text = Book(s.Item3, s.Item4, s.Item5)
+            CallByName(s.Item1, s.Item2, CallType.Method)
+            Dim lv = CType(s.Item1.Controls.Find("ListView1", True)(0), ListView)
+            Assert.StartsWith("Import finished", lv.Items(lv.Items.Count - 1).Text)
             s.Item1.Close()
         Next
     End Sub
