@@ -248,22 +248,20 @@ Partial Public Class noP_frmImportLanguages
                 Dim VariantName As String = ""
                 Dim VariantDescription As String = ""
 
-                ' Cells are read in column order. If one fails to convert (for example an empty
-                ' cell that comes back as DBNull), that field and every later one keep their empty
-                ' defaults, while fields already read are kept. If LanguageId itself fails, the id
-                ' stays 0.
+                ' Cells are read in column order, an empty cell (DBNull) as "". If LanguageId fails
+                ' to convert, the id stays 0 and every later field keeps its empty default.
                 Try
                     languageid = dr("LanguageId")
-                    SKU = dr("SKU")
-                    ProductName = dr("ProductName")
-                    ProductShortDescription = dr("ProductShortDescription")
-                    ProductFullDescription = dr("ProductFullDescription")
-                    MetaKeywords = dr("MetaKeyWords")
-                    MetaDescription = dr("MetaDescription")
-                    MetaTitle = dr("MetaTitle")
-                    SearchEngineName = dr("SearchEngineName")
-                    VariantName = dr("VariantName")
-                    VariantDescription = dr("VariantDescription")
+                    SKU = dr("SKU").ToString
+                    ProductName = dr("ProductName").ToString
+                    ProductShortDescription = dr("ProductShortDescription").ToString
+                    ProductFullDescription = dr("ProductFullDescription").ToString
+                    MetaKeywords = dr("MetaKeyWords").ToString
+                    MetaDescription = dr("MetaDescription").ToString
+                    MetaTitle = dr("MetaTitle").ToString
+                    SearchEngineName = dr("SearchEngineName").ToString
+                    VariantName = dr("VariantName").ToString
+                    VariantDescription = dr("VariantDescription").ToString
                 Catch ex As Exception
                 End Try
 

@@ -207,9 +207,10 @@ Public Class ExcelTests
         Dim vid = NewVariant(tag & "lg")
         Dim f As New noP_frmImportLanguages
         f.chkAttr1.Checked = False
+        ' An empty cell (MetaKeyWords) leaves the cells after it to be written.
         Run(f, Book("Languages", "ProcessThis,LanguageId,SKU,ProductName,ProductShortDescription,ProductFullDescription,MetaKeyWords," &
             "MetaDescription,MetaTitle,SearchEngineName,VariantName,VariantDescription",
-            {"True", 1, tag & "lg", "Nom", "court", "long", "mots", "desc", "titre", tag & "se", "variante", "vdesc"}), f.btnLoad)
+            {"True", 1, tag & "lg", "Nom", "court", "long", DBNull.Value, "desc", "titre", tag & "se", "variante", "vdesc"}), f.btnLoad)
         Using en As New nopEntities
             Dim pid = en.ProductVariants.Single(Function(v) v.Id = vid).ProductId
             Assert.Equal("Nom", en.LocalizedProperties.Single(Function(l) l.EntityId = pid AndAlso l.LanguageId = 1 AndAlso l.LocaleKeyGroup = "Product" AndAlso l.LocaleKey = "Name").LocaleValue)
