@@ -279,6 +279,7 @@ Public Class frmProductAttrStock
         ClearDatagrid()
 
         InitGridBools()
+        gvAttr.Rows.Clear()
         ' The selected product and variant ids are reset to 0 before a new search, so no earlier
         ' selection carries over.
         Me.hdnproductId.Text = 0

@@ -282,5 +282,9 @@ Public Class AttributeTests
         EditCell(f.gvAttr, 0, "Stock", "8")
         c = New nopEntities().ProductVariantAttributeCombinations.Single(Function(x) x.ProductVariantId = v.Id)
         Assert.Equal({"8", "E" & tag}, {CStr(c.StockQuantity), c.ERPItem})
+        ' A new search empties the combinations grid, so Stock has no rows left to read
+        Click(f.btnGetProducts)
+        Click(f.btnStock)
+        Assert.Equal(0, f.gvAttr.Rows.Count)
     End Sub
 End Class
