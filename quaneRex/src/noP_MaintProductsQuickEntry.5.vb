@@ -218,11 +218,13 @@ Partial Public Class noP_MaintProductsQuickEntry
                                 Next
                             End If
 
-                            'delete the products existing specification
-                            svc.DeleteProduct_SpecificationAttribute_MappingByProductIdSaoId(pid, CInt(saoid))
+                            'delete the products existing specification, when its value changed
+                            If spvid <> CInt(saoid) Then
+                                svc.DeleteProduct_SpecificationAttribute_MappingByProductIdSaoId(pid, CInt(saoid))
 
 
-                            l = svc.LoadSpecificationProductDetailMap(pid, spvid, 1, bolSpecCustomized, True, "", 0)
+                                l = svc.LoadSpecificationProductDetailMap(pid, spvid, 1, bolSpecCustomized, True, "", 0)
+                            End If
 
                         End If
 

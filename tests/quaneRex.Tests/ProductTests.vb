@@ -68,7 +68,12 @@ Public Class ProductTests
                 Assert.Equal("OK", f.DoSave())
                 Dim opt = New nopEntities().SpecificationAttributeOptions.Single(Function(o) o.SpecificationAttributeId = spec.Id)
                 Assert.Equal("Red", opt.Name)
-                Assert.Single(New nopEntities().Product_SpecificationAttribute_Mapping.Where(Function(m) m.ProductId = pid AndAlso m.SpecificationAttributeOptionId = opt.Id))
+                Dim map = en.Product_SpecificationAttribute_Mapping.Single(Function(m) m.ProductId = pid AndAlso m.SpecificationAttributeOptionId = opt.Id)
+                ' A save with the value unchanged keeps the mapping and its settings
+                map.DisplayOrder = 5
+                en.SaveChanges()
+                Assert.Equal("OK", f.DoSave())
+                Assert.Equal(5, New nopEntities().Product_SpecificationAttribute_Mapping.Single(Function(m) m.Id = map.Id).DisplayOrder)
 
                 f.LoadGlobalCatTable()
                 f.pg.SelectedPage = f.pgCat
