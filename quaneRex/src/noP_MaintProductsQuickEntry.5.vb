@@ -283,8 +283,9 @@ Partial Public Class noP_MaintProductsQuickEntry
         ClearProductFields()
 
         ' hdnProductID is now "0" rather than empty, so the picture query still runs, for product
-        ' 0.
+        ' 0, and the specifications show the blank rows of a new product.
         BindProductPictureList()
+        BindProductSpecifications()
 
     End Sub
 

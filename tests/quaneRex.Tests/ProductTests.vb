@@ -84,6 +84,10 @@ Public Class ProductTests
                 DropFile(f.txtAddproductImage, image)
                 Assert.Equal(1, f.lcPic.Items.Count)
                 Assert.Equal(IO.File.ReadAllBytes(image), New svcProduct().GetAllProductPictureDataByProductID(pid).Single.PictureBinary)
+
+                ' Clear leaves blank specifications for the next product
+                f.btnProductClear.PerformClick()
+                Assert.Equal("", specValue().Value)
             End Using
 
             Using f As New noP_MaintProductsQuickEntry()
