@@ -62,8 +62,8 @@ Partial Public Class frmImportXLSNew
             End If
 
         Else 'if SKU already exist we need to update product 
-            ' The product found by SKU is the one updated; UpdateProduct then sets retProductId
-            ' to the Id of the product named tmpName.
+            ' The product found by SKU is the one updated, and retProductId keeps its Id once
+            ' it carries the row's name.
             retProductId = tmpProduct(0).Id
             UpdateProduct(retProductId)
         End If

@@ -12,8 +12,8 @@ Partial Public Class frmImportXLSNew
 
     ''' <summary>
     ''' Saves the current row's product fields over the product with ID retProductID, then sets
-    ''' retProductID to the Id of the product whose name equals tmpName. All tmp fields must already
-    ''' hold the current row's values. In a test run nothing is saved, but the name lookup below
+    ''' retProductID to the Id of the product whose name equals tmpName, unless that product is
+    ''' itself named so. All tmp fields must already hold the current row's values. In a test run nothing is saved, but the name lookup below
     ''' still runs.
     ''' </summary>
     Sub UpdateProduct(ByRef retProductID)
@@ -81,11 +81,13 @@ Partial Public Class frmImportXLSNew
         'Get productid for attribute data insertion
         Dim arrProd1 As List(Of DAL.Product) = objProduct1.GetDataOrderByProductNameEquals(False, tmpName)
 
-        ' If several products share the name, the last Id wins. If none match, retProductID keeps
-        ' the value passed in.
-        For Each row In arrProd1
-            retProductID = row.Id
-        Next
+        ' If several products share the name, the last Id wins, unless the product passed in is one
+        ' of them. If none match, retProductID keeps the value passed in.
+        If Not arrProd1.Select(Function(p) p.Id).Contains(CInt(retProductID)) Then
+            For Each row In arrProd1
+                retProductID = row.Id
+            Next
+        End If
     End Sub
 
     ''' <summary>

@@ -118,6 +118,19 @@ Public Class ExcelTests
     End Sub
 
     <Fact>
+    Public Sub RowFoundBySkuMapsItsOwnProductWhenAnotherHasTheSameName()
+        Dim cat = New svcCategory.Nop_Category().InsertCategory(New Category With {.Name = tag & "cat", .Published = True, .CreatedOnUtc = Now, .UpdatedOnUtc = Now})
+        Dim own = NewVariant(tag & "s")
+        Dim twin = New svcProduct().InsertProductQuery(New Product With {.Name = tag & "sN", .Sku = tag & "twin", .Published = True, .CreatedOnUtc = Now, .UpdatedOnUtc = Now})
+        ImportProducts(Book("Products", ProductCols, Row(tag & "s", 5, cat, "")))
+        Using en As New nopEntities
+            Dim pid = en.ProductVariants.Single(Function(v) v.Id = own).ProductId
+            Assert.Equal(1, en.Product_Category_Mapping.Count(Function(m) m.ProductId = pid AndAlso m.CategoryId = cat))
+            Assert.Equal(0, en.Product_Category_Mapping.Count(Function(m) m.ProductId = twin))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub TestRunWritesNothing()
         ImportProducts(Book("Products", ProductCols, Row(tag & "t", 5, "", "")), runTest:=True)
         Using en As New nopEntities
