@@ -281,9 +281,9 @@ Public Class noP_frmImportTierPrices
                 Catch ex As Exception
                     tbCustomerRoleId = DBNull.Value
                 End Try
-                ' The row needs a whole-number quantity, a positive price and a ProductVariantId.
-                ' Only then is ProductVariantId read and the database queried.
-                If qtyOK = True And tbTierPriceOK = True And Not IsDBNull(row.Item("ProductVariantId")) Then
+                ' The row needs a whole-number quantity, a positive price and a ProductVariantId
+                ' (not 0). Only then is ProductVariantId read and the database queried.
+                If qtyOK = True And tbTierPriceOK = True And Val(row.Item("ProductVariantId").ToString) > 0 Then
                     tbProductVariantId = row.Item("ProductVariantId")
                     Dim t As New QuaneRex.DAL.TierPrice
                     'find tier prices for the current product variant

@@ -252,6 +252,14 @@ Public Class ExcelTests
             Assert.StartsWith("Import finished", lv.Items(lv.Items.Count - 1).Text)
             s.Item1.Close()
         Next
+        ' A real run gives variant 0 (no variant) no tier price
+        Dim tp As New noP_frmImportTierPrices
+        tp.chkTiers.Checked = False
+        tp.Show()
+        tp.txtImport.Text = Book("QuaneRexTierPrices", "ProcessThis,ProductVariantId,Quantity,Price", {"True", 0, 5, 9})
+        tp.ReadPrices()
+        tp.Close()
+        Assert.Equal(0, New nopEntities().TierPrices.Count(Function(t) t.ProductVariantId = 0 AndAlso t.Quantity = 5 AndAlso t.Price = 9D))
     End Sub
 
     <Fact>
