@@ -275,9 +275,9 @@ Public Class noP_frmImportTierPrices
                 End Try
                 Dim tbCustomerRoleId As Object
                 Try
-                    ' The tmpCustomerRoleId column is optional. If it is missing, the role falls
+                    ' The CustomerRoleId column is optional. If it is missing, the role falls
                     ' back to DBNull.
-                    tbCustomerRoleId = row.Item("tmpCustomerRoleId")
+                    tbCustomerRoleId = row.Item("CustomerRoleId")
                 Catch ex As Exception
                     tbCustomerRoleId = DBNull.Value
                 End Try
@@ -312,7 +312,7 @@ Public Class noP_frmImportTierPrices
                         Try
                             ' Any failure to assign the role is ignored. The role then stays as
                             ' the new TierPrice left it.
-                            t.CustomerRoleId = tbCustomerRoleId
+                            t.CustomerRoleId = CInt(tbCustomerRoleId)
                         Catch ex As Exception
                         End Try
                         t.Price = tbPrice

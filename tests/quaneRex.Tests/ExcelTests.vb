@@ -202,12 +202,13 @@ Public Class ExcelTests
         For Each price In {9.5, 8}
             Dim f As New noP_frmImportTierPrices
             f.chkTiers.Checked = False
-            Run(f, Book("QuaneRexTierPrices", "ProcessThis,ProductVariantId,Quantity,Price", {"True", vid, 5, price}), f.btnLoad)
+            Run(f, Book("QuaneRexTierPrices", "ProcessThis,ProductVariantId,Quantity,Price,CustomerRoleId", {"True", vid, 5, price, 2}), f.btnLoad)
         Next
         ' Loading the product's sheet again keeps its flag
         ImportProducts(Book("Products", ProductCols, Row(tag & "tp", 3, "", "")))
         Using en As New nopEntities
             Assert.Equal(8D, en.TierPrices.Single(Function(t) t.ProductVariantId = vid AndAlso t.Quantity = 5).Price)
+            Assert.Equal(2, en.TierPrices.Single(Function(t) t.ProductVariantId = vid).CustomerRoleId)
             Assert.True(en.ProductVariants.Single(Function(v) v.Id = vid).HasTierPrices)
             Dim pid = en.ProductVariants.Single(Function(v) v.Id = vid).ProductId
             Assert.Equal(pid, en.TierPrices.Single(Function(t) t.ProductVariantId = vid).ProductId)
