@@ -13,8 +13,8 @@ Partial Public Class frmImportXLSNew
     ''' <summary>
     ''' Saves the current row's product fields over the product with ID retProductID, then sets
     ''' retProductID to the Id of the product whose name equals tmpName, unless that product is
-    ''' itself named so. All tmp fields must already hold the current row's values. In a test run nothing is saved, but the name lookup below
-    ''' still runs.
+    ''' itself named so. All tmp fields must already hold the current row's values. In a test run
+    ''' nothing is saved, but the name lookup below still runs.
     ''' </summary>
     Sub UpdateProduct(ByRef retProductID)
 
