@@ -228,7 +228,9 @@ Public Class noP_MaintImages
   
     Private Sub drImages_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles drImages.DragDrop
 
-        ' Needs a selected product row; the drop is attached to that product.
+        ' Needs a selected product row; the drop is attached to that product, and is ignored
+        ' when no product is selected.
+        If dgProducts.SelectedRows.Count = 0 Then Exit Sub
         Dim prodid As Integer = dgProducts.SelectedRows(0).Cells.Item("ID").Value
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
             ' Gets a string array of file names
@@ -265,7 +267,7 @@ Public Class noP_MaintImages
                             targetStream.Flush()
                             targetStream.Close()
                         Catch ex As Exception
-                            ' do nothing      
+                            Throw
                         End Try
                     Else
                         Dim p As New DAL.Picture
@@ -275,8 +277,8 @@ Public Class noP_MaintImages
                         newpictureid = svcProduct.InsertPicture(p)
                     End If
 
-                    ' If InsertPicture throws, newpictureid stays 0. The inner catch lets a failed
-                    ' file write fall through to the mapping insert.
+                    ' If InsertPicture or the file write throws, the mapping is skipped and the
+                    ' error is shown.
                     Dim newDisplayOrder As Integer = 0
                     Dim pm As New DAL.Product_Picture_Mapping
                     pm.PictureId = newpictureid
@@ -287,7 +289,7 @@ Public Class noP_MaintImages
                     svcProduct.InsertProductPicture(pm)
 
                 Catch ex As Exception
-
+                    MsgBox(ex.Message)
                 End Try
             Next i
             ' Reload so the repeater shows the pictures just added.
@@ -321,8 +323,10 @@ Public Class noP_MaintImages
             n = SetImageName(n)
             If System.IO.File.Exists(myImageDir + n) Then
                 Try
+                    ' A copy is shown, so the file is not kept open by the bitmap.
                     Dim bm As New Bitmap(myImageDir + n)
-                    i.Image = bm
+                    i.Image = New Bitmap(bm)
+                    bm.Dispose()
                     bm = Nothing
                 Catch ex As Exception
 
@@ -465,6 +469,7 @@ Public Class noP_MaintImages
     ''' Same steps as drImages_DragDrop; keep the two handlers in step.
     ''' </summary>
     Private Sub txtDragDrop_DragDrop(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles txtDragDrop.DragDrop
+        If dgProducts.SelectedRows.Count = 0 Then Exit Sub
         Dim prodid As Integer = dgProducts.SelectedRows(0).Cells.Item("ID").Value
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
             ' Gets a string array of file names
@@ -495,7 +500,7 @@ Public Class noP_MaintImages
                             targetStream.Flush()
                             targetStream.Close()
                         Catch ex As Exception
-                            ' do nothing      
+                            Throw
                         End Try
                     Else
                         Dim p As New DAL.Picture
@@ -513,7 +518,7 @@ Public Class noP_MaintImages
 
 
                 Catch ex As Exception
-
+                    MsgBox(ex.Message)
                 End Try
 
             Next i

@@ -91,6 +91,11 @@ Friend Module Ui
         Application.DoEvents()
         Return View(g).Rows.Cast(Of DataGridViewRow).First(pred).Index
     End Function
+
+    ''' <summary>Sets a screen's private field, e.g. the picture store mode read on Load.</summary>
+    Sub SetField(o As Object, name As String, value As Object)
+        o.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(o, value)
+    End Sub
 End Module
 
 ''' <summary>

@@ -207,13 +207,20 @@ Public Class ProductTests
         Try
             Using f As New noP_MaintImages()
                 f.Show()
+                Dim image As String = NewImage()
+                ' A drop before any product is listed is ignored.
+                DropFile(f.drImages, image)
                 f.txtSearchBy.Text = name
                 f.btnLoadProducts.PerformClick()
-                Dim image As String = NewImage()
                 DropFile(f.txtDragDrop, image)
                 Assert.Equal(1, f.drImages.ItemCount)
                 Assert.Equal(IO.File.ReadAllBytes(image), New svcProduct().GetAllProductPictureDataByProductID(pid).Single.PictureBinary)
                 f.BindingNavigatorDeleteItem.PerformClick()
+                Assert.Empty(New svcProduct().GetAllProductPictureDataByProductID(pid))
+                ' Pictures kept as files: a file that can't be written is reported and not linked.
+                SetField(f, "gblMediaStoreInDb", False)
+                SetField(f, "myImageDir", IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N")) & "\")
+                Assert.NotEqual("", Answer(Sub() DropFile(f.txtDragDrop, image)))
                 Assert.Empty(New svcProduct().GetAllProductPictureDataByProductID(pid))
             End Using
         Finally
