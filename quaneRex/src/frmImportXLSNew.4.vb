@@ -210,10 +210,9 @@ Partial Public Class frmImportXLSNew
                             If System.IO.File.Exists(theImgName.Trim) Then
                                 'print file exixts
                                 Try
-                                    ' FileStream(path, FileMode.Open) asks for read/write access,
-                                    ' so a read-only or locked file lands in the Catch and is
-                                    ' logged as an error.
-                                    FS = New System.IO.FileStream(theImgName, IO.FileMode.Open)
+                                    ' The file is opened for reading only, so a read-only file, or
+                                    ' one another program holds open for reading, passes.
+                                    FS = New System.IO.FileStream(theImgName, IO.FileMode.Open, IO.FileAccess.Read)
                                     ' The bytes are never used; the read only proves the file can
                                     ' be opened and read.
                                     variBinary = New Byte((FS.Length - 1)) {}

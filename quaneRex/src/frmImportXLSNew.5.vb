@@ -18,7 +18,7 @@ Partial Public Class frmImportXLSNew
     ''' <summary>
     ''' Reads a local image file, stores it either in the database or as a file named from the new
     ''' picture id, then links it to the product with DisplayOrder 1. Errors go to the log file and
-    ''' the list view and are not rethrown.
+    ''' the list view and are not rethrown; a file that can't be read or written is not linked.
     ''' </summary>
     Sub CreateImageandMap(ByVal myImage As String, ByVal ProductID As Integer, ByVal imgNameNoExt As String)
         Dim mypictureExt As String = ""
@@ -28,7 +28,7 @@ Partial Public Class frmImportXLSNew
         Dim fbytes As Byte() = Nothing
         Dim tmpFileSize As Integer = 0
         Try
-            fStream = New FileStream(myImage, FileMode.Open)
+            fStream = New FileStream(myImage, FileMode.Open, FileAccess.Read)
             ' A file longer than Integer.MaxValue bytes fails this conversion, and the Catch below
             ' logs it.
             fbytes = New Byte(CType(fStream.Length, Integer) - 1) {}
@@ -37,6 +37,7 @@ Partial Public Class frmImportXLSNew
         Catch ex As Exception
             objStreamWriter.WriteLine(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv20", "") & tmpSKU & ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv30", "") & myImage & ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv21", "") & ex.Message)
             AddToListview(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv20", "") & tmpSKU & ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv30", "") & myImage & ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv21", "") & ex.Message)
+            Exit Sub
         End Try
 
         Dim tmpThumbid As Integer = 0
@@ -76,7 +77,7 @@ Partial Public Class frmImportXLSNew
                     objStreamWriter.WriteLine(imageNewFileName)
                     AddToListview(imageNewFileName)
                 Catch ex As Exception
-
+                    Throw
                 End Try
             Else
 
@@ -103,7 +104,7 @@ Partial Public Class frmImportXLSNew
             'Map Product Picture
             Dim tmpPicMapInst As New Product_Picture_Mapping
             ' The mapping needs the id returned by InsertPicture, so the picture insert must come
-            ' first. If that insert throws, the outer Catch skips the mapping.
+            ' first. If that insert or the file write throws, the outer Catch skips the mapping.
             tmpPicMapInst.PictureId = tmpThumbid
             tmpPicMapInst.ProductId = ProductID
             tmpPicMapInst.DisplayOrder = 1

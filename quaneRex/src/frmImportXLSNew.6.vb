@@ -47,7 +47,7 @@ Partial Public Class frmImportXLSNew
                     If tmpImg.ToString <> "" Then
                         If System.IO.File.Exists(tmpImg.Trim) Then
                             Try
-                                fs = New FileStream(tmpImg, FileMode.Open)
+                                fs = New FileStream(tmpImg, FileMode.Open, FileAccess.Read)
                                 ReDim Pict(fs.Length - 1)
                                 fs.Read(Pict, 0, fs.Length)
                                 fs.Close()
@@ -81,7 +81,7 @@ Partial Public Class frmImportXLSNew
             If Len(tmpImg.Trim) > 0 And System.IO.File.Exists(tmpImg.Trim) Then
                 Try
                     'read the fileStream into the byte array
-                    fs = New FileStream(tmpImg, FileMode.Open)
+                    fs = New FileStream(tmpImg, FileMode.Open, FileAccess.Read)
                     ReDim Pict(fs.Length - 1)
                     fs.Read(Pict, 0, fs.Length)
 
@@ -135,6 +135,8 @@ Partial Public Class frmImportXLSNew
                             objStreamWriter.WriteLine(strmsg)
                             AddToListview(strmsg)
                         Catch ex As Exception
+                            gblVariantImageID = 0
+                            Throw
                         End Try
                     Else
                         ' In database mode the label shows progress before the upload, because the
@@ -159,8 +161,8 @@ Partial Public Class frmImportXLSNew
                         AddToListview(strmsg)
                     End If
                 Catch ex As Exception
-                    ' Any failure while inserting the picture row in database mode is reported
-                    ' with the SKU and the product name. gblVariantImageID then stays 0.
+                    ' Any failure while inserting the picture row, or while writing its file, is
+                    ' reported with the SKU and the product name. gblVariantImageID is then 0.
                     objStreamWriter.WriteLine(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv27", "") & tmpSKU & " Name = " & tmpName & " error is " & ex.Message)
                     AddToListview(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv27", "") & tmpSKU & " Name = " & tmpName & " error is " & ex.Message)
                 End Try

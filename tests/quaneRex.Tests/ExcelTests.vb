@@ -69,10 +69,11 @@ Public Class ExcelTests
         Return log
     End Function
 
-    Private Function ImportProducts(file As String, Optional runTest As Boolean = False) As String
+    Private Function ImportProducts(file As String, Optional runTest As Boolean = False, Optional setup As Action(Of Form) = Nothing) As String
         Dim f As New frmImportXLSNew
         f.Show()
         f.chkRunTest.Checked = runTest
+        If setup IsNot Nothing Then setup(f)
         Return Run(f, file, f.btnProductImport)
     End Function
 
@@ -127,6 +128,37 @@ Public Class ExcelTests
             Dim pid = en.ProductVariants.Single(Function(v) v.Id = own).ProductId
             Assert.Equal(1, en.Product_Category_Mapping.Count(Function(m) m.ProductId = pid AndAlso m.CategoryId = cat))
             Assert.Equal(0, en.Product_Category_Mapping.Count(Function(m) m.ProductId = twin))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ImagesAreLinkedOnlyWhenTheirFileIsReadAndWritten()
+        Directory.CreateDirectory(folder)
+        File.WriteAllBytes(Path.Combine(folder, "held.jpg"), {1, 2, 3})
+        Dim held = Row(tag & "h", 5, "", "")
+        held(10) = "True" : held(11) = folder : held(12) = "held.jpg"
+        Dim dead = Row(tag & "d", 5, "", "")
+        dead(10) = "True" : dead(12) = "http://localhost:1/dead.jpg"
+        ' A picture another program holds open for reading is read; a dead link adds no picture.
+        Using New FileStream(Path.Combine(folder, "held.jpg"), FileMode.Open, FileAccess.Read, FileShare.Read)
+            Assert.DoesNotContain(" error is ", ImportProducts(Book("Products", ProductCols, held), runTest:=True))
+            ImportProducts(Book("Products", ProductCols, held, dead))
+        End Using
+        Dim svc As New svcProduct
+        Using en As New nopEntities
+            Assert.Equal(New Byte() {1, 2, 3}, svc.GetAllProductPictureDataByProductID(en.Products.Single(Function(p) p.Sku = tag & "h").Id).Single.PictureBinary)
+            Assert.Empty(svc.GetAllProductPictureDataByProductID(en.Products.Single(Function(p) p.Sku = tag & "d").Id))
+        End Using
+        ' Pictures kept as files: a file that can't be written links no picture to the product or its variant.
+        Dim unwritten = Row(tag & "w", 5, "", "")
+        unwritten(10) = "True" : unwritten(11) = folder : unwritten(12) = "held.jpg" : unwritten(13) = "True" : unwritten(14) = "held.jpg"
+        ImportProducts(Book("Products", ProductCols, unwritten), setup:=Sub(f)
+                                                                           SetField(f, "gblMediaStoreInDb", False)
+                                                                           SetField(f, "myImageDir", Path.Combine(folder, "missing") & "\")
+                                                                       End Sub)
+        Using en As New nopEntities
+            Assert.Empty(svc.GetAllProductPictureDataByProductID(en.Products.Single(Function(p) p.Sku = tag & "w").Id))
+            Assert.Equal(0, en.ProductVariants.Single(Function(v) v.Sku = tag & "w").PictureId)
         End Using
     End Sub
 
@@ -306,7 +338,7 @@ Public Class ExcelTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Using en As New nopEntities
-            For Each t In {"Product_Category_Mapping", "Product_Manufacturer_Mapping"}
+            For Each t In {"Product_Category_Mapping", "Product_Manufacturer_Mapping", "Product_Picture_Mapping"}
                 en.ExecuteStoreCommand("DELETE FROM " & t & " WHERE ProductId IN (SELECT Id FROM Product WHERE Name LIKE 'xlt%')")
             Next
             en.ExecuteStoreCommand("DELETE FROM RelatedProduct WHERE ProductId1 IN (SELECT Id FROM Product WHERE Name LIKE 'xlt%')")
