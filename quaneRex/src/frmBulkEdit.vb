@@ -383,9 +383,9 @@ Public Class frmBulkEdit
 
 
     ''' <summary>
-    ''' Writes the queued edits when the user leaves a row. Only the first entry's ProductId is
-    ''' loaded, and every queued entry is applied to that product, so the queue is expected to hold
-    ''' edits for one row only. The queue is emptied after each flush.
+    ''' Writes the queued edits when the user leaves a row, and when the window closes. Only the
+    ''' first entry's ProductId is loaded, and every queued entry is applied to that product, so the
+    ''' queue is expected to hold edits for one row only. The queue is emptied after each flush.
     ''' </summary>
     Private Sub gvProducts_CurrentRowChanged(sender As Object, e As CurrentRowChangedEventArgs) Handles gvProducts.CurrentRowChanged
         Dim rowInfo As GridViewRowInfo = e.CurrentRow
@@ -412,7 +412,7 @@ Public Class frmBulkEdit
                             _PropertyInfo.SetValue(r, changedec(CL.NewVal), Nothing)
                         ElseIf _PropertyInfo.PropertyType.FullName.Contains("Decimal") = True Then
                             _PropertyInfo.SetValue(r, changedec(CL.NewVal), Nothing)
-                        ElseIf _PropertyInfo.PropertyType.Name = "Int32" Then
+                        ElseIf _PropertyInfo.PropertyType.FullName.Contains("Int32") = True Then
                             _PropertyInfo.SetValue(r, changeint32(CL.NewVal), Nothing)
                         ElseIf _PropertyInfo.PropertyType.Name = "Int64" Then
                             _PropertyInfo.SetValue(r, changeint64(CL.NewVal), Nothing)
@@ -431,11 +431,12 @@ Public Class frmBulkEdit
                     Next
                 Next
 
-                ' Update errors are swallowed, and the queue is cleared below regardless, so a
+                ' An update error is shown, and the queue is cleared below regardless, so a
                 ' failed write is not retried.
                 Try
                     svcProduct.UpdateProductQueryByID(r, CurrentProductId)
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message)
                 End Try
 
             End If
@@ -443,6 +444,10 @@ Public Class frmBulkEdit
             lblEditing.Text = ""
         End If
 
+    End Sub
+
+    Private Sub frmBulkEdit_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        gvProducts_CurrentRowChanged(gvProducts, New CurrentRowChangedEventArgs(gvProducts.CurrentRow, Nothing))
     End Sub
 
     ''' <summary>
@@ -520,8 +525,8 @@ Public Class frmBulkEdit
         Dim val As String = e.Value
         Dim colName As String = e.Column.Name
 
-        ' With more than one row, the edit is queued and written when the current row changes.
-        ' With one row there is no other row to move to, so the edit is written at once. Edits on
+        ' With more than one row, the edit is queued and written when the current row changes or
+        ' the window closes. With one row the edit is written at once. Edits on
         ' a row whose Id is 0 or unreadable are not queued.
         If gvProducts.Rows.Count > 1 Then
             If ID > 0 Then
@@ -536,9 +541,8 @@ Public Class frmBulkEdit
             End If
 
         Else
-            ' Reloads the product by Id and sets the edited property from the cell text. Only
-            ' Boolean, Decimal, Int32 and Int64 are converted here; any other property type
-            ' receives the text unchanged.
+            ' Reloads the product by Id and sets the edited property from the cell text, converted
+            ' as the queued edits are; any other property type receives the text unchanged.
             Dim p As New DAL.Product
 
             Dim tbl As List(Of DAL.Product) = svcProduct.GetProductDataById(ID)
@@ -554,20 +558,24 @@ Public Class frmBulkEdit
                     _PropertyInfo.SetValue(p, changebool(val), Nothing)
                 ElseIf _PropertyInfo.PropertyType.Name = "Decimal" Then
                     _PropertyInfo.SetValue(p, changedec(val), Nothing)
-                ElseIf _PropertyInfo.PropertyType.Name = "Int32" Then
+                ElseIf _PropertyInfo.PropertyType.FullName.Contains("Decimal") = True Then
+                    _PropertyInfo.SetValue(p, changedec(val), Nothing)
+                ElseIf _PropertyInfo.PropertyType.FullName.Contains("Int32") = True Then
                     _PropertyInfo.SetValue(p, changeint32(val), Nothing)
                 ElseIf _PropertyInfo.PropertyType.Name = "Int64" Then
                     _PropertyInfo.SetValue(p, changeint64(val), Nothing)
+                ElseIf _PropertyInfo.PropertyType.FullName.Contains("DateTime") = True Then
+                    _PropertyInfo.SetValue(p, changedatetime(val), Nothing)
                 Else
                     _PropertyInfo.SetValue(p, val, Nothing)
                 End If
 
             Next
-            ' Write errors are swallowed, and the editing label is cleared either way.
+            ' A write error is shown, and the editing label is cleared either way.
             Try
                 svcProduct.UpdateProductQueryByID(p, ID)
             Catch ex As Exception
-
+                MessageBox.Show(ex.Message)
             End Try
 
             lblEditing.Text = ""

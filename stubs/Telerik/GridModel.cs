@@ -903,7 +903,7 @@ namespace Telerik.WinControls.UI
 
     public class CurrentRowChangedEventArgs : EventArgs
     {
-        internal CurrentRowChangedEventArgs(GridViewRowInfo currentRow)
+        public CurrentRowChangedEventArgs(GridViewRowInfo oldRow, GridViewRowInfo currentRow)
         {
             CurrentRow = currentRow;
         }

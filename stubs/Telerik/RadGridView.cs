@@ -263,9 +263,10 @@ namespace Telerik.WinControls.UI
         private void SetCurrentRow(GridViewRowInfo row)
         {
             if (row == currentRow) return;
+            var oldRow = currentRow;
             currentRow = row;
             // the program's handlers read the new row's cells, so an emptied grid raises nothing
-            if (row != null && CurrentRowChanged != null) CurrentRowChanged(this, new CurrentRowChangedEventArgs(row));
+            if (row != null && CurrentRowChanged != null) CurrentRowChanged(this, new CurrentRowChangedEventArgs(oldRow, row));
         }
 
         private static void Collect(GridViewRowCollection rows, List<GridViewRowInfo> list)

@@ -292,6 +292,10 @@ Public Class ProductTests
                 f.btnGetProducts.PerformClick()
                 EditCell(f.gvProducts, 0, "MetaTitle", "Bulk title")
                 Assert.Equal("Bulk title", svc.GetProductDataByProductID(b).Single.MetaTitle)
+                ' A date is converted too.
+                f.gvProducts.Columns("AvailableStartDateTimeUtc").IsVisible = True
+                EditCell(f.gvProducts, 0, "AvailableStartDateTimeUtc", New Date(2030, 1, 2).ToString())
+                Assert.Equal(New Date(2030, 1, 2), svc.GetProductDataByProductID(b).Single.AvailableStartDateTimeUtc.Value)
 
                 f.gvProducts.Columns("Sku").IsVisible = False
                 f.ddGridLayout.Text = layout
@@ -307,6 +311,22 @@ Public Class ProductTests
 
                 Answer(Sub() f.btnDelete.PerformClick(), DialogResult.Yes)
                 Assert.Empty(New svcBulkEdit().GetBulkEditByScreenNameLayoutName("BulkEditProducts", layout))
+
+                ' An edit on the row last touched is written when the window closes.
+                f.txtSearchBy.Text = name
+                f.btnGetProducts.PerformClick()
+                EditCell(f.gvProducts, 0, "MetaTitle", "Closing title")
+                Dim edited As Integer = CInt(f.gvProducts.Rows(0).Cells("Id").Value)
+                f.Close()
+                Assert.Equal("Closing title", svc.GetProductDataByProductID(edited).Single.MetaTitle)
+            End Using
+            ' A write that fails is reported.
+            Using f As New frmBulkEdit()
+                f.Show()
+                f.txtSearchBy.Text = name & " B"
+                f.btnGetProducts.PerformClick()
+                Assert.NotEqual("", Answer(Sub() EditCell(f.gvProducts, 0, "Name", New String("x"c, 401))))
+                Assert.Equal(name & " B", svc.GetProductDataByProductID(b).Single.Name)
             End Using
         Finally
             svc.DeleteProductByProductID(a)
