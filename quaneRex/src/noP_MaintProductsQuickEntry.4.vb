@@ -317,6 +317,10 @@ Partial Public Class noP_MaintProductsQuickEntry
         End If
 
 
+        If Not IsNumeric(MaxNumberOfDownloads) Then
+            MaxNumberOfDownloads = 0
+        End If
+
         If Not IsNumeric(MinimumCustomerEnteredPrice) Then
             MinimumCustomerEnteredPrice = 0
         End If
@@ -460,8 +464,6 @@ Partial Public Class noP_MaintProductsQuickEntry
                 eProduct.ManufacturerPartNumber = tmpManufacturerPartNo
                 eProduct.MaximumCustomerEnteredPrice = MaximumCustomerEnteredPrice
 
-                ' Maximum downloads has no default above, so its box must hold integer text for
-                ' CInt.
                 eProduct.MaxNumberOfDownloads = CInt(MaxNumberOfDownloads)
                 eProduct.MinimumCustomerEnteredPrice = CDec(MinimumCustomerEnteredPrice)
                 eProduct.MinStockQuantity = CInt(MinStockQuantity)

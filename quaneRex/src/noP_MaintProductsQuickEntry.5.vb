@@ -290,12 +290,13 @@ Partial Public Class noP_MaintProductsQuickEntry
     End Sub
 
     Private Sub btnProductSubmit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnProductSubmit.Click
-        DoSave()
+        Dim result As String = DoSave()
+        If result <> "OK" Then MessageBox.Show(result)
     End Sub
     ''' <summary>
     ''' Steps run in order and any exception skips the rest and comes back as the returned message,
     ''' with "OK" on success. The variant and spec steps run after the product save and use whatever
-    ''' hdnProductID holds by then. The button handler discards the result.
+    ''' hdnProductID holds by then. The button handler shows a message that is not "OK".
     ''' </summary>
     Public Function DoSave() As String
         Try
@@ -756,11 +757,11 @@ Partial Public Class noP_MaintProductsQuickEntry
             End If
         End If
 
-        ' Tag holds the picture ID and myId is its text, so late-bound equality matches 42 with
-        ' "42". The loop exits right after Remove, because the collection being enumerated would
-        ' throw if iteration went on.
+        ' Tag holds the picture ID and myId is its text, so the Tag's text is compared with it and
+        ' an empty myId matches nothing. The loop exits right after Remove, because the collection
+        ' being enumerated would throw if iteration went on.
         For Each ritem As Telerik.WinControls.UI.RadListDataItem In lcPic.Items
-            If ritem.Tag = myId Then
+            If CStr(ritem.Tag) = myId Then
                 lcPic.Items.Remove(ritem)
                 Exit Sub
             End If

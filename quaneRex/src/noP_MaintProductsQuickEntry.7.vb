@@ -276,9 +276,9 @@ Partial Public Class noP_MaintProductsQuickEntry
                         'insert pam
                         Dim pam As New DAL.Product_ProductAttribute_Mapping
                         ' A new mapping always gets display order 1 and is not required, and it
-                        ' takes the row's control type and validation limits. Its default value is
-                        ' not set on this path.
+                        ' takes the row's control type, validation limits and default value.
                         pam.AttributeControlTypeId = attributeControlTypeId
+                        pam.DefaultValue = colDefaultValue
                         pam.DisplayOrder = 1
                         pam.IsRequired = False
                         pam.ProductId = hdnProductID.Text

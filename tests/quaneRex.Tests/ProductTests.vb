@@ -97,11 +97,16 @@ Public Class ProductTests
                 f.btnGetProducts.PerformClick()
                 Assert.Equal(name, f.NameTextBox1.Text)
                 Assert.Equal(1, f.lcPic.Items.Count)
+                ' Delete Picture with no picture chosen leaves the list as it is
+                f.ProductPictureIDTextbox.Text = ""
+                f.btnDeletePicture.PerformClick()
+                Assert.Equal(1, f.lcPic.Items.Count)
                 f.PriceTextBox.Text = "20"
                 f.txtOverrideGiftCardAmt.Text = ""
                 f.txtParentProductid.Text = ""
                 f.txtBasePrice.Text = ""
-                f.btnProductSubmit.PerformClick()
+                f.txtMaxDownloads.Text = ""
+                Assert.Equal("", Answer(Sub() f.btnProductSubmit.PerformClick()))
                 Dim saved As Product = New svcProduct().GetProductDataByProductID(pid).Single
                 Assert.Equal(20D, saved.Price)
                 Assert.Equal("<p>Long text</p>", saved.FullDescription)
@@ -351,8 +356,11 @@ Public Class ProductTests
                 f.pg.SelectedPage = f.pgProduct
                 f.pg.SelectedPage = f.pgAttr
                 Assert.Equal(19, f.gvatt.Columns.Count)
-                ' No values yet: line 0 is the new-row line.
+                ' No values yet: line 0 is the new-row line. A default value typed first goes into
+                ' the new mapping.
+                EditCell(f.gvatt, 0, "colDefaultValue", "Navy")
                 EditCell(f.gvatt, 0, "cmbattr", att.Name)
+                Assert.Equal("Navy", New nopEntities().Product_ProductAttribute_Mapping.Single(Function(x) x.ProductId = pid And x.ProductAttributeId = att.Id).DefaultValue)
                 EditCell(f.gvatt, 0, "colValue", "Blue")
                 Raise(View(f.gvatt), "OnKeyDown", New KeyEventArgs(Keys.Enter))
                 ' A value typed before its attribute is picked keeps its name, and the row's mapping
