@@ -741,8 +741,12 @@ Public Class frmProductAttrStock
         allAttributes = ""
         allAttributes = MakeAttrXMLString(sorted)
 
-        ' New combinations are always created with out-of-stock orders allowed, and updates pass
-        ' True for the same setting.
+        ' A Stock that is not a number is not written. New combinations are always created with
+        ' out-of-stock orders allowed, and updates pass True for the same setting.
+        If Not IsNumeric(gvAttr.Rows(e.RowIndex).Cells("Stock").Value) And CStr(gvAttr.Rows(e.RowIndex).Cells("Stock").Value) <> "" Then
+            MessageBox.Show("The stock must be a number.", "ERROR")
+            Exit Sub
+        End If
         If pvaId = 0 Then
             Dim pvac As New ProductVariantAttributeCombination
             pvac.ProductVariantId = gvAttr.Rows(e.RowIndex).Cells("hdnPVID").Value

@@ -275,6 +275,9 @@ Public Class AttributeTests
         Click(f.btnGetProducts)
         f.gvProducts.CurrentRow = f.gvProducts.Rows(0).ChildRows(0)
         Application.DoEvents()
+        ' A Stock that is not a number is reported and not written
+        Assert.NotEqual("", Answer(Sub() EditCell(f.gvAttr, 0, "Stock", "many")))
+        Assert.Empty(New nopEntities().ProductVariantAttributeCombinations.Where(Function(x) x.ProductVariantId = v.Id))
         EditCell(f.gvAttr, 0, "Stock", "7")
         Dim c = New nopEntities().ProductVariantAttributeCombinations.Single(Function(x) x.ProductVariantId = v.Id)
         Assert.Equal(7, c.StockQuantity)
