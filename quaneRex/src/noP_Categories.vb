@@ -341,9 +341,9 @@ Public Class noP_Categories
             FarthestIDPosition = 0
             tmpInt = 0
             ' If the user left the "(ID=n)" suffix in the label, only the text before the last "("
-            ' is kept, so "Boots (ID=12) " becomes "Boots ".
+            ' is kept, so "Boots (ID=12) " becomes "Boots ". A label without "(" is kept whole.
             NearestIDPosition = InStr(CatName, "ID=")
-            If NearestIDPosition > 0 Then
+            If NearestIDPosition > 0 And InStrRev(CatName, "(") > 0 Then
                 FarthestIDPosition = InStrRev(CatName, "(")
                 CatName = Mid(CatName, 1, FarthestIDPosition - 1)
             End If

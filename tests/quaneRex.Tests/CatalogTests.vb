@@ -77,6 +77,9 @@ Public Class CatalogTests
             Assert.Equal(top, en.Categories.Single(Function(c) c.Id = subId).ParentCategoryId)
             Assert.Equal(tag.ToLower() & "sub", en.UrlRecords.Single(Function(u) u.EntityName = "Category" AndAlso u.EntityId = subId).Slug)
         End Using
+        ' A label edited on the tree renames the category; one with "ID=" but no "(" is kept whole
+        Raise(f.tvCat, "OnAfterLabelEdit", New NodeLabelEditEventArgs(Find(f.tvCat, subId), tag & "subID=1"))
+        Assert.Equal(tag & "subID=1", New nopEntities().Categories.Single(Function(c) c.Id = subId).Name)
         f.Close()
     End Sub
 
